@@ -1,0 +1,55 @@
+Partial Class TaxMode
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextTotFedTax As System.Windows.Forms.TextBox
+    Friend WithEvents lblTotFedTax As System.Windows.Forms.Label
+    Friend WithEvents TextSETax As System.Windows.Forms.TextBox
+    Friend WithEvents lblSETax As System.Windows.Forms.Label
+    Friend WithEvents TextLumpsum As System.Windows.Forms.TextBox
+    Friend WithEvents lblLumpsum As System.Windows.Forms.Label
+    Friend WithEvents TextBracket As System.Windows.Forms.TextBox
+    Friend WithEvents textAMT As System.Windows.Forms.TextBox
+    Friend WithEvents textRegTax As System.Windows.Forms.TextBox
+    Friend WithEvents TextTI As System.Windows.Forms.TextBox
+    Friend WithEvents TextDeds As System.Windows.Forms.TextBox
+    Friend WithEvents lblAMT As System.Windows.Forms.Label
+    Friend WithEvents lblRegTax As System.Windows.Forms.Label
+    Friend WithEvents lblTI As System.Windows.Forms.Label
+    Friend WithEvents TextAGI As System.Windows.Forms.TextBox
+    Friend WithEvents lblDeds As System.Windows.Forms.Label
+    Friend WithEvents lblAGI As System.Windows.Forms.Label
+    Friend WithEvents btnOptions As CButtonLib.CButton
+    Friend WithEvents btnSettings As CButtonLib.CButton
+    Friend WithEvents Button7 As CButtonLib.CButton
+    Friend WithEvents txtValue7 As System.Windows.Forms.TextBox
+    Friend WithEvents Button1 As CButtonLib.CButton
+    Friend WithEvents txtValue1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button3 As CButtonLib.CButton
+    Friend WithEvents txtValue3 As System.Windows.Forms.TextBox
+    Friend WithEvents Button8 As CButtonLib.CButton
+    Friend WithEvents txtValue8 As System.Windows.Forms.TextBox
+    Friend WithEvents Button2 As CButtonLib.CButton
+    Friend WithEvents txtValue2 As System.Windows.Forms.TextBox
+    Friend WithEvents Button5 As CButtonLib.CButton
+    Friend WithEvents txtValue5 As System.Windows.Forms.TextBox
+    Friend WithEvents Button9 As CButtonLib.CButton
+    Friend WithEvents txtValue9 As System.Windows.Forms.TextBox
+    Friend WithEvents Button4 As CButtonLib.CButton
+    Friend WithEvents txtValue4 As System.Windows.Forms.TextBox
+    Friend WithEvents Button6 As CButtonLib.CButton
+    Friend WithEvents txtValue6 As System.Windows.Forms.TextBox
+    Friend WithEvents Button0 As CButtonLib.CButton
+    Friend WithEvents txtValue0 As System.Windows.Forms.TextBox
+    Friend WithEvents lblPremiumCode As System.Windows.Forms.Label
+    Friend WithEvents pnlActivationCode As System.Windows.Forms.Panel
+    Friend WithEvents btnOKActivationCode As System.Windows.Forms.Button
+    Friend WithEvents txtActivationCode As System.Windows.Forms.TextBox
+    Friend WithEvents lblActivationCode As System.Windows.Forms.Label
+    Friend WithEvents lblActivationPanelTop As System.Windows.Forms.Label
+    Friend WithEvents pnlInvalidCode As System.Windows.Forms.Panel
+    Friend WithEvents btnInvalidCode As System.Windows.Forms.Button
+    Friend WithEvents lblInvalideCodeMessage As System.Windows.Forms.Label
+    Friend WithEvents lblInactiveCode As System.Windows.Forms.Label
+    Friend WithEvents pnlActivationCodeOK As System.Windows.Forms.Panel
+    Friend WithEvents btnActivationCodeSuccessful As System.Windows.Forms.Button
+End Class
