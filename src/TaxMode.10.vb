@@ -2,12 +2,6 @@ Partial Public Class TaxMode
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' When True, the tax-form buttons, static and dynamic compare, and printing are blocked.
-    ''' Normal comparisons and help stay open.
-    ''' </summary>
-    Public Property IsFree As Boolean
-
-    ''' <summary>
     ''' The tool-strip handlers are called with Nothing for sender and e, so they must not read
     ''' either argument.
     ''' </summary>

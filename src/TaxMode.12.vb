@@ -42,30 +42,6 @@ Partial Public Class TaxMode
     Public Shared Income#
     Public Shared Inc#
     Private ExtraDeduction#  'extra deduction for elderly taxpayers
-    Public Shared Item8995$()      'descriptors for the 
-    Public Shared Item8995A$()     'qualified business income deduction
-    Public Shared Line8995#()      'and the amts worksheets
-    ''' <summary>
-    ''' The first index is the form line. The second is a column, and the reports here print column
-    ''' 0 for the single-value rows.
-    ''' </summary>
-    Public Shared Line8995A#(,)
-    Public Shared InputItem$()
-    Public Shared InputValue#()
-    Public Shared Item1040$()
-    Public Shared Line1040#()
-    Public Shared Item1040D$()
-    Public Shared Line1040D#()
-    Public Shared Line1040A#()
-    Public Shared Item1040A$()
-    Public Shared Line4952#()
-    Public Shared Item4952$()
-    Public Shared Line1040Dworksheet#()
-    Public Shared Item1040Dworksheet$()
-    Public Shared LineQDCGTWorksheet#()
-    Public Shared ItemQDCGTWorksheet$()
-    Public Shared Line1040S1#()
-    Public Shared Item1040S1$()
 
     Public Sub ContinuousCompWindow()
 

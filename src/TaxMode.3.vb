@@ -523,7 +523,7 @@ Partial Public Class TaxMode
         Year3Name = "2024"
         Year1 = 2026
         Year2 = 2025
-        Year3 = 2023
+        Year3 = 2024
         btnYear1.Text = Year1Name
         btnYear2.Text = Year2Name
         btnYear3.Text = Year3Name

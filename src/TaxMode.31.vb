@@ -87,6 +87,17 @@ Partial Public Class TaxMode
         End If
     End Sub
 
+    ''' <summary>
+    ''' 2024 fills the same Form 4972 and Form 1040 lines as 2025.
+    ''' </summary>
+    Sub Comps_LumpSumDist_2024()
+        Comps_LumpSumDist_2025()
+    End Sub
+
+    Sub Comps_Summarize_2024()
+        Comps_Summarize_2025()
+    End Sub
+
     Sub Comps_Summarize_2025()
         TextAGI.Text = Str(Line1040(11))
         TextDeds.Text = Str(Line1040(12))

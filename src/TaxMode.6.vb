@@ -1,12 +1,7 @@
 Partial Public Class TaxMode
   Inherits System.Windows.Forms.Form
 
-  Public Shared TempTaxableIncome, MainBracket, Income, AGI As Double, Line8995(), Line8995A(,) As Double,
-    InputValue() As Double, TaxRate() As Double, Entities() As Integer, Item1040() As String, Line1040() As Double,
-    Line1040D(), Line4972(), Line1040A(), Line4952(), Line6251(), Line1040Dworksheet(),
-    LineQDCGTWorksheet(), Line1040SET(), Line1040SES(), EIC(), LineEIC(), LineCTC(),
-    Line8812(), Line8812Line5Worksheet(), Line8812CreditLimitWorksheet(), CharityValue(), LIne1040ES(), Line1040S1(),
-    Line1040S2(), Line1040S3(), LineQBID() As Double
+  Public Shared TempTaxableIncome As Double
 
   Private Sub ComputeTax_2024()
     lblAGI.Visible = False : TextAGI.Visible = False : lblDeds.Visible = False : lblQBID.Visible = False

@@ -60,12 +60,16 @@ Partial Class TaxMode
         IsInitialized = False
         SizeChange = False
         LogPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\TaxMode\desc.log"
+        My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\TaxMode")
         objtmpWriter = New System.IO.StreamWriter(LogPath)
         ItemOvertimeDed = New String(10) {}
         ItemTipDed = New String(10) {}
         LineOvertimeDed = New Double(10) {}
         LineTipDed = New Double(10) {}
         InitializeComponent()
+    End Sub
+
+    Private Sub InitializeComponent()
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -234,6 +234,7 @@ Partial Public Class TaxMode
     Dim STudentLoanPhaseoutBegin As Integer
     Dim STudentLoanPhaseoutEnds As Integer
     Dim ValueSent As Double
+    Dim PrevValue2 As Double
     Dim ValueReturned As Double
     Dim MAGI As Double
     Dim SeniorsDeductionThreshold As Double

@@ -10,6 +10,35 @@ Imports System.Xml.Serialization
 
 Namespace wschk
     
+    ''' <summary>
+    ''' Client of the licence and update web service. Its address is the
+    ''' WindowsApplication1_wschk_Service1 setting.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="Service1Soap", [Namespace]:="http://tempuri.org/")>  _
+    Partial Public Class Service1
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        Public Sub New()
+            MyBase.New
+            Me.Url = Global.WindowsApplication1.My.MySettings.Default.WindowsApplication1_wschk_Service1
+        End Sub
+        
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/getVersion", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function getVersion() As String
+            Dim results() As Object = Me.Invoke("getVersion", New Object(-1) {})
+            Return CType(results(0),String)
+        End Function
+        
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/pwdUpdPwd", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function pwdUpdPwd(ByVal code As String) As String
+            Dim results() As Object = Me.Invoke("pwdUpdPwd", New Object() {code})
+            Return CType(results(0),String)
+        End Function
+    End Class
+    
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code")>  _
