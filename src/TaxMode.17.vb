@@ -412,26 +412,26 @@ Partial Public Class TaxMode
     End Sub
     'switching year
     Public Sub SwitchYear()
-        ' The years cycle 2024 to 2022 to 2023 to 2024. Any other value, including an unset one,
-        ' lands on 2023.
-        If TaxYear = 2024 Then
-            TaxYear = 2022
+        ' The years cycle Year2 to Year3 to Year1 to Year2. Any other value, including an unset one,
+        ' lands on Year1.
+        If TaxYear = Year2 Then
+            TaxYear = Year3
             ' Settings(2) must stay equal to TaxYear.
-            Settings(2) = 2022
-            ' Each year has its own button: btnYear1 is 2023, btnYear2 is 2024 and btnYear3 is
-            ' 2022. Exactly one is tagged "on".
+            Settings(2) = Year3
+            ' Each year has its own button: btnYear1 is Year1, btnYear2 is Year2 and btnYear3 is
+            ' Year3. Exactly one is tagged "on".
             btnYear1.Tag = "off"
             btnYear2.Tag = "off"
             btnYear3.Tag = "on"
-        ElseIf TaxYear = 2023 Then
-            TaxYear = 2024
-            Settings(2) = 2024
+        ElseIf TaxYear = Year1 Then
+            TaxYear = Year2
+            Settings(2) = Year2
             btnYear1.Tag = "off"
             btnYear2.Tag = "on"
             btnYear3.Tag = "off"
         Else
-            TaxYear = 2023
-            Settings(2) = 2023
+            TaxYear = Year1
+            Settings(2) = Year1
             btnYear1.Tag = "on"
             btnYear2.Tag = "off"
             btnYear3.Tag = "off"

@@ -522,11 +522,11 @@ Partial Public Class TaxMode
         NormalExit()
     End Sub
     Private Sub AnalysisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnalysisToolStripMenuItem.Click
-        ' The year offered in the menu caption cycles 2022 to 2023 to 2024 and back to 2022. For
-        ' any other TaxYear, i1 keeps its earlier value.
-        If TaxYear = 2022 Then i1 = 2023
-        If TaxYear = 2023 Then i1 = 2024
-        If TaxYear = 2024 Then i1 = 2022
+        ' The year offered in the menu caption follows SwitchYear: Year3 to Year1 to Year2 and back
+        ' to Year3. For any other TaxYear, i1 keeps its earlier value.
+        If TaxYear = Year3 Then i1 = Year1
+        If TaxYear = Year1 Then i1 = Year2
+        If TaxYear = Year2 Then i1 = Year3
         With SwitchYearTo2011F3ToolStripMenuItem
             ' The Mid statement overwrites four characters starting at position 20, so the caption
             ' must hold the year there.
