@@ -1,0 +1,52 @@
+Imports System.ComponentModel
+Imports System.Reflection
+
+''' <summary>
+''' Starts the TaxMode form as the program does and acts on it as a user would: typing into a box
+''' and leaving it, clicking, pressing a function key.
+''' </summary>
+Public Module Harness
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Public ReadOnly Documents As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "TaxMode")
+
+    ''' <summary>A new form on a clean profile (no saved settings or last case), shown.</summary>
+    Public Function StartForm(Optional keepFiles As Boolean = False) As WindowsApplication1.TaxMode
+        If Not keepFiles AndAlso Directory.Exists(Documents) Then
+            For Each f In Directory.GetFiles(Documents, "*.ini")
+                File.Delete(f)
+            Next
+        End If
+        Dim form As New WindowsApplication1.TaxMode()
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    Public Function Find(Of T As Control)(form As Form, name As String) As T
+        Return CType(form.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>Types text into a box and leaves it, which raises its Validating event.</summary>
+    Public Sub TypeInto(form As Form, name As String, text As String)
+        Dim box = Find(Of TextBox)(form, name)
+        box.Text = text
+        GetType(Control).GetMethod("OnValidating", Flags).Invoke(box, {New CancelEventArgs()})
+    End Sub
+
+    Public Sub Click(form As Form, name As String)
+        Find(Of Control)(form, name).GetType().GetMethod("OnClick", Flags).Invoke(Find(Of Control)(form, name), {EventArgs.Empty})
+    End Sub
+
+    Public Sub Press(form As Form, key As Keys)
+        GetType(Form).GetMethod("OnKeyDown", Flags).Invoke(form, {New KeyEventArgs(key)})
+    End Sub
+
+    Public Function Field(form As Form, name As String) As Object
+        Return form.GetType().GetField(name, Flags Or BindingFlags.Static).GetValue(form)
+    End Function
+
+    Public Function Amount(form As Form, name As String) As Double
+        Return Val(Find(Of Control)(form, name).Text.Replace(",", ""))
+    End Function
+End Module
