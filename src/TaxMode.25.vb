@@ -40,12 +40,21 @@ Partial Public Class TaxMode
     Private Sub TextTotFedTax0_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TextTotFedTax0.TextChanged
     End Sub
 
+    Private Sub TextAMT0_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TextAMT0.TextChanged
+    End Sub
+
+    Private Sub TextLumpsum0_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TextLumpsum0.TextChanged
+    End Sub
+
     Private Sub btnSettingsOK_ClickButtonArea(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles btnSettingsOK.ClickButtonArea
 
     End Sub
 
 
     Private Sub btnOptions_ClickButtonArea(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles btnOptions.ClickButtonArea
+    End Sub
+
+    Private Sub btnAboutTaxMode_ClickButtonArea(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles btnAboutTaxMode.ClickButtonArea
     End Sub
 
     ''' <summary>
