@@ -550,7 +550,7 @@ Partial Class TaxMode
         Me.txtAbout3.Size = New System.Drawing.Size(406, 410)
         Me.txtAbout3.TabIndex = 3
         Me.txtAbout3.TabStop = False
-        Me.txtAbout3.Text = " TaxMode computes the federal income tax of one case" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " from a few totals typed on its ten input buttons." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " Click a button to enter a value, or click a result" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " label to see how that result was computed." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " Function keys:" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F1  Help                 F2  New case" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F3  Switch tax year      F4  Static compare" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F5  Dynamic compare      F6  Pie chart" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F7  Doughnut chart       F8  Main report" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F9  Full report          F10 Print" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F11 Save chart" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " The results are estimates for planning only." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " They are not a tax return."
+        Me.txtAbout3.Text = " TaxMode computes the federal income tax of one case" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " from a few totals typed on its ten input buttons." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " Click a button to enter a value, or click a result" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " label to see how that result was computed." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " Function keys:" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F1   Help" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F2   New case" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F3   Switch tax year" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F4   Static compare on/off" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F5   Dynamic compare on/off" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F6   Pie chart" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F7   Doughnut chart" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F8   Main report" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F9   Full report" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F10  Print" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "   F11  Save chart" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " The results are estimates for planning only." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & " They are not a tax return."
         '
         'pnlBuyPremium
         '
@@ -638,7 +638,7 @@ Partial Class TaxMode
         Me.lblMsgbox.ForeColor = System.Drawing.Color.White
         Me.lblMsgbox.Location = New System.Drawing.Point(0, 0)
         Me.lblMsgbox.Name = "lblMsgbox"
-        Me.lblMsgbox.Size = New System.Drawing.Size(312, 22)
+        Me.lblMsgbox.Size = New System.Drawing.Size(310, 22)
         Me.lblMsgbox.Text = "Message"
         Me.lblMsgbox.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -695,7 +695,7 @@ Partial Class TaxMode
         Me.Label1.ForeColor = System.Drawing.Color.White
         Me.Label1.Location = New System.Drawing.Point(0, 0)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(312, 22)
+        Me.Label1.Size = New System.Drawing.Size(310, 22)
         Me.Label1.Text = "Please confirm"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -739,7 +739,7 @@ Partial Class TaxMode
         Me.lblFootnote.ForeColor = System.Drawing.Color.DimGray
         Me.lblFootnote.Location = New System.Drawing.Point(0, 120)
         Me.lblFootnote.Name = "lblFootnote"
-        Me.lblFootnote.Size = New System.Drawing.Size(312, 16)
+        Me.lblFootnote.Size = New System.Drawing.Size(310, 16)
         Me.lblFootnote.Text = "Premium functions need an activation code"
         Me.lblFootnote.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -749,9 +749,9 @@ Partial Class TaxMode
         Me.lblBodyMessage.Font = New System.Drawing.Font("Arial", 9!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblBodyMessage.Location = New System.Drawing.Point(0, 75)
         Me.lblBodyMessage.Name = "lblBodyMessage"
-        Me.lblBodyMessage.Size = New System.Drawing.Size(312, 40)
+        Me.lblBodyMessage.Size = New System.Drawing.Size(310, 40)
         Me.lblBodyMessage.Text = "Message"
-        Me.lblBodyMessage.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.lblBodyMessage.TextAlign = System.Drawing.ContentAlignment.TopLeft
         '
         'lblHeader
         '
@@ -761,7 +761,7 @@ Partial Class TaxMode
         Me.lblHeader.ForeColor = System.Drawing.Color.White
         Me.lblHeader.Location = New System.Drawing.Point(0, 0)
         Me.lblHeader.Name = "lblHeader"
-        Me.lblHeader.Size = New System.Drawing.Size(312, 22)
+        Me.lblHeader.Size = New System.Drawing.Size(310, 22)
         Me.lblHeader.Text = "Message"
         Me.lblHeader.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -864,9 +864,9 @@ Partial Class TaxMode
         Me.lblInvalideCodeMessage.Font = New System.Drawing.Font("Arial", 9!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblInvalideCodeMessage.Location = New System.Drawing.Point(0, 80)
         Me.lblInvalideCodeMessage.Name = "lblInvalideCodeMessage"
-        Me.lblInvalideCodeMessage.Size = New System.Drawing.Size(312, 20)
+        Me.lblInvalideCodeMessage.Size = New System.Drawing.Size(310, 20)
         Me.lblInvalideCodeMessage.Text = "This code is invalid"
-        Me.lblInvalideCodeMessage.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.lblInvalideCodeMessage.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblInactiveCode
         '
@@ -876,7 +876,7 @@ Partial Class TaxMode
         Me.lblInactiveCode.ForeColor = System.Drawing.Color.White
         Me.lblInactiveCode.Location = New System.Drawing.Point(0, 0)
         Me.lblInactiveCode.Name = "lblInactiveCode"
-        Me.lblInactiveCode.Size = New System.Drawing.Size(312, 22)
+        Me.lblInactiveCode.Size = New System.Drawing.Size(310, 22)
         Me.lblInactiveCode.Text = "Activation failed"
         Me.lblInactiveCode.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -909,7 +909,7 @@ Partial Class TaxMode
         Me.lblActivationCoddeSuccessful.ForeColor = System.Drawing.Color.Green
         Me.lblActivationCoddeSuccessful.Location = New System.Drawing.Point(0, 70)
         Me.lblActivationCoddeSuccessful.Name = "lblActivationCoddeSuccessful"
-        Me.lblActivationCoddeSuccessful.Size = New System.Drawing.Size(310, 24)
+        Me.lblActivationCoddeSuccessful.Size = New System.Drawing.Size(308, 24)
         Me.lblActivationCoddeSuccessful.Text = "Activation successful"
         Me.lblActivationCoddeSuccessful.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -921,7 +921,7 @@ Partial Class TaxMode
         Me.lblActivaltionCode.ForeColor = System.Drawing.Color.White
         Me.lblActivaltionCode.Location = New System.Drawing.Point(0, 0)
         Me.lblActivaltionCode.Name = "lblActivaltionCode"
-        Me.lblActivaltionCode.Size = New System.Drawing.Size(310, 22)
+        Me.lblActivaltionCode.Size = New System.Drawing.Size(308, 22)
         Me.lblActivaltionCode.Text = "Premium activation"
         Me.lblActivaltionCode.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -1004,7 +1004,7 @@ Partial Class TaxMode
         Me.lblCahngeCaptionTo.AutoSize = True
         Me.lblCahngeCaptionTo.Location = New System.Drawing.Point(6, 73)
         Me.lblCahngeCaptionTo.Name = "lblCahngeCaptionTo"
-        Me.lblCahngeCaptionTo.Text = "Change caption to:"
+        Me.lblCahngeCaptionTo.Text = "New caption:"
         '
         'lblOrigCaptionValue
         '
@@ -1046,7 +1046,7 @@ Partial Class TaxMode
         Me.Label10.ForeColor = System.Drawing.Color.White
         Me.Label10.Location = New System.Drawing.Point(0, 0)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(312, 22)
+        Me.Label10.Size = New System.Drawing.Size(310, 22)
         Me.Label10.Text = "Change button caption"
         Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -1130,6 +1130,7 @@ Partial Class TaxMode
         Me.lblOrigDefaultValue.Name = "lblOrigDefaultValue"
         Me.lblOrigDefaultValue.Size = New System.Drawing.Size(206, 15)
         Me.lblOrigDefaultValue.Text = ""
+        Me.lblOrigDefaultValue.UseMnemonic = False
         '
         'lblOrigDefault
         '
@@ -1146,6 +1147,7 @@ Partial Class TaxMode
         Me.lblCurDefValue.Name = "lblCurDefValue"
         Me.lblCurDefValue.Size = New System.Drawing.Size(206, 15)
         Me.lblCurDefValue.Text = ""
+        Me.lblCurDefValue.UseMnemonic = False
         '
         'lblCurDefault
         '
@@ -1162,7 +1164,7 @@ Partial Class TaxMode
         Me.Label6.ForeColor = System.Drawing.Color.White
         Me.Label6.Location = New System.Drawing.Point(0, 0)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(312, 22)
+        Me.Label6.Size = New System.Drawing.Size(310, 22)
         Me.Label6.Text = "Change button input item"
         Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -1243,6 +1245,7 @@ Partial Class TaxMode
         Me.lblOrigStartInChageItems.Name = "lblOrigStartInChageItems"
         Me.lblOrigStartInChageItems.Size = New System.Drawing.Size(116, 26)
         Me.lblOrigStartInChageItems.Text = ""
+        Me.lblOrigStartInChageItems.UseMnemonic = False
         '
         'lblOrigEndInChageItems
         '
@@ -1252,6 +1255,7 @@ Partial Class TaxMode
         Me.lblOrigEndInChageItems.Name = "lblOrigEndInChageItems"
         Me.lblOrigEndInChageItems.Size = New System.Drawing.Size(116, 26)
         Me.lblOrigEndInChageItems.Text = ""
+        Me.lblOrigEndInChageItems.UseMnemonic = False
         '
         'lblUserStartInChangeItems
         '
@@ -1261,6 +1265,7 @@ Partial Class TaxMode
         Me.lblUserStartInChangeItems.Name = "lblUserStartInChangeItems"
         Me.lblUserStartInChangeItems.Size = New System.Drawing.Size(116, 26)
         Me.lblUserStartInChangeItems.Text = ""
+        Me.lblUserStartInChangeItems.UseMnemonic = False
         '
         'lblUserEndInChageItems
         '
@@ -1270,6 +1275,7 @@ Partial Class TaxMode
         Me.lblUserEndInChageItems.Name = "lblUserEndInChageItems"
         Me.lblUserEndInChageItems.Size = New System.Drawing.Size(116, 26)
         Me.lblUserEndInChageItems.Text = ""
+        Me.lblUserEndInChageItems.UseMnemonic = False
         '
         'lblChangeToInChageItems
         '
@@ -1314,9 +1320,9 @@ Partial Class TaxMode
         Me.lblButtonNameInChangeItems.BackColor = System.Drawing.Color.SteelBlue
         Me.lblButtonNameInChangeItems.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblButtonNameInChangeItems.ForeColor = System.Drawing.Color.White
-        Me.lblButtonNameInChangeItems.Location = New System.Drawing.Point(160, 0)
+        Me.lblButtonNameInChangeItems.Location = New System.Drawing.Point(162, 0)
         Me.lblButtonNameInChangeItems.Name = "lblButtonNameInChangeItems"
-        Me.lblButtonNameInChangeItems.Size = New System.Drawing.Size(152, 22)
+        Me.lblButtonNameInChangeItems.Size = New System.Drawing.Size(148, 22)
         Me.lblButtonNameInChangeItems.Text = ""
         Me.lblButtonNameInChangeItems.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -1328,7 +1334,7 @@ Partial Class TaxMode
         Me.Label11.ForeColor = System.Drawing.Color.White
         Me.Label11.Location = New System.Drawing.Point(0, 0)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(160, 22)
+        Me.Label11.Size = New System.Drawing.Size(162, 22)
         Me.Label11.Text = "Input items of button:"
         Me.Label11.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -1472,7 +1478,7 @@ Partial Class TaxMode
         Me.Label5.ForeColor = System.Drawing.Color.White
         Me.Label5.Location = New System.Drawing.Point(0, 0)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(312, 22)
+        Me.Label5.Size = New System.Drawing.Size(310, 22)
         Me.Label5.Text = "Customize input buttons"
         Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -1511,7 +1517,7 @@ Partial Class TaxMode
         Me.lblPremiumCode.ForeColor = System.Drawing.Color.Blue
         Me.lblPremiumCode.Location = New System.Drawing.Point(254, 3)
         Me.lblPremiumCode.Name = "lblPremiumCode"
-        Me.lblPremiumCode.Text = "Premium code"
+        Me.lblPremiumCode.Text = "Enter code"
         '
         'lblActivationCodeValue
         '
@@ -1531,7 +1537,7 @@ Partial Class TaxMode
         'lblVer
         '
         Me.lblVer.AutoSize = True
-        Me.lblVer.Location = New System.Drawing.Point(205, 195)
+        Me.lblVer.Location = New System.Drawing.Point(196, 195)
         Me.lblVer.Name = "lblVer"
         Me.lblVer.Text = "Version"
         '
@@ -1565,17 +1571,17 @@ Partial Class TaxMode
         'CustomizeButton
         '
         Me.CustomizeButton.Controls.Add(Me.chkCustomize)
-        Me.CustomizeButton.Location = New System.Drawing.Point(7, 176)
+        Me.CustomizeButton.Location = New System.Drawing.Point(7, 175)
         Me.CustomizeButton.Name = "CustomizeButton"
-        Me.CustomizeButton.Size = New System.Drawing.Size(105, 31)
+        Me.CustomizeButton.Size = New System.Drawing.Size(110, 33)
         Me.CustomizeButton.TabIndex = 7
         Me.CustomizeButton.Text = "Customize"
         '
         'chkCustomize
         '
-        Me.chkCustomize.AutoSize = True
-        Me.chkCustomize.Location = New System.Drawing.Point(8, 12)
+        Me.chkCustomize.Location = New System.Drawing.Point(6, 13)
         Me.chkCustomize.Name = "chkCustomize"
+        Me.chkCustomize.Size = New System.Drawing.Size(100, 17)
         Me.chkCustomize.TabIndex = 0
         Me.chkCustomize.Text = "Input buttons"
         Me.chkCustomize.UseVisualStyleBackColor = True
@@ -3031,14 +3037,14 @@ Partial Class TaxMode
         Me.TaxBracketText.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TaxBracketText.Cursor = System.Windows.Forms.Cursors.Hand
         Me.TaxBracketText.Font = New System.Drawing.Font("Arial Narrow", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TaxBracketText.ForeColor = System.Drawing.Color.Blue
+        Me.TaxBracketText.ForeColor = System.Drawing.Color.DimGray
         Me.TaxBracketText.Location = New System.Drawing.Point(245, 143)
         Me.TaxBracketText.Name = "TaxBracketText"
         Me.TaxBracketText.ReadOnly = True
         Me.TaxBracketText.Size = New System.Drawing.Size(47, 13)
         Me.TaxBracketText.TabIndex = 5
         Me.TaxBracketText.TabStop = False
-        Me.TaxBracketText.Text = "Details"
+        Me.TaxBracketText.Text = "Bracket"
         Me.TaxBracketText.Visible = False
         '
         'TextBracket
@@ -3913,6 +3919,7 @@ Partial Class TaxMode
         'lblPlanFile
         '
         Me.lblPlanFile.AutoSize = False
+        Me.lblPlanFile.BackColor = System.Drawing.Color.DarkGray
         Me.lblPlanFile.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblPlanFile.Location = New System.Drawing.Point(8, 527)
         Me.lblPlanFile.Name = "lblPlanFile"
@@ -4030,9 +4037,11 @@ Partial Class TaxMode
         '
         'MenuStrip1
         '
+        Me.MenuStrip1.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.DisplayToolStripMenuItem, Me.PrintToolStripMenuItem, Me.IRSFormsToolStripMenuItem, Me.AnalysisToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
+        Me.MenuStrip1.Padding = New System.Windows.Forms.Padding(2, 2, 0, 2)
         Me.MenuStrip1.Size = New System.Drawing.Size(322, 24)
         Me.MenuStrip1.TabIndex = 71
         Me.MenuStrip1.Text = "MenuStrip1"
@@ -4041,6 +4050,7 @@ Partial Class TaxMode
         '
         Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewPlanToolStripMenuItem, Me.LoadPlanToolStripMenuItem, Me.SavePlanToolStripMenuItem, Me.MovePositionToolStripMenuItem, Me.ExitToolStripMenuItem})
         Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
+        Me.FileToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
         Me.FileToolStripMenuItem.Size = New System.Drawing.Size(36, 20)
         Me.FileToolStripMenuItem.Text = "File"
         '
@@ -4078,6 +4088,7 @@ Partial Class TaxMode
         '
         Me.DisplayToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PieChartToolStripMenuItem, Me.DoughnutChartToolStripMenuItem, Me.InputDataToolStripMenuItem})
         Me.DisplayToolStripMenuItem.Name = "DisplayToolStripMenuItem"
+        Me.DisplayToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
         Me.DisplayToolStripMenuItem.Size = New System.Drawing.Size(57, 20)
         Me.DisplayToolStripMenuItem.Text = "Display"
         '
@@ -4103,6 +4114,7 @@ Partial Class TaxMode
         '
         Me.PrintToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PrintToolStripMenuItem1})
         Me.PrintToolStripMenuItem.Name = "PrintToolStripMenuItem"
+        Me.PrintToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
         Me.PrintToolStripMenuItem.Size = New System.Drawing.Size(43, 20)
         Me.PrintToolStripMenuItem.Text = "Print"
         '
@@ -4116,6 +4128,7 @@ Partial Class TaxMode
         '
         Me.IRSFormsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripForm1040, Me.ToolStripForm1040A, Me.ToolStripForm1040D, Me.ToolStripForm1040SE, Me.ToolStripForm4952, Me.ToolStripForm4972, Me.ToolStripForm6251, Me.ToolStripForm8960, Me.ToolStripFormEIC, Me.ToolStripFormAll})
         Me.IRSFormsToolStripMenuItem.Name = "IRSFormsToolStripMenuItem"
+        Me.IRSFormsToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
         Me.IRSFormsToolStripMenuItem.Size = New System.Drawing.Size(71, 20)
         Me.IRSFormsToolStripMenuItem.Text = "IRS forms"
         '
@@ -4183,6 +4196,7 @@ Partial Class TaxMode
         '
         Me.AnalysisToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TurnStaticCompareOnToolStripMenuItem, Me.TurnDynamicCompareOnToolStripMenuItem, Me.SwitchYearTo2011F3ToolStripMenuItem})
         Me.AnalysisToolStripMenuItem.Name = "AnalysisToolStripMenuItem"
+        Me.AnalysisToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
         Me.AnalysisToolStripMenuItem.Size = New System.Drawing.Size(64, 20)
         Me.AnalysisToolStripMenuItem.Text = "Analysis"
         '
@@ -4208,6 +4222,7 @@ Partial Class TaxMode
         '
         Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TaxModeOverview, Me.TaxModeUsingTaxModeToolStripMenuItem, Me.TaxModeFunctionkeys, Me.TaxComputationsToolStripMenuItem, Me.QuickDataEntryToolStripMenuItem, Me.DetailDataEntryToolStripMenuItem, Me.HowToToolStripMenuItem, Me.TaxModeContactUs, Me.TaxModeAbout, Me.CheckForUpdatesToolStripMenuItem, Me.AddPremiumFunctionsToolStripMenuItem})
         Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
+        Me.HelpToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
         Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(36, 20)
         Me.HelpToolStripMenuItem.Text = "Help"
         '
@@ -4316,9 +4331,8 @@ Partial Class TaxMode
         '
         'TaxMode
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.BackColor = System.Drawing.Color.LightSlateGray
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.BackColor = System.Drawing.Color.Gainsboro
         Me.ClientSize = New System.Drawing.Size(322, 549)
         Me.Controls.Add(Me.pnlAbout)
         Me.Controls.Add(Me.pnlBuyPremium)
