@@ -2900,6 +2900,12 @@ Partial Class TaxMode
         '
         'Chart1
         '
+        Me.Chart1.ChartAreas.Add(New System.Windows.Forms.DataVisualization.Charting.ChartArea())
+        Me.Chart1.Series.Add(New System.Windows.Forms.DataVisualization.Charting.Series())
+        Me.Chart1.Titles.Add(New System.Windows.Forms.DataVisualization.Charting.Title())
+        Me.Chart1.Titles.Add(New System.Windows.Forms.DataVisualization.Charting.Title("F10 Print   F11 Save") With {.ForeColor = System.Drawing.Color.White, .BackColor = System.Drawing.Color.Black})
+        Me.Chart1.Titles.Add(New System.Windows.Forms.DataVisualization.Charting.Title())
+        Me.Chart1.Titles.Add(New System.Windows.Forms.DataVisualization.Charting.Title("TaxMode") With {.ForeColor = System.Drawing.Color.White, .BackColor = System.Drawing.Color.Black})
         Me.Chart1.Location = New System.Drawing.Point(11, 33)
         Me.Chart1.Name = "Chart1"
         Me.Chart1.Size = New System.Drawing.Size(295, 296)
