@@ -10,10 +10,10 @@ Public Class EntryTests
         Assert.Equal("TAX YEAR 2025", Find(Of Label)(form, "lblTaxYear").Text)
         TypeInto(form, "txtValue3", "50000")
         ' 2025, single: 50,000 - 15,000 standard deduction = 35,000 taxable, taken at the middle
-        ' of its 50-wide band, 35,025: 10% of 11,925 + 12% of 23,100 = 3,964.50.
+        ' of its 50-wide band, 35,025: 10% of 11,925 + 12% of 23,100 = 3,964.50, shown as 3,965.
         Assert.Equal(50000, Amount(form, "TextAGI"))
         Assert.Equal(35000, Amount(form, "TextTI"))
-        Assert.Equal(3964.5, Amount(form, "TextTotFedTax"), 0)
+        Assert.Equal(3965, Amount(form, "TextTotFedTax"))
     End Sub
 
     <Fact>
@@ -29,11 +29,13 @@ Public Class EntryTests
     Public Sub F3SwitchesToTheNextYearAndComputesWithItsTables()
         Dim form = StartForm()
         TypeInto(form, "txtValue3", "50000")
-        Dim tax2025 = Amount(form, "TextTotFedTax")
         Press(form, Keys.F3)
+        ' 2024: 50,000 - 14,600 = 35,400, taken as 35,425: 1,160 + 12% of 23,825 = 4,019.
         Assert.Equal("TAX YEAR 2024", Find(Of Label)(form, "lblTaxYear").Text)
-        Assert.NotEqual(tax2025, Amount(form, "TextTotFedTax"))
+        Assert.Equal(4019, Amount(form, "TextTotFedTax"))
         Press(form, Keys.F3)
+        ' 2026: 50,000 - 16,100 = 33,900, taken as 33,925: 1,240 + 12% of 21,525 = 3,823.
         Assert.Equal("TAX YEAR 2026", Find(Of Label)(form, "lblTaxYear").Text)
+        Assert.Equal(3823, Amount(form, "TextTotFedTax"))
     End Sub
 End Class

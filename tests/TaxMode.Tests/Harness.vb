@@ -10,8 +10,17 @@ Public Module Harness
 
     Public ReadOnly Documents As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "TaxMode")
 
-    ''' <summary>A new form on a clean profile (no saved settings or last case), shown.</summary>
+    Private Current As WindowsApplication1.TaxMode
+
+    ''' <summary>
+    ''' A new form on a clean profile (no saved settings or last case), shown. The program runs one
+    ''' form a process, which holds its log open: the previous test's form lets go of it first.
+    ''' </summary>
     Public Function StartForm(Optional keepFiles As Boolean = False) As WindowsApplication1.TaxMode
+        If Current IsNot Nothing Then
+            Current.objtmpWriter.Close()
+            Current.Hide()
+        End If
         If Not keepFiles AndAlso Directory.Exists(Documents) Then
             For Each f In Directory.GetFiles(Documents, "*.ini")
                 File.Delete(f)
@@ -20,6 +29,7 @@ Public Module Harness
         Dim form As New WindowsApplication1.TaxMode()
         form.Show()
         Application.DoEvents()
+        Current = form
         Return form
     End Function
 
