@@ -17,10 +17,7 @@ Public Module Harness
     ''' form a process, which holds its log open: the previous test's form lets go of it first.
     ''' </summary>
     Public Function StartForm(Optional keepFiles As Boolean = False) As WindowsApplication1.TaxMode
-        If Current IsNot Nothing Then
-            Current.objtmpWriter.Close()
-            Current.Hide()
-        End If
+        Release()
         If Not keepFiles AndAlso Directory.Exists(Documents) Then
             For Each f In Directory.GetFiles(Documents, "*.ini")
                 File.Delete(f)
@@ -32,6 +29,15 @@ Public Module Harness
         Current = form
         Return form
     End Function
+
+    ''' <summary>Lets the last form's log go, for the next form or process.</summary>
+    Public Sub Release()
+        If Current IsNot Nothing Then
+            Current.objtmpWriter.Close()
+            Current.Hide()
+            Current = Nothing
+        End If
+    End Sub
 
     Public Function Find(Of T As Control)(form As Form, name As String) As T
         Return CType(form.Controls.Find(name, True)(0), T)
@@ -52,7 +58,10 @@ Public Module Harness
         GetType(Form).GetMethod("OnKeyDown", Flags).Invoke(form, {New KeyEventArgs(key)})
     End Sub
 
-    Public Function Field(form As Form, name As String) As Object
+    ''' <summary>A field or property of the form that is not a control, such as ToolTip1.</summary>
+    Public Function Member(form As Form, name As String) As Object
+        Dim prop = form.GetType().GetProperty(name, Flags Or BindingFlags.Static)
+        If prop IsNot Nothing Then Return prop.GetValue(form)
         Return form.GetType().GetField(name, Flags Or BindingFlags.Static).GetValue(form)
     End Function
 
