@@ -1,0 +1,44 @@
+Imports System.Windows.Forms.DataVisualization.Charting
+
+''' <summary>Job 11: the charts drawn from the computed results.</summary>
+Public Class ChartTests
+    <Fact>
+    Public Sub F6ShowsThePieOfTheComputedSharesAndF6AgainHidesIt()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        Press(form, Keys.F6)
+        Dim chart = Find(Of Chart)(form, "Chart1")
+        Assert.True(chart.Visible)
+        Assert.Equal(SeriesChartType.Pie, chart.Series(0).ChartType)
+        Dim points = chart.Series(0).Points
+        Assert.Equal(9, points.Count)
+        Assert.Equal(100, points.Sum(Function(p) p.YValue))
+        Assert.Equal(points.Max(Function(p) p.YValue), points(8).YValue)
+        Assert.StartsWith("Net Inc", points(8).AxisLabel)
+        Press(form, Keys.F6)
+        Assert.False(chart.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub TheReportsPanelDrawsTheDoughnutAndThePyramid()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        Dim chart = Find(Of Chart)(form, "Chart1")
+        Click(form, "btnDoughnutChart")
+        Assert.Equal(SeriesChartType.Doughnut, chart.Series(0).ChartType)
+        Assert.Equal("Net Income and Taxes", chart.Titles(0).Text)
+        Click(form, "btnPyramidChart")
+        Assert.Equal(SeriesChartType.Pyramid, chart.Series(0).ChartType)
+        Assert.True(chart.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub F7IsNotAvailableInTheFreeEdition()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        Press(form, Keys.F7)
+        Assert.True(Find(Of Panel)(form, "pnlMsgBox").Visible)
+        Assert.Equal("Not avaiable in free version", Find(Of TextBox)(form, "txtMsgbox").Text)
+        Assert.False(Find(Of Chart)(form, "Chart1").Visible)
+    End Sub
+End Class
