@@ -51,7 +51,8 @@ Public Module Harness
     End Sub
 
     Public Sub Click(form As Form, name As String)
-        Find(Of Control)(form, name).GetType().GetMethod("OnClick", Flags).Invoke(Find(Of Control)(form, name), {EventArgs.Empty})
+        Dim target = Find(Of Control)(form, name)
+        target.GetType().GetMethod("OnClick", Flags).Invoke(target, {EventArgs.Empty})
     End Sub
 
     Public Sub Press(form As Form, key As Keys)
