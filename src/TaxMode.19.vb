@@ -175,7 +175,7 @@ Partial Public Class TaxMode
 
         Chart1.Refresh()
 
-        Credits = SumInput(101, 116)
+        Credits = SumInput(101, 108)
         If TaxYear = 2019 Then
             Income = Line1040(7) + EICredit
         Else
@@ -190,14 +190,14 @@ Partial Public Class TaxMode
         Exempts = Val(TextExemps.Text) / Income
         ' Each share is rounded up to a whole percent, so any non-zero tax shows at least 1%. For
         ' example, 12,345 of 100,000 is 12.345, which becomes 13.
-        Dim Chart_Reg_Tax = Math.Ceiling(100 * RegTax / Income)
+        Dim Chart_Reg_Tax = Math.Ceiling(100 * PositiveOnly(RegTax - Credits) / Income)
         Dim Chart_SE_Tax = Math.Ceiling(100 * SETax / Income)
         Chart_Lumpsum_Percent = Math.Ceiling(100 * Lumpsum / Income)
         Chart_Social_Security_Percent = Math.Ceiling(100 * FICAtax / Income)
         Chart_AMT_Percent = Math.Ceiling(100 * AMT / Income)
         Chart_NII_Tax_Percent = Math.Ceiling(100 * Line8960(17) / Income)
         Chart_Medicare_Tax_Percent = Math.Ceiling(100 * Line8959(18) / Income)
-        Chart_Other_Tax_Percent = Math.Ceiling(100 * Credits / Income)
+        Chart_Other_Tax_Percent = Math.Ceiling(100 * SumInput(110, 116) / Income)
         ' Net income is whatever remains of 100 after the rounded-up shares, so the slices always
         ' total 100.
         Chart_Net_Income_Percent = 100 - Chart_Reg_Tax - Chart_SE_Tax - Chart_AMT_Percent - Chart_Lumpsum_Percent - Chart_Other_Tax_Percent - Chart_Social_Security_Percent - Chart_NII_Tax_Percent - Chart_Medicare_Tax_Percent
@@ -231,9 +231,9 @@ Partial Public Class TaxMode
             Chart1.Titles(0).Text = "Net Income and Taxes"
         End If
         ' This title uses unrounded dollar amounts, so the net figure can differ slightly from the
-        ' rounded net slice. Credits from inputs 101 to 116 are subtracted here just as in the
-        ' "Other" slice.
-        Chart1.Titles(2).Text = "AGI = " & Formatted(Income) & vbCrLf & "Net inc " & Formatted(Income - RegTax - SETax - Lumpsum - AMT - SumInput(101, 116) - FICAtax - Line8960(17) - Line8959(18))
+        ' rounded net slice. As in the slices, the credits (inputs 101 to 108) come off the regular
+        ' tax and the other taxes (inputs 110 to 116) are subtracted.
+        Chart1.Titles(2).Text = "AGI = " & Formatted(Income) & vbCrLf & "Net inc " & Formatted(Income - PositiveOnly(RegTax - Credits) - SETax - Lumpsum - AMT - SumInput(110, 116) - FICAtax - Line8960(17) - Line8959(18))
 
         Chart1.BackColor = Color.Black
         Chart1.ChartAreas(0).BackColor = Color.Black
@@ -344,9 +344,6 @@ Partial Public Class TaxMode
         ClickToContinue.Visible = False
     End Sub
     Private Sub ReadFile()
-        ' StartNewPlan runs before the file is read. This zeroes every array, so values that the
-        ' sparse format leaves out load as zero and nothing from the previous case survives.
-        StartNewPlan()
         Dim OpenFileDialog1 As New OpenFileDialog
         Try
             FilePath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\TaxMode"
@@ -358,6 +355,9 @@ Partial Public Class TaxMode
         OpenFileDialog1.FilterIndex = 1
         OpenFileDialog1.Multiselect = False
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            ' Once a file is chosen, StartNewPlan runs before it is read. This zeroes every array, so values that the
+            ' sparse format leaves out load as zero and nothing from the previous case survives.
+            StartNewPlan()
             Dim FileStream As System.IO.Stream = OpenFileDialog1.OpenFile
             Dim aa As String
             Using reader As StreamReader = New StreamReader(FileStream)

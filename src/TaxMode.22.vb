@@ -431,6 +431,7 @@ Partial Public Class TaxMode
         Me.pnlMessage.Width = 312 * SizeFactor
         Me.lblHeader.Location = New Point(0, 0)
         Me.pnlMessage.Visible = True
+        btnActionMode = 0
         If Not isConnected() Then
             Me.btnAction.Text = "OK"
             Me.btnAction.Visible = True

@@ -291,7 +291,7 @@ Partial Public Class TaxMode
         EstimatedTaxDisplay()
     End Sub
 
-    Private Sub btnInputDataList_Click(Sender As Object, e As EventArgs) Handles btnInputDataList.Click
+    Private Sub btnInputDataList_Click(Sender As Object, e As EventArgs) Handles btnInputDataList.Click, InputDataToolStripMenuItem.Click
         SwitchOffCharts()
         InputDataList()
     End Sub

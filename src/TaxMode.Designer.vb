@@ -4056,7 +4056,7 @@ Partial Class TaxMode
         '
         Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewPlanToolStripMenuItem, Me.LoadPlanToolStripMenuItem, Me.SavePlanToolStripMenuItem, Me.MovePositionToolStripMenuItem, Me.ExitToolStripMenuItem})
         Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
-        Me.FileToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
+        Me.FileToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.FileToolStripMenuItem.Size = New System.Drawing.Size(36, 20)
         Me.FileToolStripMenuItem.Text = "File"
         '
@@ -4094,7 +4094,7 @@ Partial Class TaxMode
         '
         Me.DisplayToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PieChartToolStripMenuItem, Me.DoughnutChartToolStripMenuItem, Me.InputDataToolStripMenuItem})
         Me.DisplayToolStripMenuItem.Name = "DisplayToolStripMenuItem"
-        Me.DisplayToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
+        Me.DisplayToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.DisplayToolStripMenuItem.Size = New System.Drawing.Size(57, 20)
         Me.DisplayToolStripMenuItem.Text = "Display"
         '
@@ -4120,7 +4120,7 @@ Partial Class TaxMode
         '
         Me.PrintToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PrintToolStripMenuItem1})
         Me.PrintToolStripMenuItem.Name = "PrintToolStripMenuItem"
-        Me.PrintToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
+        Me.PrintToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.PrintToolStripMenuItem.Size = New System.Drawing.Size(43, 20)
         Me.PrintToolStripMenuItem.Text = "Print"
         '
@@ -4134,7 +4134,7 @@ Partial Class TaxMode
         '
         Me.IRSFormsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripForm1040, Me.ToolStripForm1040A, Me.ToolStripForm1040D, Me.ToolStripForm1040SE, Me.ToolStripForm4952, Me.ToolStripForm4972, Me.ToolStripForm6251, Me.ToolStripForm8960, Me.ToolStripFormEIC, Me.ToolStripFormAll})
         Me.IRSFormsToolStripMenuItem.Name = "IRSFormsToolStripMenuItem"
-        Me.IRSFormsToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
+        Me.IRSFormsToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.IRSFormsToolStripMenuItem.Size = New System.Drawing.Size(71, 20)
         Me.IRSFormsToolStripMenuItem.Text = "IRS forms"
         '
@@ -4202,7 +4202,7 @@ Partial Class TaxMode
         '
         Me.AnalysisToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TurnStaticCompareOnToolStripMenuItem, Me.TurnDynamicCompareOnToolStripMenuItem, Me.SwitchYearTo2011F3ToolStripMenuItem})
         Me.AnalysisToolStripMenuItem.Name = "AnalysisToolStripMenuItem"
-        Me.AnalysisToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
+        Me.AnalysisToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.AnalysisToolStripMenuItem.Size = New System.Drawing.Size(64, 20)
         Me.AnalysisToolStripMenuItem.Text = "Analysis"
         '
@@ -4228,7 +4228,7 @@ Partial Class TaxMode
         '
         Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TaxModeOverview, Me.TaxModeUsingTaxModeToolStripMenuItem, Me.TaxModeFunctionkeys, Me.TaxComputationsToolStripMenuItem, Me.QuickDataEntryToolStripMenuItem, Me.DetailDataEntryToolStripMenuItem, Me.HowToToolStripMenuItem, Me.TaxModeContactUs, Me.TaxModeAbout, Me.CheckForUpdatesToolStripMenuItem, Me.AddPremiumFunctionsToolStripMenuItem})
         Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
-        Me.HelpToolStripMenuItem.Padding = New System.Windows.Forms.Padding(3, 0, 3, 0)
+        Me.HelpToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(36, 20)
         Me.HelpToolStripMenuItem.Text = "Help"
         '
@@ -4371,8 +4371,8 @@ Partial Class TaxMode
         Me.Controls.Add(Me.lblContinuousComputations)
         Me.Controls.Add(Me.lblCompare)
         Me.Controls.Add(Me.lblPremiumVer)
-        Me.Controls.Add(Me.TxtSupport)
         Me.Controls.Add(Me.Chart1)
+        Me.Controls.Add(Me.TxtSupport)
         Me.Controls.Add(Me.lblX)
         Me.Controls.Add(Me.pnlResults)
         Me.Controls.Add(Me.txtValue1)

@@ -367,12 +367,12 @@ Partial Public Class TaxMode
     Private Sub txtValue_keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtValue0.KeyDown, txtValue2.KeyDown, txtValue3.KeyDown, txtValue4.KeyDown, txtValue5.KeyDown, txtValue6.KeyDown, txtValue7.KeyDown, txtValue8.KeyDown, txtValue9.KeyDown
         Dim TextBox As Control
         TextBox = CType(sender, Control)
-        If Char.IsDigit(Chr(e.KeyValue)) Or AscW(Chr(e.KeyValue)) = 190 Or IsNumeric(Chr(e.KeyValue)) Or e.KeyData = Keys.Delete _
+        If Char.IsDigit(Chr(e.KeyCode)) Or AscW(Chr(e.KeyCode)) = 190 Or IsNumeric(Chr(e.KeyCode)) Or e.KeyData = Keys.Delete _
             Or e.KeyCode = Keys.NumPad0 Or e.KeyCode = Keys.NumPad1 Or e.KeyCode = Keys.NumPad2 _
             Or e.KeyCode = Keys.NumPad3 Or e.KeyCode = Keys.NumPad4 Or e.KeyCode = Keys.NumPad5 _
             Or e.KeyCode = Keys.NumPad6 Or e.KeyCode = Keys.NumPad7 Or e.KeyCode = Keys.NumPad8 _
             Or e.KeyCode = Keys.NumPad9 Or e.KeyData = Keys.Back And Len(TextBox.Text) > 0 Then
-            If AscW(Chr(e.KeyValue)) = 190 Then 'accept only one decimal point for values
+            If AscW(Chr(e.KeyCode)) = 190 Then 'accept only one decimal point for values
                 If TextBox.Text.Contains(".") Then
                     e.SuppressKeyPress = True
                 Else
@@ -382,7 +382,7 @@ Partial Public Class TaxMode
             End If
         ElseIf e.KeyData = Keys.Enter Then
             e.SuppressKeyPress = True
-            SendKeys.Send("{TAB}")
+            SelectNextControl(TextBox, True, True, True, True)
 
         Else
             e.SuppressKeyPress = True
@@ -441,8 +441,8 @@ Partial Public Class TaxMode
 
         Else
             txtMsgbox.Text = "Positive integers upto 9.999.999.999 allowed"
-            MessageBox()
             TextBox1.Text = IIf(TextBox1.Text = "", "", "")
+            MessageBox()
         End If
 
         DataChanged = 1
@@ -510,10 +510,10 @@ Partial Public Class TaxMode
                 FilingStatus = txtValue1.Text
                 CurrentGroup = 1
                 lstStatus.Location = New Point(13 * SizeFactor, 356 * SizeFactor)
-                lstStatus.Visible = True
-                lstStatus.Focus()
                 i1 = BaseOnFilingStatus(0, 1, 2, 3, 4)
                 lstStatus.SelectedIndex = i1
+                lstStatus.Visible = True
+                lstStatus.Focus()
             Case "Button2"
                 CountryFlag.Visible = True
                 pnlExemptions.Visible = True

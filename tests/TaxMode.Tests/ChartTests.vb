@@ -41,4 +41,32 @@ Public Class ChartTests
         Assert.Equal("Not avaiable in free version", Find(Of TextBox)(form, "txtMsgbox").Text)
         Assert.False(Find(Of Chart)(form, "Chart1").Visible)
     End Sub
+
+    <Fact>
+    Public Sub AChartAskedForOverAReportIsInFront()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        Press(form, Keys.F8)
+        Press(form, Keys.F6)
+        Dim chart = Find(Of Chart)(form, "Chart1")
+        Dim support = Find(Of TextBox)(form, "TxtSupport")
+        Assert.True(chart.Visible And support.Visible)
+        Assert.True(form.Controls.GetChildIndex(chart) < form.Controls.GetChildIndex(support))
+    End Sub
+
+    <Fact>
+    Public Sub ACreditLowersTheRegularTaxSliceAndIsNoOtherTax()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "100000")
+        TypeInto(form, "txtValue9", "2000")
+        Press(form, Keys.F6)
+        Dim chart = Find(Of Chart)(form, "Chart1")
+        Dim regTax = Amount(form, "textRegTax")
+        Dim points = chart.Series(0).Points
+        Assert.Equal(Math.Ceiling((regTax - 2000) / 1000), points(0).YValue)
+        Assert.Equal(0, points(6).YValue)
+        ' The title takes the unrounded tax, the boxes show it rounded: they agree to a dollar.
+        Dim net = 100000 - (regTax - 2000) - Amount(form, "textFICA")
+        Assert.InRange(Val(chart.Titles(2).Text.Split(" "c).Last().Replace(",", "")), net - 1, net + 1)
+    End Sub
 End Class

@@ -26,6 +26,24 @@ Public Class EntryTests
     End Sub
 
     <Fact>
+    Public Sub EnterInABoxMovesOnAndComputes()
+        Dim form = StartForm()
+        Find(Of TextBox)(form, "txtValue3").Text = "60000"
+        PressIn(form, "txtValue3", Keys.Enter)
+        Assert.NotEqual("txtValue3", form.ActiveControl.Name)
+        Assert.Equal(60000, Amount(form, "TextAGI"))
+    End Sub
+
+    <Fact>
+    Public Sub ShiftInABoxIsIgnored()
+        Dim form = StartForm()
+        Find(Of TextBox)(form, "txtValue3").Text = "60"
+        Dim e = PressIn(form, "txtValue3", Keys.ShiftKey Or Keys.Shift)
+        Assert.True(e.SuppressKeyPress)
+        Assert.Equal("60", Find(Of TextBox)(form, "txtValue3").Text)
+    End Sub
+
+    <Fact>
     Public Sub F3SwitchesToTheNextYearAndComputesWithItsTables()
         Dim form = StartForm()
         TypeInto(form, "txtValue3", "50000")

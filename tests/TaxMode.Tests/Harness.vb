@@ -59,6 +59,16 @@ Public Module Harness
         GetType(Form).GetMethod("OnKeyDown", Flags).Invoke(form, {New KeyEventArgs(key)})
     End Sub
 
+    ''' <summary>A key pressed in a box that has the focus, as the box's KeyDown sees it.</summary>
+    Public Function PressIn(form As Form, name As String, key As Keys) As KeyEventArgs
+        Dim box = Find(Of TextBox)(form, name)
+        box.Focus()
+        Dim e As New KeyEventArgs(key)
+        GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(box, {e})
+        Application.DoEvents()
+        Return e
+    End Function
+
     ''' <summary>A field or property of the form that is not a control, such as ToolTip1.</summary>
     Public Function Member(form As Form, name As String) As Object
         Dim prop = form.GetType().GetProperty(name, Flags Or BindingFlags.Static)

@@ -43,11 +43,20 @@ Public Class ScreensTests
     End Sub
 
     <Fact>
-    Public Sub AnAmountPastTheLimitIsRejected()
+    Public Sub AnAmountPastTheLimitClearsItsOwnBox()
         Dim form = StartForm()
-        TypeInto(form, "txtValue4", "12345678901")
+        Dim earned = Find(Of TextBox)(form, "txtValue3")
+        earned.Focus()
+        earned.Text = "60000"
+        Dim interest = Find(Of TextBox)(form, "txtValue4")
+        interest.Focus()
+        interest.Text = "99999999999"
+        form.SelectNextControl(interest, True, True, True, True)
         Assert.True(Find(Of Panel)(form, "pnlMsgBox").Visible)
         Assert.Equal("Positive integers upto 9.999.999.999 allowed", Find(Of TextBox)(form, "txtMsgbox").Text)
+        Assert.Equal("", interest.Text)
+        Assert.Equal("60000", earned.Text)
+        Assert.Equal(60000, Amount(form, "TextAGI"))
     End Sub
 
     <Fact>
@@ -112,5 +121,34 @@ Public Class ScreensTests
         Assert.Equal("11", lines(values + 1).Trim())
         Assert.Equal("42000", lines(values + 2).Trim())
         Assert.Equal("End", lines(lines.Length - 1))
+    End Sub
+
+    <Fact>
+    Public Sub TheFilingStatusListStaysOpenAtTheFirstClick()
+        Dim form = StartForm()
+        Click(form, "Button1")
+        Assert.True(Find(Of ListBox)(form, "lstStatus").Visible)
+    End Sub
+
+    <Fact>
+    Public Sub TheInputDataMenuItemListsTheCase()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        CType(Member(form, "InputDataToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+        Dim support = Find(Of TextBox)(form, "TxtSupport")
+        Assert.True(support.Visible)
+        Assert.Contains("CURRENT CASE DATA ITEMS", support.Text)
+        Assert.Contains("50,000", support.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AfterAPremiumRefusalTheUpdateCheckOkOnlyCloses()
+        Dim form = StartForm()
+        Click(form, "btnForm1040D")
+        Click(form, "btnCancel")
+        CType(Member(form, "CheckForUpdatesToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+        Click(form, "btnAction")
+        Assert.False(Find(Of Panel)(form, "pnlMessage").Visible)
+        Assert.False(Find(Of Panel)(form, "pnlActivationCode").Visible)
     End Sub
 End Class
