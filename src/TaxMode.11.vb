@@ -42,8 +42,8 @@ Partial Public Class TaxMode
 
         FormDisplayed = ""
 
-        ' FormYear is fixed on every call, while the summary header below uses TaxYear.
-        FormYear = 2023
+        ' FormYear is the tax year, as in the summary header below.
+        FormYear = TaxYear
 
         TotalFields = 0
 

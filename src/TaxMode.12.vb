@@ -66,15 +66,14 @@ Partial Public Class TaxMode
         Text = "ADJUSTED GROSS INCOME COMPUTATIONS" & Eol
         Text = Text & "----------------------------------" & Eol
 
-        ' The year in the heading is the form edition, not the tax year. 2022 shows 2022, any year
-        ' from 2023 on shows 2023, and earlier years fall back to FormYear. For example, TaxYear
-        ' 2025 prints "(2023)".
+        ' The year in the heading is the form edition, which is the tax year. For example, TaxYear
+        ' 2025 prints "(2025)".
         i1 = FormYear
         If TaxYear = 2022 Then
             i1 = 2022
         End If
         If TaxYear >= 2023 Then
-            i1 = 2023
+            i1 = TaxYear
         End If
         ' Str puts a leading space before a positive number, and Trim removes it so the year sits
         ' directly inside the parentheses.
@@ -231,7 +230,7 @@ Partial Public Class TaxMode
             i1 = 2022
         End If
         If TaxYear >= 2023 Then
-            i1 = 2023
+            i1 = TaxYear
         End If
         Text = Text & "Lines from IRS Form 1040A (" & Trim(Str(i1)) & ")" & Eol
         Text = Text + Eol
@@ -324,17 +323,9 @@ Partial Public Class TaxMode
             Else
                 '13. No itemized deductions entered
                 Text = Text & "*No Itemized Deductions entered*" & Eol
-                'seniors 
-                If ExtraDeduction > 0 Then
-                    For NumA = 45 To 51
-
-                        Text = Text & vPrint(NumA, Item1040A(NumA), Line1040A(NumA))
-                    Next
-                    Text = Text & vPrint(NumA, Item1040A(17), Line1040A(17))
-                End If
             End If
             'add seniors deductions as well 
-            If ExtraDeduction > 0 Then
+            If Line1040A(47) > 0 Then
                 Text = Text & "Seniors Deductions" & Eol
                 Text = Text & "------------------" & Eol
                 For NumA = 45 To 51
@@ -356,7 +347,7 @@ Partial Public Class TaxMode
             Text = Text + Eol
             Text = Text + "INV INT DEDUCTION LIMITATION (4952)" + Eol
             Text = Text + "-----------------------------------" + Eol
-            Text = Text + "Applicable lines of form 4952(" & Str(FormYear) & ")" + Eol
+            Text = Text + "Applicable lines of form 4952(" & Str(TaxYear) & ")" + Eol
             Text = Text + Eol
             Text = Text + "Tax Year " + Str(TaxYear) + Eol
             Text = Text + Eol
@@ -415,7 +406,7 @@ Partial Public Class TaxMode
             i1 = 2022
         End If
         If TaxYear >= 2023 Then
-            i1 = 2023
+            i1 = TaxYear
         End If
         Text = Text & "Lines from IRS Form " & QBIDformUsed & " (" & Trim(Str(i1)) & ")" & Eol
         Text = Text + Eol
@@ -557,7 +548,7 @@ Partial Public Class TaxMode
             i1 = 2022
         End If
         If TaxYear >= 2023 Then
-            i1 = 2023
+            i1 = TaxYear
         End If
         Text = Text & "Lines from IRS Form 1040 (" & Trim(Str(i1)) & ")" & Eol
         Text = Text + Eol
@@ -567,7 +558,7 @@ Partial Public Class TaxMode
         If TaxYear >= 2020 Then
             Text = Text & vPrint(11, "Adjusted Gross Income", Line1040(11))
             'determine & display stand/itemized deds 
-            If Line1040A(12) = StandardDeduction Then
+            If Line1040(12) = StandardDeduction Then
                 Text = Text & vPrint(12, "Standard Deductions", StandardDeduction)
             Else
                 Text = Text & vPrint(12, "Itemized deductions", Line1040(12))
@@ -656,7 +647,7 @@ Partial Public Class TaxMode
             i1 = 2022
         End If
         If TaxYear >= 2023 Then
-            i1 = 2023
+            i1 = TaxYear
         End If
         Text = Text & "Lines from IRS Form 1040 (" & Trim(Str(i1)) & ")" & Eol
         Text = Text + Eol
@@ -666,7 +657,7 @@ Partial Public Class TaxMode
         If TaxYear >= 2020 Then
             Text = Text & vPrint(11, "Adjusted Gross Income", Line1040(11))
             'determine & display stand/itemized deds 
-            If Line1040A(12) = StandardDeduction Then
+            If Line1040(12) = StandardDeduction Then
                 Text = Text & vPrint(12, "Standard Deductions", StandardDeduction)
             Else
                 Text = Text & vPrint(12, "Itemized deductions", Line1040(12))
@@ -745,7 +736,7 @@ Partial Public Class TaxMode
 
         Eol = CRLF
         SetUpReportScreen()
-        FormDisplayed = "fica"
+        FormDisplayed = "niit"
         Text = "NET INVESTMENT INCOME TAX COMPUTATIONS" & Eol
         Text = Text & "--------------------------------------" & Eol
 
@@ -754,7 +745,7 @@ Partial Public Class TaxMode
             i1 = 2022
         End If
         If TaxYear >= 2023 Then
-            i1 = 2023
+            i1 = TaxYear
         End If
         Text = Text & "Lines from IRS Form 8960 (" & Trim(Str(i1)) & ")" & Eol
         Text = Text + Eol
@@ -803,7 +794,7 @@ Partial Public Class TaxMode
 
         Eol = CRLF
         SetUpReportScreen()
-        FormDisplayed = "fica"
+        FormDisplayed = "medicare"
         Text = "ADDITIONAL MEDICARE TAX" & Eol
         Text = Text & "-----------------------" & Eol
 
@@ -812,7 +803,7 @@ Partial Public Class TaxMode
             i1 = 2022
         End If
         If TaxYear >= 2023 Then
-            i1 = 2023
+            i1 = TaxYear
         End If
         Text = Text & "Lines from IRS Form 8959 (" & Trim(Str(i1)) & ")" & Eol
         Text = Text + Eol

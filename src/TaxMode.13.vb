@@ -18,12 +18,11 @@ Partial Public Class TaxMode
         s1 = "TOTAL FEDERAL INCOME TAX" & crlf
         s1 = s1 & "-------------------------" & crlf
 
-        ' The form year follows the tax year. 2022 maps to 2022, and 2023 or later maps to 2023,
-        ' so TaxYear 2025 shows "(2023)". Earlier years show whatever FormYear holds. Trim strips
-        ' the leading space Str puts on non-negative numbers, since Str(2023) is " 2023".
+        ' The form year is the tax year, so TaxYear 2025 shows "(2025)". Trim strips
+        ' the leading space Str puts on non-negative numbers, since Str(2025) is " 2025".
         i1 = FormYear
         If TaxYear = 2022 Then i1 = 2022
-        If TaxYear >= 2023 Then i1 = 2023
+        If TaxYear >= 2023 Then i1 = TaxYear
 
         If TaxYear >= 2021 Then
             s1 = s1 & "Lines from IRS Form 1040 (" & Trim(Str(i1)) & ") & Sch 2 & 3" & crlf
@@ -144,7 +143,7 @@ Partial Public Class TaxMode
         s1 = s1 & "--------------------" & crlf
         i1 = FormYear
         If TaxYear = 2022 Then i1 = 2022
-        If TaxYear >= 2023 Then i1 = 2023
+        If TaxYear >= 2023 Then i1 = TaxYear
         s1 = s1 & "Lines from IRS Form 1040 (" & Trim(Str(i1)) & ")" & crlf
 
         s1 = s1 & crlf
@@ -196,7 +195,7 @@ Partial Public Class TaxMode
         s1 = s1 & "------------------------------------" & crlf
         i1 = FormYear
         If TaxYear = 2022 Then i1 = 2022
-        If TaxYear >= 2023 Then i1 = 2023
+        If TaxYear >= 2023 Then i1 = TaxYear
         s1 = s1 & "Lines from IRS Form 6251 (" & Trim(Str(i1)) & ")" & crlf
         s1 = s1 & crlf
         s1 = s1 & "Tax Year " & Str(TaxYear) & crlf
@@ -242,7 +241,7 @@ Partial Public Class TaxMode
         s1 = s1 & "--------------------------------" & crlf
         i1 = FormYear
         If TaxYear = 2022 Then i1 = 2022
-        If TaxYear >= 2023 Then i1 = 2023
+        If TaxYear >= 2023 Then i1 = TaxYear
         s1 = s1 & "Lines from IRS Form 1040SE (" & Trim(Str(i1)) & ")" & crlf
         s1 = s1 & crlf
         s1 = s1 & "Tax Year " & Str(TaxYear) & crlf
@@ -284,12 +283,12 @@ Partial Public Class TaxMode
 
         i1 = FormYear
         If TaxYear = 2022 Then i1 = 2022
-        If TaxYear >= 2023 Then i1 = 2023
+        If TaxYear >= 2023 Then i1 = TaxYear
 
         s1 = "LUMP-SUM DIST COMPS USING FORM 4792" & crlf
         s1 = s1 & "-----------------------------------" & crlf
         ' Str is used here without Trim, so the leading space stays and the header reads "(
-        ' 2023)".
+        ' 2025)" for TaxYear 2025.
         s1 = s1 & "Applicable lines of form 4972 (" & Str(i1) & ")" & crlf
         s1 = s1 & crlf
         s1 = s1 & "Tax Year " & Str(TaxYear) & crlf
@@ -328,7 +327,7 @@ Partial Public Class TaxMode
         i1 = FormYear
         If TaxYear = 2022 Then i1 = 2022
 
-        If TaxYear >= 2023 Then i1 = 2023
+        If TaxYear >= 2023 Then i1 = TaxYear
 
         s1 = "INV INT DEDUCTION LIMITATION USING FORM 4952 " & crlf
         s1 = s1 & "---------------------------------------------" & crlf
@@ -454,7 +453,7 @@ Partial Public Class TaxMode
         If TaxYear >= 2022 Then
 
             If TaxYear = 2022 Then i1 = 2022
-            If TaxYear >= 2023 Then i1 = 2023
+            If TaxYear >= 2023 Then i1 = TaxYear
 
             FormDisplayed = "ctc"
 
@@ -499,8 +498,8 @@ Partial Public Class TaxMode
                 s1 = s1 & "No credits available"
             End If
             If Line1040S3(8) > 0 Then
-                s1 = "OTHER TAX CREDITS" & crlf
-                s1 = s1 & " IRS FORM 1040 Sch 3 (" & Str(FormYear) & ")" & crlf
+                s1 = s1 & crlf & "OTHER TAX CREDITS" & crlf
+                s1 = s1 & " IRS FORM 1040 Sch 3 (" & Str(TaxYear) & ")" & crlf
                 s1 = s1 & crlf
                 s1 = s1 & "Tax Year " & Str(TaxYear) & crlf
                 s1 = s1 & crlf
@@ -528,7 +527,7 @@ Partial Public Class TaxMode
         Dim crlf As String = Chr(13) & Chr(10)
         Call SetUpReportScreen()
 
-        FormDisplayed = "eic"
+        FormDisplayed = "credits"
 
         s1 = "REFUNDABLE TAX CREDITS + c"
         s1 = s1 & crlf
@@ -539,7 +538,7 @@ Partial Public Class TaxMode
         i = FormYear
         If TaxYear = 2022 Then i = 2022
 
-        If TaxYear >= 2023 Then i = 2023
+        If TaxYear >= 2023 Then i = TaxYear
 
         s1 = s1 & "Lines from IRS Form 1040 (" & Trim(Str(i)) & ")" & crlf
         s1 = s1 & "-------------------------------" & crlf
@@ -576,7 +575,7 @@ Partial Public Class TaxMode
             If Line1040(19) + Line1040(28) > 0 Then
                 s1 = s1 & crlf
                 s1 = s1 & "CHILD & DEPENDENT TAX CREDIT" & crlf
-                s1 = s1 & " Credit Form 8812 & Worksheets (" & Str(FormYear) & ")" & crlf
+                s1 = s1 & " Credit Form 8812 & Worksheets (" & Str(TaxYear) & ")" & crlf
                 For i = 1 To 3
                     s1 = s1 & vPrint(i, Item8812(i), Line8812(i))
                 Next
@@ -620,7 +619,7 @@ Partial Public Class TaxMode
         Dim crlf As String = Chr(13) & Chr(10)
         Call SetUpReportScreen()
 
-        FormDisplayed = "eic"
+        FormDisplayed = "owed"
 
         s1 = "TAX DUE OR REFUND" & crlf
         s1 = s1 & crlf
@@ -628,7 +627,7 @@ Partial Public Class TaxMode
         i = FormYear
         If TaxYear = 2022 Then i = 2022
 
-        If TaxYear >= 2023 Then i = 2023
+        If TaxYear >= 2023 Then i = TaxYear
 
         s1 = s1 & "Lines from IRS Form 1040 (" & Trim(Str(i)) & ")" & crlf
         s1 = s1 & "-------------------------------" & crlf
@@ -648,7 +647,7 @@ Partial Public Class TaxMode
             s1 = s1 & vPrint(23, "Other taxes", Line1040(23))
             s1 = s1 & vPrint(24, "Total tax", Line1040(24))
 
-            s1 = s1 & vPrint(33, Item1040(19), Line1040(33))
+            s1 = s1 & vPrint(33, Item1040(33), Line1040(33))
             s1 = s1 & vPrint(34, "Tax Refund", Line1040(34))
             s1 = s1 & vPrint(37, "Tax Owed", Line1040(37))
 
@@ -671,7 +670,7 @@ Partial Public Class TaxMode
             If Line1040(19) + Line1040(28) > 0 Then
                 s1 = s1 & crlf
                 s1 = s1 & "CHILD & DEPENDENT TAX CREDIT" & crlf
-                s1 = s1 & " Credit Form 8812 & Worksheets (" & Str(FormYear) & ")" & crlf
+                s1 = s1 & " Credit Form 8812 & Worksheets (" & Str(TaxYear) & ")" & crlf
                 For i = 1 To 3
                     s1 = s1 & vPrint(i, Item8812(i), Line8812(i))
                 Next

@@ -19,11 +19,10 @@ Partial Public Class TaxMode
 
         Dim XYear As Integer = FormYear
 
-        ' Form year for the headings: 2022 stays 2022, any year from 2023 on becomes 2023, and
-        ' every other year keeps FormYear. For example, TaxYear 2025 is labelled with the 2023
-        ' form.
+        ' Form year for the headings: the tax year. For example, TaxYear 2025 is labelled with the
+        ' 2025 form.
         If TaxYear = 2022 Then XYear = 2022
-        If TaxYear >= 2023 Then XYear = 2023
+        If TaxYear >= 2023 Then XYear = TaxYear
 
 
         ' XYear is reused below as the loop counter for every schedule, so res keeps the form year
@@ -49,8 +48,8 @@ Partial Public Class TaxMode
 
         If InputValue(2) = 1 Then t = t & " Yourself" & c
         If InputValue(5) = 1 Then t = t & " Spouse" & c
-        If PositiveOnly(InputValue(10) - InputValue(2) - InputValue(2)) > 0 Then
-            t = t & " Dependents: " & Str(InputValue(10) - InputValue(2) - InputValue(2))
+        If PositiveOnly(InputValue(10) - InputValue(2) - InputValue(5)) > 0 Then
+            t = t & " Dependents: " & Str(InputValue(10) - InputValue(2) - InputValue(5))
             t = t & c
         End If
 
@@ -77,6 +76,10 @@ Partial Public Class TaxMode
 
             t = t & vPrint(1, Item1040(10), Line1040(10))
             t = t & vPrint(1, Item1040(11), Line1040(11))
+            t = t & vPrint(1, Item1040(12), Line1040(12))
+            t = t & vPrint(1, Item1040(13), Line1040(13))
+            t = t & vPrint(1, Item1040(14), Line1040(14))
+            t = t & vPrint(1, Item1040(15), Line1040(15))
 
             t = t & vPrint(1, Item1040(16), Line1040(16))
             t = t & vPrint(1, Item1040(17), Line1040(17))
@@ -120,7 +123,7 @@ Partial Public Class TaxMode
                     Next
                 End If
 
-                If ExtraDeduction > 0 Then
+                If Line1040A(47) > 0 Then
                     t = t & c
                     t = t & vPrint(1, "Seniors Deduction", 0)
                     For XYear = 45 To 51
@@ -196,7 +199,7 @@ Partial Public Class TaxMode
                 t = t & c
                 t = t & vPrintAlpha(1, "CAPITAL GAIN/LOSS (1040 D)", "")
 
-                t = t & vPrintAlpha(1, "IRS Form 1040 schedule D (" & FormYear & ")", "")
+                t = t & vPrintAlpha(1, "IRS Form 1040 schedule D (" & TaxYear & ")", "")
                 For XYear = 1 To 21
                     t = t & vPrint(1, Item1040D(XYear), Line1040D(XYear))
                 Next
@@ -215,7 +218,7 @@ Partial Public Class TaxMode
                 t = t & c
                 t = t & "CHILD & DEPENDENT TAX CREDIT" & c
 
-                t = t & " IRS FORM 8812 (" & Str(FormYear) & ")" & c
+                t = t & " IRS FORM 8812 (" & Str(TaxYear) & ")" & c
 
                 t = t & c
 
@@ -291,7 +294,7 @@ Partial Public Class TaxMode
         Dim XYear As Integer = FormYear
 
         If TaxYear = 2022 Then XYear = 2022
-        If TaxYear >= 2023 Then XYear = 2023
+        If TaxYear >= 2023 Then XYear = TaxYear
 
         t = t & "IRS 1040 schedule A (" & Trim(Str(XYear)) & ")" & cr
         t = t & cr
@@ -402,7 +405,7 @@ Partial Public Class TaxMode
         Dim XYear As Integer = FormYear
 
         If TaxYear = 2022 Then XYear = 2022
-        If TaxYear >= 2023 Then XYear = 2023
+        If TaxYear >= 2023 Then XYear = TaxYear
 
         t = t & "Lines of 1040 schedule D(" & Trim(Str(XYear)) & ")" & cr
         t = t & cr
@@ -542,7 +545,7 @@ Partial Public Class TaxMode
         Dim XYear As Integer = FormYear
 
         If TaxYear = 2022 Then XYear = 2022
-        If TaxYear >= 2023 Then XYear = 2023
+        If TaxYear >= 2023 Then XYear = TaxYear
 
         t = t & "Lines of IRS 1040 schd SE(" & Trim(Str(XYear)) & ")" & cr
         t = t & cr
@@ -601,7 +604,7 @@ Partial Public Class TaxMode
         Dim XYear As Integer = FormYear
 
         If TaxYear = 2022 Then XYear = 2022
-        If TaxYear >= 2023 Then XYear = 2023
+        If TaxYear >= 2023 Then XYear = TaxYear
 
 
         t = t & "Lines of IRS form 4952 (" & Str(XYear) & ")" & cr
@@ -660,7 +663,7 @@ Partial Public Class TaxMode
         Dim XYear As Integer = FormYear
 
         If TaxYear = 2022 Then XYear = 2022
-        If TaxYear >= 2023 Then XYear = 2023
+        If TaxYear >= 2023 Then XYear = TaxYear
 
         t = t & "line items from form 4972 (" & Str(XYear) & ")" & cr
         t = t & cr
@@ -709,7 +712,7 @@ Partial Public Class TaxMode
         Dim XYear As Integer = FormYear
 
         If TaxYear = 2022 Then XYear = 2022
-        If TaxYear >= 2023 Then XYear = 2023
+        If TaxYear >= 2023 Then XYear = TaxYear
 
         t = t & "Line items from form 6251 (" & Trim(Str(XYear)) & ")" & cr
         t = t & cr
@@ -771,7 +774,7 @@ Partial Public Class TaxMode
         Dim XYear As Integer = FormYear
 
         If TaxYear = 2022 Then XYear = 2022
-        If TaxYear >= 2023 Then XYear = 2023
+        If TaxYear >= 2023 Then XYear = TaxYear
 
         t = t & "Line items from form 8960 (" & Trim(Str(XYear)) & ")" & cr
         t = t & cr

@@ -36,12 +36,11 @@ Partial Public Class TaxMode
         t = t & "--------------------------" & nl
         t = t & "1040 worksheet for lines 64a & b" & nl
 
-        ' The form year printed in the header follows the tax year from 2022 on. For example,
-        ' TaxYear 2022 prints 2022, and TaxYear 2024 prints 2023. Earlier tax years print
-        ' FormYear.
+        ' The form year printed in the header is the tax year. For example, TaxYear 2024 prints
+        ' 2024.
         FY = FormYear
         If TaxYear = 2022 Then FY = 2022
-        If TaxYear >= 2023 Then FY = 2023
+        If TaxYear >= 2023 Then FY = TaxYear
         t = t & "       " & Str(FY) & "  " & nl
         t = t & nl
 

@@ -255,43 +255,43 @@ Partial Public Class TaxMode
             report = report & "-------------------" & crlf
             If Line1040A(7) > 0 Then
                 For i = 31 To 35
-                    If InputValue(i) <> 0 Then
+                    If Line1040A(i) <> 0 Then
                         report &= vPrint(i, LineNumberStripped(Item1040A(i)), Line1040A(i))
                     End If
                 Next
             End If
             If Line1040A(10) > 0 Then
                 For i = 41 To 42
-                    If InputValue(i) <> 0 Then
+                    If Line1040A(i) <> 0 Then
                         report &= vPrint(i, LineNumberStripped(Item1040A(i)), Line1040A(i))
                     End If
                 Next
                 For i = 8 To 10
-                    If InputValue(i) <> 0 Then
+                    If Line1040A(i) <> 0 Then
                         report &= vPrint(i, LineNumberStripped(Item1040A(i)), Line1040A(i))
                     End If
                 Next
             End If
             If Line1040A(14) > 0 Then
                 For i = 11 To 14
-                    If InputValue(i) <> 0 Then
+                    If Line1040A(i) <> 0 Then
                         report &= vPrint(i, LineNumberStripped(Item1040A(i)), Line1040A(i))
                     End If
                 Next
             End If
             If Line1040A(15) > 0 Then
                 For i = 15 To 15
-                    If InputValue(i) <> 0 Then
+                    If Line1040A(i) <> 0 Then
                         report &= vPrint(i, LineNumberStripped(Item1040A(i)), Line1040A(i))
                     End If
                 Next
             End If
-            If Line1040A(7) > 0 Then
+            If Line1040A(16) > 0 Then
                 report = report & "  " & crlf
                 report = report & "OTHER ITEMIMED DEDUCTIONS" & crlf
                 report = report & "-------------------" & crlf
                 For i = 16 To 16
-                    If InputValue(i) <> 0 Then
+                    If Line1040A(i) <> 0 Then
                         report &= vPrint(i, LineNumberStripped(Item1040A(i)), Line1040A(i))
                     End If
                 Next
@@ -303,15 +303,15 @@ Partial Public Class TaxMode
             Else
                 Item1040(12) = "Standard Deductions"
             End If
-            If Line1040A(12) > 0 Then
-                report &= vPrint(i, Item1040A(12), Line1040A(12))
+            If Line1040(12) > 0 Then
+                report &= vPrint(i, Item1040(12), Line1040(12))
             End If
             report &= vPrint(i, LineNumberStripped(Item1040A(13)), Line1040A(13))
         Else
             report = report & "  " & crlf
             report &= vPrint(i, "Standard Deduction", StandardDeduction)
         End If
-        If ExtraDeduction > 0 Then
+        If Line1040A(47) > 0 Then
             report = report & "  " & crlf
             report = report & "SENIORS DEDUCTION" & crlf
             report = report & "-------------------" & crlf
@@ -373,7 +373,7 @@ Partial Public Class TaxMode
         crlf = vbCrLf
         SwitchOffCharts()
         SetUpReportScreen()
-        FormDisplayed = "1040ES"
+        FormDisplayed = "estimated"
         ' When this runs as part of a combined report, the quarterly section is appended to the
         ' shared t after a divider. Otherwise t is reset here.
         If Not AddToReportOnly Then
@@ -567,6 +567,9 @@ Partial Public Class TaxMode
             t = t & "Taxpayer is under the age of 18" & c & c
         End If
         If InputValue(139) = 1 Then
+            t = t & "Taxpayer is under the age of 24" & c & c
+        End If
+        If InputValue(140) = 1 Then
             t = t & "Taxpayer is a student" & c & c
         End If
         If InputValue(10) > 0 Then

@@ -279,7 +279,7 @@ Partial Public Class TaxMode
             InputValue(i) = 0
         Next i
 
-        For i As Integer = 131 To 136
+        For i As Integer = 131 To 140
             InputValue(i) = 0
         Next i
 

@@ -1,0 +1,117 @@
+''' <summary>
+''' Jobs 3, 7, 8, 10 and 12: the texts of the explanations, the main report, the input list and the
+''' Form 1040 lines, from amounts typed on the keypad (2025, Single unless said).
+''' </summary>
+Public Class ExplanationTests
+    Private Function Support(form As Form) As String
+        Return Find(Of TextBox)(form, "TxtSupport").Text
+    End Function
+
+    Private Sub Exemptions(form As Form, ParamArray ticked As String())
+        Click(form, "Button2")
+        For Each name In ticked
+            Find(Of CheckBox)(form, name).Checked = Not Find(Of CheckBox)(form, name).Checked
+        Next
+        Click(form, "btnOkExemptions")
+    End Sub
+
+    <Fact>
+    Public Sub TheTaxableIncomeExplanationNamesTheStandardDeductionAndTheYearsForm()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        Click(form, "lblTI")
+        Assert.Contains("Lines from IRS Form 1040 (2025)", Support(form))
+        Assert.Contains("Standard Deductions", Support(form))
+        Assert.DoesNotContain("Itemized deductions", Support(form))
+    End Sub
+
+    <Fact>
+    Public Sub TheRefundExplanationCaptionsTotalPayments()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        TypeInto(form, "txtValue0", "8000")
+        Click(form, "lblRefundOverpaid")
+        Assert.Contains("33. Total payments", Support(form))
+        Assert.DoesNotContain("19. Dependant", Support(form))
+    End Sub
+
+    <Fact>
+    Public Sub TheChildCreditExplanationKeepsForm8812BesideOtherCredits()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "80000")
+        Click(form, "Button2")
+        Find(Of ComboBox)(form, "dropdownChildrenUnder18").Text = "2"
+        Click(form, "btnOkExemptions")
+        TypeInto(form, "txtValue9", "500")
+        Click(form, "lblCTC")
+        Assert.Contains("IRS FORM 8812 ( 2025)", Support(form))
+        Assert.Contains("OTHER TAX CREDITS", Support(form))
+    End Sub
+
+    <Fact>
+    Public Sub TheSeniorsDeductionShowsOnlyForASeniorAndOnce()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        Press(form, Keys.F8)
+        Assert.DoesNotContain("SENIORS DEDUCTION", Support(form))
+        Exemptions(form, "chkTOver65")
+        Click(form, "lblDeds")
+        Assert.Single(Text.RegularExpressions.Regex.Matches(Support(form), "Seniors Ded Applied"))
+        Press(form, Keys.F8)
+        Assert.Contains("SENIORS DEDUCTION", Support(form))
+        Press(form, Keys.F3)
+        Assert.DoesNotContain("SENIORS DEDUCTION", Support(form))
+    End Sub
+
+    <Fact>
+    Public Sub TheMainReportPrintsTheItemizedTotal()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "100000")
+        TypeInto(form, "txtValue8", "20000")
+        Press(form, Keys.F8)
+        Assert.Matches("OTHER ITEMIMED DEDUCTIONS\r\n-+\r\n[^\r]+20,000", Support(form))
+        Assert.Matches("Itemized Deductions +20,000", Support(form))
+    End Sub
+
+    <Fact>
+    Public Sub TheForm1040ViewCountsTheDependentsAndShowsTheDeductionLines()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        TypeInto(form, "txtValue5", "10000")
+        Click(form, "Button2")
+        Find(Of ComboBox)(form, "dropdownChildrenUnder18").Text = "2"
+        Find(Of CheckBox)(form, "chkTaxpayer").Checked = True
+        Click(form, "btnOkExemptions")
+        Click(form, "btnForm1040")
+        Assert.Contains("Dependents:  2", Support(form))
+        Assert.Contains("12. Deductions applied", Support(form))
+        Assert.Contains("15. Taxable income", Support(form))
+        Assert.Contains("schedule D (2025)", Support(form))
+    End Sub
+
+    <Fact>
+    Public Sub TheInputListNamesEachExemptionBoxAndForgetsAnUntickedOne()
+        Dim form = StartForm()
+        Exemptions(form, "chkMustItemize", "chkAge24", "chkStudent")
+        Click(form, "btnInputDataList")
+        Assert.Contains("MUST take Itemized Deductions", Support(form))
+        Assert.Contains("Taxpayer is under the age of 24", Support(form))
+        Assert.Contains("Taxpayer is a student", Support(form))
+        Exemptions(form, "chkMustItemize")
+        Click(form, "btnInputDataList")
+        Assert.DoesNotContain("MUST take Itemized Deductions", Support(form))
+    End Sub
+
+    <Fact>
+    Public Sub F3RedrawsTheOpenExplanationForTheNewYear()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        Click(form, "lblFICA")
+        Assert.Contains("Tax Year  2025", Support(form))
+        Press(form, Keys.F3)
+        Assert.Contains("Tax Year  2024", Support(form))
+        Click(form, "lblRefundOverpaid")
+        Press(form, Keys.F3)
+        Assert.DoesNotContain("EARNED INCOME CREDIT", Support(form))
+    End Sub
+End Class
