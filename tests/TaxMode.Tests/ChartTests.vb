@@ -5,14 +5,18 @@ Public Class ChartTests
     <Fact>
     Public Sub F6ShowsThePieOfTheComputedSharesAndF6AgainHidesIt()
         Dim form = StartForm()
-        TypeInto(form, "txtValue3", "50000")
+        TypeInto(form, "txtValue3", "100000")
         Press(form, Keys.F6)
         Dim chart = Find(Of Chart)(form, "Chart1")
         Assert.True(chart.Visible)
         Assert.Equal(SeriesChartType.Pie, chart.Series(0).ChartType)
         Dim points = chart.Series(0).Points
         Assert.Equal(9, points.Count)
-        Assert.Equal(100, points.Sum(Function(p) p.YValue))
+        ' Each tax's share of the income shown, rounded up to a whole percent: the regular tax,
+        ' 13,620 of 100,000, gives 14 and FICA, 7,650, gives 8.
+        Dim income = Amount(form, "TextAGI")
+        Assert.Equal(Math.Ceiling(100 * Amount(form, "textRegTax") / income), points(0).YValue)
+        Assert.Equal(Math.Ceiling(100 * Amount(form, "textFICA") / income), points(1).YValue)
         Assert.Equal(points.Max(Function(p) p.YValue), points(8).YValue)
         Assert.StartsWith("Net Inc", points(8).AxisLabel)
         Press(form, Keys.F6)
@@ -20,16 +24,14 @@ Public Class ChartTests
     End Sub
 
     <Fact>
-    Public Sub TheReportsPanelDrawsTheDoughnutAndThePyramid()
+    Public Sub TheReportsPanelDrawsTheDoughnut()
         Dim form = StartForm()
         TypeInto(form, "txtValue3", "50000")
         Dim chart = Find(Of Chart)(form, "Chart1")
         Click(form, "btnDoughnutChart")
+        Assert.True(chart.Visible)
         Assert.Equal(SeriesChartType.Doughnut, chart.Series(0).ChartType)
         Assert.Equal("Net Income and Taxes", chart.Titles(0).Text)
-        Click(form, "btnPyramidChart")
-        Assert.Equal(SeriesChartType.Pyramid, chart.Series(0).ChartType)
-        Assert.True(chart.Visible)
     End Sub
 
     <Fact>

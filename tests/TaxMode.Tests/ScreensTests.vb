@@ -33,13 +33,15 @@ Public Class ScreensTests
     <Fact>
     Public Sub ExemptionsCancelKeepsTheCase()
         Dim form = StartForm()
-        TypeInto(form, "txtValue3", "60000")
-        Dim tax = Amount(form, "TextTotFedTax")
+        Dim children = Find(Of ComboBox)(form, "dropdownChildrenUnder18")
+        Dim taxpayer = Find(Of CheckBox)(form, "chkTaxpayer")
+        Dim before = (Val(children.Text), taxpayer.Checked)
         Click(form, "Button2")
-        Find(Of ComboBox)(form, "dropdownChildrenUnder18").Text = "2"
+        children.Text = "2"
+        taxpayer.Checked = Not taxpayer.Checked
         Click(form, "btnCancelExemptions")
         Assert.False(Find(Of Panel)(form, "pnlExemptions").Visible)
-        Assert.Equal(tax, Amount(form, "TextTotFedTax"))
+        Assert.Equal(before, (Val(children.Text), taxpayer.Checked))
     End Sub
 
     <Fact>
@@ -81,6 +83,8 @@ Public Class ScreensTests
         Click(form, "btnForm1040D")
         Assert.True(Find(Of Panel)(form, "pnlMessage").Visible)
         Assert.Contains("not available in the free version", Find(Of Label)(form, "lblBodyMessage").Text)
+        Click(form, "btnCancel")
+        Assert.False(Find(Of Panel)(form, "pnlMessage").Visible)
         Click(form, "btnLoadPlan")
         Assert.True(Find(Of Panel)(form, "pnlMessage").Visible)
     End Sub
