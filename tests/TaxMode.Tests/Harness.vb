@@ -15,9 +15,11 @@ Public Module Harness
     ''' <summary>
     ''' A new form on a clean profile (no saved settings or last case), shown. The program runs one
     ''' form a process, which holds its log open: the previous test's form lets go of it first.
+    ''' Its licence check runs once a process, so it is made to run again as at the program's start.
     ''' </summary>
     Public Function StartForm(Optional keepFiles As Boolean = False) As WindowsApplication1.TaxMode
         Release()
+        WindowsApplication1.TaxMode.CommercialChecked = False
         If Not keepFiles AndAlso Directory.Exists(Documents) Then
             For Each f In Directory.GetFiles(Documents, "*.ini")
                 File.Delete(f)
@@ -68,5 +70,12 @@ Public Module Harness
 
     Public Function Amount(form As Form, name As String) As Double
         Return Val(Find(Of Control)(form, name).Text.Replace(",", ""))
+    End Function
+
+    ''' <summary>Runs Program.vb's exit through a control in a process of its own; true when it ended.</summary>
+    Public Function ExitInItsOwnProcess(wage As String, control As String) As Boolean
+        Release()
+        Dim child = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TaxMode.Tests.exe") & """ exit " & wage & " " & control) With {.UseShellExecute = False})
+        Return child.WaitForExit(60000)
     End Function
 End Module
