@@ -1,6 +1,6 @@
 ''' <summary>
-''' Jobs 1, 4, 6 and 8: the program starts, a typed amount is computed and shown, a wrong entry
-''' gets its message, and the tax year switches.
+''' Jobs 1, 4, 5, 6 and 8: the program starts, a typed amount is computed and shown, a wrong entry
+''' gets its message, a category opens its items in the grid, and the tax year switches.
 ''' </summary>
 Public Class EntryTests
     <Fact>
@@ -37,5 +37,23 @@ Public Class EntryTests
         ' 2026: 50,000 - 16,100 = 33,900, taken as 33,925: 1,240 + 12% of 21,525 = 3,823.
         Assert.Equal("TAX YEAR 2026", Find(Of Label)(form, "lblTaxYear").Text)
         Assert.Equal(3823, Amount(form, "TextTotFedTax"))
+    End Sub
+
+    <Fact>
+    Public Sub ACategoryOpensItsItemsAndAClickInTheGridOffersTheUpgrade()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        Click(form, "Button3")
+        Dim grid = Find(Of DataGridView)(form, "DG")
+        Assert.True(grid.Visible)
+        Assert.Equal("Salary & Other W-2 Income-T", grid.Rows(0).Cells(0).Value)
+        Assert.Equal(50000.0, grid.Rows(0).Cells(1).Value)
+        grid.CurrentCell = grid.Rows(0).Cells(1)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(1, 0)})
+        Assert.True(Find(Of Panel)(form, "pnlMessage").Visible)
+        Assert.Contains("not available in the free version", Find(Of Label)(form, "lblBodyMessage").Text)
+        Click(form, "buttonCancel")
+        Assert.False(grid.Visible)
+        Assert.Equal(3965, Amount(form, "TextTotFedTax"))
     End Sub
 End Class

@@ -1,6 +1,6 @@
 ''' <summary>
-''' Jobs 2, 3, 7, 9, 10, 12, 16, 17 and 23, each done from the program's start through the screen
-''' the code opens for it.
+''' Jobs 2, 3, 7, 9, 10, 12, 13, 14, 16 to 19, 22 and 23, each done from the program's start
+''' through the screen, key or menu the code opens for it.
 ''' </summary>
 Public Class ScreensTests
     <Fact>
@@ -114,5 +114,116 @@ Public Class ScreensTests
         Assert.Equal("11", lines(values + 1).Trim())
         Assert.Equal("42000", lines(values + 2).Trim())
         Assert.Equal("End", lines(lines.Length - 1))
+    End Sub
+
+    <Fact>
+    Public Sub F2AnsweredNoStartsAnEmptyCase()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick,
+            Sub()
+                For Each box In Application.OpenForms.OfType(Of Form)().Where(Function(f) f IsNot form).ToList()
+                    For Each no In box.Controls.OfType(Of Button)().Where(Function(b) b.Text.Replace("&", "") = "No")
+                        answer.Stop()
+                        no.PerformClick()
+                    Next
+                Next
+            End Sub
+        answer.Start()
+        Press(form, Keys.F2)
+        answer.Stop()
+        Assert.Equal("", Find(Of TextBox)(form, "txtValue3").Text)
+        Assert.Equal("", Find(Of TextBox)(form, "TextTotFedTax").Text)
+    End Sub
+
+    <Fact>
+    Public Sub F4KeepsTheFirstTotalAndTheBarShowsTheDifference()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        Press(form, Keys.F4)
+        TypeInto(form, "txtValue4", "10000")
+        ' 45,000 taxable, taken as 45,025: 1,192.50 + 12% of 33,100 = 5,164.50, 1,200 more.
+        Assert.Equal(3965, Amount(form, "TextTotFedTax0"))
+        Assert.Equal(5165, Amount(form, "TextTotFedTax"))
+        Assert.Equal("Tax increased by 1,200", Find(Of Label)(form, "lblDifference").Text)
+        Click(form, "btnStatic")
+        Assert.True(Find(Of Panel)(form, "pnlMessage").Visible)
+        Click(form, "btnCancel")
+        Click(form, "btnDynamic")
+        Assert.True(Find(Of Panel)(form, "pnlMessage").Visible)
+    End Sub
+
+    <Fact>
+    Public Sub PrintAnswersWithTheFreeEditionMessageAndPrintsNothing()
+        Dim form = StartForm()
+        Dim printed = False
+        AddHandler CType(Member(form, "PrintDocument1"), Drawing.Printing.PrintDocument).BeginPrint,
+            Sub(sender, e)
+                printed = True
+                e.Cancel = True
+            End Sub
+        Click(form, "btnPrint")
+        Assert.True(Find(Of Panel)(form, "pnlMsgBox").Visible)
+        Assert.Equal("Not avaiable in free version", Find(Of TextBox)(form, "txtMsgbox").Text)
+        Click(form, "btnMsgboxOK")
+        Press(form, Keys.F10)
+        Assert.True(Find(Of Panel)(form, "pnlMsgBox").Visible)
+        Assert.Equal("Not avaiable in free version", Find(Of TextBox)(form, "txtMsgbox").Text)
+        Assert.False(printed)
+    End Sub
+
+    <Fact>
+    Public Sub CustomizeIsNotAvailableInTheFreeEdition()
+        Dim form = StartForm()
+        Click(form, "btnSettings")
+        Click(form, "chkCustomize")
+        Assert.True(Find(Of Panel)(form, "pnlMsgBox").Visible)
+        Assert.Equal("Not avaiable in free version", Find(Of TextBox)(form, "txtMsgbox").Text)
+        Assert.False(Find(Of Panel)(form, "pnlInputDefaults").Visible)
+    End Sub
+
+    <Fact>
+    Public Sub TheMenuShowsForm1040AndSwitchesToTheYearItNames()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        CType(Member(form, "ToolStripForm1040"), ToolStripMenuItem).PerformClick()
+        Dim support = Find(Of TextBox)(form, "TxtSupport")
+        Assert.Contains("U.S. INDIVIDUAL INCOME TAX RETURN", support.Text)
+        Assert.Contains("3,965", support.Text)
+        Dim analysis = CType(Member(form, "AnalysisToolStripMenuItem"), ToolStripMenuItem)
+        Dim switchYear = CType(Member(form, "SwitchYearTo2011F3ToolStripMenuItem"), ToolStripMenuItem)
+        analysis.PerformClick()
+        Assert.Equal("Switch tax year to 2024  (F3)", switchYear.Text)
+        switchYear.PerformClick()
+        Assert.Equal("TAX YEAR 2024", Find(Of Label)(form, "lblTaxYear").Text)
+        Assert.Equal(4019, Amount(form, "TextTotFedTax"))
+        analysis.PerformClick()
+        Assert.Equal("Switch tax year to 2026  (F3)", switchYear.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TheFlagTogglesTheFrameAndTheCloseMarkExits()
+        Dim form = StartForm()
+        Click(form, "CountryFlag")
+        Assert.Equal(FormBorderStyle.FixedDialog, form.FormBorderStyle)
+        Click(form, "CountryFlag")
+        Assert.Equal(FormBorderStyle.None, form.FormBorderStyle)
+        ' StartForm cleared both files.
+        Assert.True(ExitInItsOwnProcess("42000", "lblX"))
+        Assert.True(File.Exists(Path.Combine(Documents, "TaxMode.ini")))
+        Assert.True(File.Exists(Path.Combine(Documents, "LastCase.ini")))
+    End Sub
+
+    <Fact>
+    Public Sub TheFreeEditionStartsAnEmptyCaseEvenWhenSetToStartWithTheLast()
+        Directory.CreateDirectory(Documents)
+        Dim settings = Enumerable.Repeat("0", 21).ToArray()
+        settings(1) = "1"
+        File.WriteAllLines(Path.Combine(Documents, "TaxMode.ini"), {"ver", "26.02.0001", "Settings"}.Concat(settings))
+        File.WriteAllLines(Path.Combine(Documents, "LastCase.ini"), {"ver", "26.02.0001", "InputValues", "11", "42000", "End"})
+        Dim form = StartForm(keepFiles:=True)
+        Assert.Equal("", Find(Of TextBox)(form, "txtValue3").Text)
+        Assert.Equal(0, Amount(form, "TextTotFedTax"))
     End Sub
 End Class
