@@ -673,6 +673,7 @@ Partial Public Class TaxMode
         Line1040A(17) = Line1040A(44)
 
         Item1040A(43) = "    Standard deds available"
+        StandardDeduction = StandardDeduction - SeniorsDeduction : SeniorsDeduction = 0
         Line1040A(43) = StandardDeduction
 
         ' seniors additional deduction
@@ -713,9 +714,7 @@ Partial Public Class TaxMode
             End If
             Item1040A(51) = "Seniors Ded Applied"
             Item1040A(43) = "    Standard Deduction"
-            ' StandardDeduction is changed in place. Running this sub again without resetting it
-            ' adds the seniors deduction a second time.
-            StandardDeduction = StandardDeduction + Line1040A(51)
+            StandardDeduction = StandardDeduction + Line1040A(51) : SeniorsDeduction = Line1040A(51)
 
         End If
 

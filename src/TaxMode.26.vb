@@ -246,8 +246,7 @@ Partial Public Class TaxMode
 		ItemQDCGTWorksheet(5) = " 5.  Line 1 - Line 4"
 		LineQDCGTWorksheet(5) = PositiveOnly(LineQDCGTWorksheet(1) - LineQDCGTWorksheet(4))
 		ItemQDCGTWorksheet(6) = " 6.  Based on Filing status"
-		' Each BaseOnFilingStatus call picks one of its five figures by filing status.
-		LineQDCGTWorksheet(6) = BaseOnFilingStatus(48350, 96700, 48350, 64750, 96700)
+		LineQDCGTWorksheet(6) = CapGain0threshold
 		LineQDCGTWorksheet(7) = SmallerOf(LineQDCGTWorksheet(1), LineQDCGTWorksheet(6))
 		ItemQDCGTWorksheet(8) = " 8.  Smaller: Line 5 or 7"
 		LineQDCGTWorksheet(8) = SmallerOf(LineQDCGTWorksheet(5), LineQDCGTWorksheet(7))
@@ -261,7 +260,7 @@ Partial Public Class TaxMode
 		LineQDCGTWorksheet(12) = LineQDCGTWorksheet(10) - LineQDCGTWorksheet(11)
 
 		ItemQDCGTWorksheet(13) = "13.  Based on Filing status"
-		LineQDCGTWorksheet(13) = BaseOnFilingStatus(533400, 600050, 300000, 566700, 600050)
+		LineQDCGTWorksheet(13) = CapGain15threshold
 		ItemQDCGTWorksheet(14) = "14.  Smaller: Line 1, 13"
 		LineQDCGTWorksheet(14) = SmallerOf(LineQDCGTWorksheet(1), LineQDCGTWorksheet(13))
 		ItemQDCGTWorksheet(15) = "15.  Add lines 5 & 9"
@@ -402,7 +401,7 @@ STaxcredits:
 
 		' When the standard deduction was used, it is added back; otherwise state and local taxes
 		' are added back.
-		If Line1040A(18) = StandardDeduction Then
+		If Line1040(12) = StandardDeduction Then
 			Item6251(61) = "2a. STandard Deductions"
 			Line6251(61) = Line1040(12)
 		Else
@@ -473,7 +472,7 @@ STaxcredits:
 				Else
 					Line6251(18) = Line6251(17) * 0.28 - AMTHighendTaxAdjustingAmount
 				End If
-				Line6251(19) = BaseOnFilingStatus(47025, 94050, 47025, 63000, 94050)
+				Line6251(19) = CapGain0threshold
 				If Item1040(0) = "QDCGW" Then
 					Line6251(20) = LineQDCGTWorksheet(5)
 				ElseIf Line1040Dworksheet(14) > 0 Then
@@ -486,7 +485,7 @@ STaxcredits:
 				Line6251(22) = SmallerOf(Line6251(12), Line6251(13))
 				Line6251(23) = SmallerOf(Line6251(21), Line6251(22))
 				Line6251(24) = Line6251(22) - Line6251(23)
-				Line6251(25) = BaseOnFilingStatus(518900, 583750, 291850, 551350, 583750)
+				Line6251(25) = CapGain15threshold
 				Line6251(26) = Line6251(21)
 				If Item1040(0) = "QDCGW" Then
 					Line6251(27) = LineQDCGTWorksheet(5)

@@ -43,11 +43,6 @@ Partial Public Class TaxMode
         If Val(TextTI.Text) <= 0 Then
             TextTI.Text = ""
         End If
-        ' A blanked taxable-income box reads as 0 through Val, so positive AGI with no taxable
-        ' income always shows zero total tax.
-        If Val(TextAGI.Text) > 0 And Val(TextTI.Text) = 0 Then
-            TextTotFedTax.Text = "0"
-        End If
         ' AGI, RegTax, SETax, AMT, TotFedTax, EICredit and Lumpsum are each read before their box
         ' is reformatted, so the stored number comes from the raw value and not from the display
         ' text.

@@ -146,6 +146,7 @@ Partial Public Class TaxMode
         Line1040A(17) = Line1040A(44)
 
         Item1040A(43) = "    Standard deds available"
+        StandardDeduction = StandardDeduction - SeniorsDeduction : SeniorsDeduction = 0
         Line1040A(43) = StandardDeduction
         ' When itemizing is forced, the itemized total is kept even if it is below the standard
         ' deduction.
@@ -186,7 +187,7 @@ Partial Public Class TaxMode
             Item1040A(51) = "Seniors Ded Applied"
 
             Item1040A(43) = "    Standard Deduction"
-            StandardDeduction = StandardDeduction + Line1040A(51)
+            StandardDeduction = StandardDeduction + Line1040A(51) : SeniorsDeduction = Line1040A(51)
         End If
 
         ' The standard deduction may have grown by the seniors amount above, so the comparison

@@ -122,9 +122,6 @@ Partial Public Class TaxMode
         ' Deductions are shown no higher than AGI.
         If Val(TextDeds.Text) > Val(TextAGI.Text) Then TextDeds.Text = TextAGI.Text
         If Val(TextTI.Text) <= 0 Then TextTI.Text = ""
-        ' Tax is shown as 0 when there is AGI but no taxable income. TotFedTax is read after this,
-        ' so it picks up the 0.
-        If Val(TextAGI.Text) > 0 And Val(TextTI.Text) = 0 Then TextTotFedTax.Text = "0"
 
         ' Val stops at the first comma, so every numeric value is read back before the box is
         ' passed through Formatted; after formatting, Val("1,234") gives 1. Keep each read above

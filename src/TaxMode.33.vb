@@ -88,7 +88,7 @@ Partial Public Class TaxMode
     Sub Comps_AMT_2024()
         Item6251(1) = "1. Taxable income"
         If Line1040(15) > 0 Then Line6251(1) = Line1040(15) Else Line6251(1) = Line1040(11) - Line1040(12) - Line1040(13)
-        If Line1040A(18) = StandardDeduction Then
+        If Line1040(12) = StandardDeduction Then
             Item6251(61) = "2a. STandard Deductions"
             Line6251(61) = Line1040(12)
         Else
@@ -154,8 +154,7 @@ Partial Public Class TaxMode
                 Else
                     Line6251(18) = Line6251(17) * 0.28 - AMTHighendTaxAdjustingAmount
                 End If
-                Line6251(19) = BaseOnFilingStatus(41675, 83350, 41675, 55800, 83350)
-                Line6251(19) = BaseOnFilingStatus(44625, 89250, 44625, 59750, 89250)
+                Line6251(19) = BaseOnFilingStatus(47025, 94050, 47025, 63000, 94050)
                 If Item1040(0) = "QDCGW" Then
                     Line6251(20) = LineQDCGTWorksheet(5)
                 Else
@@ -170,7 +169,7 @@ Partial Public Class TaxMode
                 Line6251(22) = SmallerOf(Line6251(12), Line6251(13))
                 Line6251(23) = SmallerOf(Line6251(21), Line6251(22))
                 Line6251(24) = Line6251(22) - Line6251(23)
-                Line6251(25) = BaseOnFilingStatus(492300, 553850, 276900, 523050, 553850)
+                Line6251(25) = BaseOnFilingStatus(518900, 583750, 291850, 551350, 583750)
                 Line6251(26) = Line6251(21)
                 If Item1040(0) = "QDCGW" Then
                     Line6251(27) = LineQDCGTWorksheet(5)

@@ -22,6 +22,7 @@ Partial Public Class TaxMode
         ' for a year that matches no branch.
         QBIthresholdStart = 0 'No Section 199A personal service business exclusion adjustment.
         QBIthresholdEnd = 0
+        SeniorsDeduction = 0 'StandardDeduction is set below without the seniors amount ComputeTax adds.
 
         ' This branch covers 2026 and every later year, so any later year reuses these figures.
         If TaxYear >= 2026 Then
@@ -209,11 +210,10 @@ Partial Public Class TaxMode
                 ' 384350. The same halving holds in 2025 (751600 / 2 = 375800) and 2024 (731200 /
                 ' 2 = 365600).
                 FromAmount(7) = 384350 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
-                AddOnDeduction = 1600
+                AddOnDeduction = 1650
                 StandardDeduction = 16100 + AddOnDeduction * AllDependants
                 CapGain0threshold = 49450
                 CapGain15threshold = 306850
-                AddOnDeduction = 1650
                 ExtraDeduction = 6000
                 SeniorsDeductionThreshold = 75000
                 ' Several married-separate AMT figures are half the other statuses' values: 244500

@@ -93,9 +93,9 @@ Partial Public Class TaxMode
         Else        'Standard deduction
             Line6251(1) = Line1040(11) - Line1040(12) - Line1040(13)
         End If
-        ' Standard deduction is added back only when Line1040A(18) equals StandardDeduction.
+        ' Standard deduction is added back only when it is the deduction taken, Line1040(12).
         ' Otherwise state and local taxes from Line1040A(7) are added back.
-        If Line1040A(18) = StandardDeduction Then
+        If Line1040(12) = StandardDeduction Then
             Item6251(61) = "2a. STandard Deductions"
             Line6251(61) = Line1040(12)
         Else
@@ -164,7 +164,7 @@ Partial Public Class TaxMode
                     Line6251(18) = Line6251(17) * 0.28 - AMTHighendTaxAdjustingAmount
                 End If
                 ' These are filing-status amounts, picked by BaseOnFilingStatus.
-                Line6251(19) = BaseOnFilingStatus(47025, 94050, 47025, 63000, 94050)
+                Line6251(19) = BaseOnFilingStatus(48350, 96700, 48350, 64750, 96700)
                 If Item1040(0) = "QDCGW" Then 'QDCG worksheet capitial gain
                     Line6251(20) = LineQDCGTWorksheet(5)
                 ElseIf Line1040Dworksheet(14) > 0 Then 'Schedule D worksheet capitial gain
@@ -179,7 +179,7 @@ Partial Public Class TaxMode
                 Line6251(23) = SmallerOf(Line6251(21), Line6251(22)) 'definitely right for LineAMT(23)
                 Line6251(24) = Line6251(22) - Line6251(23)   'definitely right for LineAMT(24)
                 ' These are filing-status amounts for the 15% band.
-                Line6251(25) = BaseOnFilingStatus(518900, 583750, 291850, 551350, 583750)
+                Line6251(25) = BaseOnFilingStatus(533400, 600050, 300000, 566700, 600050)
                 Line6251(26) = Line6251(21)
                 If Item1040(0) = "QDCGW" Then 'QDCG worksheet capitial gain
                     Line6251(27) = LineQDCGTWorksheet(5)

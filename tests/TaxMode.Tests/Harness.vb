@@ -59,6 +59,13 @@ Public Module Harness
         GetType(Form).GetMethod("OnKeyDown", Flags).Invoke(form, {New KeyEventArgs(key)})
     End Sub
 
+    ''' <summary>Ticks a box in the exemptions panel and OKs it, as Button2 opens it.</summary>
+    Public Sub TickExemption(form As Form, box As String)
+        Click(form, "Button2")
+        Find(Of CheckBox)(form, box).Checked = True
+        Click(form, "btnOkExemptions")
+    End Sub
+
     ''' <summary>A field or property of the form that is not a control, such as ToolTip1.</summary>
     Public Function Member(form As Form, name As String) As Object
         Dim prop = form.GetType().GetProperty(name, Flags Or BindingFlags.Static)
