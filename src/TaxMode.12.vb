@@ -444,16 +444,16 @@ Partial Public Class TaxMode
                     Co = "iii "
                 End If
                 If InputValue(17) > 0 Then
-                    Text = Text & vPrint(NumA, Co & InputItem(12), InputValue(12))
+                    Text = Text & vPrint(NumA, Co & InputItem(17), InputValue(17))
                     Co = "iv "
                 End If
                 If InputValue(18) > 0 Then
-                    Text = Text & vPrint(NumA, Co & InputItem(14), InputValue(14))
+                    Text = Text & vPrint(NumA, Co & InputItem(18), InputValue(18))
                     Co = "v "
                 End If
 
                 If InputValue(41) > 0 Then
-                    Text = Text & vPrint(NumA, Co & InputItem(15), InputValue(15))
+                    Text = Text & vPrint(NumA, Co & InputItem(41), InputValue(41))
 
                 End If
                 Text = Text + Eol

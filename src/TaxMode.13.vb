@@ -297,7 +297,7 @@ Partial Public Class TaxMode
 
         s1 = s1 & "Part II" & crlf
         s1 = s1 & "-------" & crlf
-        If InputValue(27) + InputValue(43) > 0 Then
+        If InputValue(27) + InputValue(44) > 0 Then
             For i = 7 To 7
                 s1 = s1 & vPrint(i, Item4972(i), Line4972(i))
             Next

@@ -666,8 +666,8 @@ Partial Public Class TaxMode
         t = t & cr
         t = t & "Tax Year " & Trim(Str(TaxYear)) & cr
         t = t & cr
-        ' The lump-sum lines print only when inputs 27 and 43 sum above zero.
-        If InputValue(27) + InputValue(43) > 0 Then
+        ' The lump-sum lines print only when inputs 27 and 44 sum above zero.
+        If InputValue(27) + InputValue(44) > 0 Then
             t = t & "Part II" & cr
             t = t & "-------" & cr
             For res = 7 To 7

@@ -108,7 +108,6 @@ Handles btnStartupLocationLastRun.Click
         btnStartupLocationNone.ForeColor = Color.Black
         btnStartupLocationDM.ForeColor = Color.Black
 
-        ' Only LastRun stores 1 in Settings(6). Both None and DM store 0.
         Settings(6) = 1
         SettingsChanged = True
 
@@ -134,7 +133,7 @@ Handles btnStartupLocationDM.Click
         btnStartupLocationNone.ForeColor = Color.Black
         btnStartupLocationDM.ForeColor = Color.White
 
-        Settings(6) = 0
+        Settings(6) = 2
         SettingsChanged = True
     End Sub
 
@@ -439,7 +438,7 @@ Handles btnDefaults0.Click, btnDefaults1.Click, btnDefaults2.Click, btnDefaults3
             ListBoxInputItems.Items.Add("Joint")
             ListBoxInputItems.Items.Add("Separate")
             ListBoxInputItems.Items.Add("HeadOfHous")
-            ListBoxInputItems.Items.Add("QualfdWidow(er)")
+            ListBoxInputItems.Items.Add("QualWidow")
 
 
             ' A value outside 0 to 4 leaves FilingStatus as it was.
@@ -452,7 +451,7 @@ Handles btnDefaults0.Click, btnDefaults1.Click, btnDefaults2.Click, btnDefaults3
             ElseIf InputValue(1) = 3 Then
                 FilingStatus = "HeadOfHous"
             ElseIf InputValue(1) = 4 Then
-                FilingStatus = "QualfdWidow(er)"
+                FilingStatus = "QualWidow"
             End If
 
             lblCurDefValue.Text = FilingStatus

@@ -117,8 +117,8 @@ Partial Public Class TaxMode
                 txtMsgbox.Text = "Ending point for the series must be after the starting point"
                 MessageBox()
             Else
-                UserGroup(ButtonGroup, 0) = ListBoxStart.SelectedIndex
-                UserGroup(ButtonGroup, 1) = ListBoxEnd.SelectedIndex
+                UserGroup(ButtonGroup, 0) = ListBoxStart.SelectedIndex + 11
+                UserGroup(ButtonGroup, 1) = ListBoxEnd.SelectedIndex + 11
             End If
         End If
         pnlChangeInputItems.Visible = False

@@ -433,7 +433,7 @@ Partial Public Class TaxMode
         LineStudentLoan(4) = LineStudentLoan(2) - LineStudentLoan(3)
 
         ItemStudentLoan(5) = "5. Amt based on filg status"
-        LineStudentLoan(5) = BaseOnFilingStatus(80000, 165000, 80000, 80000, 80000)
+        LineStudentLoan(5) = STudentLoanPhaseoutBegin
 
         ' At or below the filing-status threshold the full capped interest is deducted.
         If LineStudentLoan(4) <= LineStudentLoan(5) Then
@@ -522,6 +522,7 @@ Partial Public Class TaxMode
             Line1040A(38) = 10000
             If FilingStatus = "Separate" Then Line1040A(38) = 5000
             Item1040A(39) = "   Net SALT Limit"
+            Line1040A(39) = Line1040A(38)
         ElseIf MAGI > SALTthresholdEnd Then
             Item1040A(37) = "   SALT Excess"
             Line1040A(37) = MAGI - SALTthresholdEnd

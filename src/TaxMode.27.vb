@@ -108,7 +108,7 @@ Partial Public Class TaxMode
     Line8960(3) = InputValue(33)
 
     Item8960(4) = "4c. RE,Royalty,Ptshp,SubS"
-    Line8960(4) = Line1040S1(17)
+    Line8960(4) = Line1040S1(5)
 
     Item8960(5) = "5d. Net capital gain/loss"
     Line8960(5) = Line1040(7)
@@ -383,7 +383,7 @@ Partial Public Class TaxMode
 
     If Line4972(12) > 70000 Then
       'see http://www.irs.gov/pub/irs-pdf/f4972.pdf
-      Line4972(16) = Line4972(12)           ' no averaging, minimum or lump sum factor
+      Line4972(16) = 0           ' no minimum distribution allowance above 70,000
     Else
       Item4972(13) = "13. 50% of Line 12"
       ' The allowance is half the amount, up to 10000, less 20% of the amount over 20000. For

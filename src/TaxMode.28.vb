@@ -502,9 +502,9 @@ Partial Public Class TaxMode
             ItemStudentLoan(4) = "4. Line 2 - Line 3"
             LineStudentLoan(4) = LineStudentLoan(2) - LineStudentLoan(3)
             ItemStudentLoan(5) = "5. Amt based on filg status"
-            ' The second filing-status slot gets a threshold of 165,000 and a phase-out range of
-            ' 30,000. Every other slot gets 80,000 and 15,000.
-            LineStudentLoan(5) = BaseOnFilingStatus(80000, 165000, 80000, 80000, 80000)
+            ' The year's table gives the threshold. The second filing-status slot gets a phase-out
+            ' range of 30,000, every other slot 15,000.
+            LineStudentLoan(5) = STudentLoanPhaseoutBegin
             If LineStudentLoan(4) <= LineStudentLoan(5) Then
                 ItemStudentLoan(9) = "9. Interest deduction"
                 LineStudentLoan(9) = LineStudentLoan(1)
@@ -514,7 +514,7 @@ Partial Public Class TaxMode
                 LineStudentLoan(6) = LineStudentLoan(4) - LineStudentLoan(5)
                 Dim AmountBase As Double = 15000
                 AmountBase = BaseOnFilingStatus(15000, 30000, 15000, 15000, 15000)
-                ' Example: income of 87,500 against a threshold of 80,000 leaves 7,500. Divided by
+                ' Example: income of 92,500 against a threshold of 85,000 leaves 7,500. Divided by
                 ' 15,000 that gives a ratio of 0.5, so 2,500 interest is reduced by 1,250 to a
                 ' deduction of 1,250.
                 LineStudentLoan(7) = LineStudentLoan(6) / AmountBase

@@ -45,6 +45,7 @@ Partial Public Class TaxMode
             Line1040A(38) = 10000
             If FilingStatus = "Separate" Then Line1040A(38) = 5000
             Item1040A(39) = "   Net SALT Limit"
+            Line1040A(39) = Line1040A(38)
         ElseIf MAGI > MAGIL1 Then 'Comp line 6 = line 36*30%
             Item1040A(37) = "   SALT Excess"
             Line1040A(37) = MAGI - MAGIL1

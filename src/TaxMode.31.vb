@@ -36,7 +36,7 @@ Partial Public Class TaxMode
 
         'Line 13 is a check phase to see if line 14 will be positive, making the qualifying rule out
         If Line4972(12) > 70000 Then
-            Line4972(16) = Line4972(12)
+            Line4972(16) = 0
         Else
             Item4972(13) = "13. 50% of Line 12"
             Line4972(13) = SmallerOf(Line4972(12) * 0.5, 10000)  'Was 7500 in 2018

@@ -39,7 +39,7 @@ Partial Public Class TaxMode
             If LineStudentLoan(4) <= LineStudentLoan(5) Then
                 ItemStudentLoan(9) = "9. Interest deduction"
                 LineStudentLoan(9) = LineStudentLoan(1)
-                Line1040S1(20) = LineStudentLoan(9)
+                Line1040S1(21) = LineStudentLoan(9)
                 Exit Sub
             End If
 

@@ -245,7 +245,9 @@ Partial Public Class TaxMode
             chkStudent.Checked = False
         End If
 
-        dropdownDependents.Text = InputValue(8).ToString
+        dropdownDependents.Text = InputValue(131).ToString
+        dropdownChildrenUnder18.Text = InputValue(8).ToString
+        dropdownChildrenUnder6.Text = InputValue(141).ToString
 
         If InputValue(9) = 1 Then
             chkNotOnOtherReturn.Checked = True

@@ -359,7 +359,7 @@ Partial Public Class TaxMode
         Item8960(3) = "3. Annuities"
         Line8960(3) = InputValue(33)
         Item8960(4) = "4c. RE,Royalty,Ptshp,SubS"
-        Line8960(4) = Line1040S1(17)   ' From Pg1 of Sch 1 (1040)
+        Line8960(4) = Line1040S1(5)   ' From Pg1 of Sch 1 (1040)
         Item8960(5) = "5d. Net capital gain/loss"
         Line8960(5) = Line1040(7)          ' Total capital gain before using carryover loss
         Item8960(8) = "8. Tot investment inc"

@@ -66,6 +66,17 @@ Public Module Harness
         Click(form, "btnOkExemptions")
     End Sub
 
+    ''' <summary>Runs one of the form's own routines, such as LoadExemptions.</summary>
+    Public Sub Run(form As Form, name As String)
+        form.GetType().GetMethod(name, Flags).Invoke(form, Nothing)
+    End Sub
+
+    ''' <summary>Computes again after items are set in InputValue, as the detail grid's OK does.</summary>
+    Public Sub Recompute(form As Form)
+        Run(form, "ComputeTax")
+        Run(form, "ResultWindow")
+    End Sub
+
     ''' <summary>A field or property of the form that is not a control, such as ToolTip1.</summary>
     Public Function Member(form As Form, name As String) As Object
         Dim prop = form.GetType().GetProperty(name, Flags Or BindingFlags.Static)
