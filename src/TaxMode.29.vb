@@ -45,6 +45,7 @@ Partial Public Class TaxMode
             Line1040A(38) = 10000
             If FilingStatus = "Separate" Then Line1040A(38) = 5000
             Item1040A(39) = "   Net SALT Limit"
+            Line1040A(39) = Line1040A(38)
         ElseIf MAGI > MAGIL1 Then 'Comp line 6 = line 36*30%
             Item1040A(37) = "   SALT Excess"
             Line1040A(37) = MAGI - MAGIL1
@@ -146,6 +147,7 @@ Partial Public Class TaxMode
         Line1040A(17) = Line1040A(44)
 
         Item1040A(43) = "    Standard deds available"
+        StandardDeduction = StandardDeduction - SeniorsDeduction : SeniorsDeduction = 0
         Line1040A(43) = StandardDeduction
         ' When itemizing is forced, the itemized total is kept even if it is below the standard
         ' deduction.
@@ -186,7 +188,7 @@ Partial Public Class TaxMode
             Item1040A(51) = "Seniors Ded Applied"
 
             Item1040A(43) = "    Standard Deduction"
-            StandardDeduction = StandardDeduction + Line1040A(51)
+            StandardDeduction = StandardDeduction + Line1040A(51) : SeniorsDeduction = Line1040A(51)
         End If
 
         ' The standard deduction may have grown by the seniors amount above, so the comparison

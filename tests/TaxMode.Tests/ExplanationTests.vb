@@ -7,14 +7,6 @@ Public Class ExplanationTests
         Return Find(Of TextBox)(form, "TxtSupport").Text
     End Function
 
-    Private Sub Exemptions(form As Form, ParamArray ticked As String())
-        Click(form, "Button2")
-        For Each name In ticked
-            Find(Of CheckBox)(form, name).Checked = Not Find(Of CheckBox)(form, name).Checked
-        Next
-        Click(form, "btnOkExemptions")
-    End Sub
-
     <Fact>
     Public Sub TheTaxableIncomeExplanationNamesTheStandardDeductionAndTheYearsForm()
         Dim form = StartForm()
@@ -54,7 +46,7 @@ Public Class ExplanationTests
         TypeInto(form, "txtValue3", "50000")
         Press(form, Keys.F8)
         Assert.DoesNotContain("SENIORS DEDUCTION", Support(form))
-        Exemptions(form, "chkTOver65")
+        TickExemptions(form, "chkTOver65")
         Click(form, "lblDeds")
         Assert.Single(Text.RegularExpressions.Regex.Matches(Support(form), "Seniors Ded Applied"))
         Press(form, Keys.F8)
@@ -92,12 +84,12 @@ Public Class ExplanationTests
     <Fact>
     Public Sub TheInputListNamesEachExemptionBoxAndForgetsAnUntickedOne()
         Dim form = StartForm()
-        Exemptions(form, "chkMustItemize", "chkAge24", "chkStudent")
+        TickExemptions(form, "chkMustItemize", "chkAge24", "chkStudent")
         Click(form, "btnInputDataList")
         Assert.Contains("MUST take Itemized Deductions", Support(form))
         Assert.Contains("Taxpayer is under the age of 24", Support(form))
         Assert.Contains("Taxpayer is a student", Support(form))
-        Exemptions(form, "chkMustItemize")
+        TickExemptions(form, "chkMustItemize")
         Click(form, "btnInputDataList")
         Assert.DoesNotContain("MUST take Itemized Deductions", Support(form))
     End Sub
