@@ -1,6 +1,4 @@
-' Stand-in for the third-party CButtonLib control library (CButton and cBlendItems), which no
-' registry serves. Only the members that TaxMode uses: a button painted as a colour gradient
-' behind its text (placed by TextAlign), and a ClickButtonArea event raised by a click on it.
+' Stand-in for the third-party CButtonLib button: a colour gradient behind its text (at the top or middle, by TextAlign), ClickButtonArea on a click.
 Imports System.Drawing.Drawing2D
 
 Namespace CButtonLib
@@ -40,10 +38,7 @@ Namespace CButtonLib
             End Using
             e.Graphics.DrawRectangle(SystemPens.ControlDark, 0, 0, area.Width - 1, area.Height - 1)
             Dim flags As TextFormatFlags = TextFormatFlags.WordBreak Or TextFormatFlags.HorizontalCenter
-            If (TextAlign And (ContentAlignment.TopLeft Or ContentAlignment.MiddleLeft Or ContentAlignment.BottomLeft)) <> 0 Then flags = TextFormatFlags.WordBreak Or TextFormatFlags.Left
-            If (TextAlign And (ContentAlignment.TopRight Or ContentAlignment.MiddleRight Or ContentAlignment.BottomRight)) <> 0 Then flags = TextFormatFlags.WordBreak Or TextFormatFlags.Right
-            If (TextAlign And (ContentAlignment.MiddleLeft Or ContentAlignment.MiddleCenter Or ContentAlignment.MiddleRight)) <> 0 Then flags = flags Or TextFormatFlags.VerticalCenter
-            If (TextAlign And (ContentAlignment.BottomLeft Or ContentAlignment.BottomCenter Or ContentAlignment.BottomRight)) <> 0 Then flags = flags Or TextFormatFlags.Bottom
+            If TextAlign = ContentAlignment.MiddleCenter Then flags = flags Or TextFormatFlags.VerticalCenter
             TextRenderer.DrawText(e.Graphics, Text, Font, area, ForeColor, flags)
         End Sub
     End Class
