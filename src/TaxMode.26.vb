@@ -410,7 +410,7 @@ STaxcredits:
 		End If
 
 		Item6251(62) = "2b. Tax refunds"
-		Line6251(62) = InputValue(39)
+		Line6251(62) = -InputValue(39)
 		Comps_4952S_2026()
 		Item6251(63) = "2c. Inv int Reg & AMT comp"
 		Line6251(63) = Line4952S(8) - Line4952(8)

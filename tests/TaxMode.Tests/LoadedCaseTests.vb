@@ -79,4 +79,21 @@ Public Class LoadedCaseTests
         Click(form, "btnOkExemptions")
         Assert.Equal(credit, Amount(form, "TextCTC"))
     End Sub
+    <Fact>
+    Public Sub AStateTaxRefundIsTakenOutOfAMTIncome()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue5", "1000000")
+        Dim items As Double() = Member(form, "InputValue")
+        items(39) = 5000
+        Recompute(form)
+        ' 2025: taxable income 990,000, all gain: 72,757.50 + 20% of 456,600 = 164,077.50. AMTI
+        ' 990,000 + 15,000 - 5,000 refund = 1,000,000, tentative tax 166,077.50: AMT 2,000.
+        Assert.Equal(2000, Amount(form, "textAMT"))
+        ' 2024: 990,400 taxed 165,081.25; tentative 167,001.25 on the same 1,000,000 AMTI.
+        Press(form, Keys.F3)
+        Assert.Equal(1920, Amount(form, "textAMT"))
+        ' 2026: 988,900 taxed 163,087.50; tentative 165,307.50.
+        Press(form, Keys.F3)
+        Assert.Equal(2220, Amount(form, "textAMT"))
+    End Sub
 End Class
