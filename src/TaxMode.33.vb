@@ -118,7 +118,7 @@ Partial Public Class TaxMode
         If chkAge18.Checked = False And chkAge24.Checked = False And Line6251(4) <= AMTExemptionThreshold Then
             Line6251(5) = AMTItDedThreshold
         Else
-            Line6251(5) = AMTExemption_2025(TaxYear)
+            Line6251(5) = AMTExemption_2024(TaxYear)
         End If
 
         Item6251(6) = "6. AMTI less exemption"
