@@ -864,7 +864,7 @@ Partial Public Class TaxMode
         Line8995(11) = Line1040(11) - Line1040(12)
 
         Item8995(12) = "12. Net capital gain"
-        Line8995(12) = Line1040(82) + Line1040(7)
+        Line8995(12) = Line1040(82) + PositiveOnly(Line1040(7))
 
         Item8995(13) = "13. Subtract 12 from 11"
         Line8995(13) = PositiveOnly(Line8995(11) - Line8995(12))

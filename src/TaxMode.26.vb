@@ -212,7 +212,7 @@ Partial Public Class TaxMode
 		Item8995A(33) = "33. Taxable inc before QBID"
 		Line8995A(33, 0) = TempTaxableIncome
 		Item8995A(34) = "34. Net capital gain"
-		Line8995A(34, 0) = Line1040(7) + Line1040(82)
+		Line8995A(34, 0) = PositiveOnly(Line1040(7)) + Line1040(82)
 		Item8995A(35) = "35. Subtract 34 from 33"
 		' Net capital gain is taken out before the 20% income limit. Example: taxable 100000 and
 		' gain 20000 give 80000, so the limit is 16000.

@@ -307,7 +307,7 @@ Partial Public Class TaxMode
         Item8995(11) = "11. Taxable inc before QB ded"
         Line8995(11) = Line1040(11) - Line1040(12)
         Item8995(12) = "12. Net capital gain"
-        Line8995(12) = Line1040(82) + Line1040(7)
+        Line8995(12) = Line1040(82) + PositiveOnly(Line1040(7))
         Item8995(13) = "13. Subtract 12 from 11"
         '11-12
         Line8995(13) = PositiveOnly(Line8995(11) - Line8995(12))
@@ -541,7 +541,7 @@ Partial Public Class TaxMode
         Item8995A(33) = "33. Taxable inc before QBID"
         Line8995A(33, 0) = TempTaxableIncome
         Item8995A(34) = "34. Net capital gain"
-        Line8995A(34, 0) = Line1040(7) + Line1040(82)
+        Line8995A(34, 0) = PositiveOnly(Line1040(7)) + Line1040(82)
 
         Item8995A(35) = "35. Subtract 34 from 33"
         Line8995A(35, 0) = PositiveOnly(Line8995A(33, 0) - Line8995A(34, 0))

@@ -374,7 +374,7 @@ Partial Public Class TaxMode
 
         '12
         Item8995(12) = "12. Net capital gain"
-        Line8995(12) = Line1040(82) + Line1040(7)
+        Line8995(12) = Line1040(82) + PositiveOnly(Line1040(7))
 
         '13
         Item8995(13) = "13. Subtract 12 from 11"
@@ -646,7 +646,7 @@ Partial Public Class TaxMode
 
         '34
         Item8995A(34) = "34. Net capital gain"
-        Line8995A(34, 0) = Line1040(7) + Line1040(82)
+        Line8995A(34, 0) = PositiveOnly(Line1040(7)) + Line1040(82)
 
 
         '35

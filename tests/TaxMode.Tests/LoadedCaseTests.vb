@@ -96,4 +96,28 @@ Public Class LoadedCaseTests
         Press(form, Keys.F3)
         Assert.Equal(2220, Amount(form, "textAMT"))
     End Sub
+
+    <Fact>
+    Public Sub ACapitalLossDoesNotRaiseTheQBIIncomeLimit()
+        Dim form = StartForm()
+        Dim items As Double() = Member(form, "InputValue")
+        items(41) = 40000
+        items(26) = -10000
+        Recompute(form)
+        ' 2025, Form 8995: 40,000 - 3,000 loss - 15,000 = 22,000 taxable; the net capital gain is
+        ' 0, not -3,000, so the limit is 20% of 22,000 = 4,400 (under the 8,000 component).
+        Assert.Equal(4400, Amount(form, "TextQBID"))
+        ' Form 8995-A (income over 191,950): 200,000 - 3,000 - 15,000 = 182,000, 20% = 36,400.
+        items(41) = 200000
+        Recompute(form)
+        Assert.Equal(36400, Amount(form, "TextQBID"))
+        ' 2024 (deduction 14,600): 20% of 182,400; 2026 (16,100): 20% of 180,900.
+        Press(form, Keys.F3)
+        Assert.Equal(36480, Amount(form, "TextQBID"))
+        Press(form, Keys.F3)
+        Assert.Equal(36180, Amount(form, "TextQBID"))
+        items(41) = 40000
+        Recompute(form)
+        Assert.Equal(4180, Amount(form, "TextQBID"))
+    End Sub
 End Class
