@@ -384,6 +384,7 @@ STaxcredits:
 
 		TextSETax.Text = Str(Line1040S2(4))
 		TextSETax.Visible = True
+		lblSETax.Visible = True
 	End Sub
 
 	Sub Comps_EIC_2026()

@@ -78,6 +78,7 @@ Partial Public Class TaxMode
         ' Str puts a leading space before a positive number.
         TextSETax.Text = Str(Line1040S2(4))
         TextSETax.Visible = True
+        lblSETax.Visible = True
     End Sub
     Sub Comps_EIC_2024()
         'EIC is better handled by its own control.

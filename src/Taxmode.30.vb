@@ -82,6 +82,7 @@ Partial Public Class TaxMode
             Line1040S1(14) = Line1040SET(13) + Line1040SES(13)
             TextSETax.Text = Str(Line1040S2(4))  'Sch2, Pg2
             TextSETax.Visible = True
+            lblSETax.Visible = True
         End If
     End Sub
     Sub Comps_EIC_2025()
