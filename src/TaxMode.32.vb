@@ -25,7 +25,9 @@ Partial Public Class TaxMode
 
             '3: Total income adjustments
             ItemStudentLoan(3) = "3. Income adjustments"
-            LineStudentLoan(3) = Line1040S1(26)
+            ' Line 26 is summed after this routine, so lines 11 to 20 are added here.
+            LineStudentLoan(3) = Line1040S1(11) + Line1040S1(12) + Line1040S1(13) + Line1040S1(14) + Line1040S1(15) _
+            + Line1040S1(16) + Line1040S1(17) + Line1040S1(18) + Line1040S1(19) + Line1040S1(20)
 
             '4: Line 2 - Line 3
             ItemStudentLoan(4) = "4. Line 2 - Line 3"

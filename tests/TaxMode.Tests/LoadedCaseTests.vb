@@ -79,4 +79,22 @@ Public Class LoadedCaseTests
         Click(form, "btnOkExemptions")
         Assert.Equal(credit, Amount(form, "TextCTC"))
     End Sub
+
+    <Fact>
+    Public Sub StudentLoanPhaseOutIsTestedOnIncomeLessTheOtherAdjustments()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "90000")
+        Dim items As Double() = Member(form, "InputValue")
+        items(59) = 7000
+        items(60) = 2000
+        Recompute(form)
+        ' 2025: 90,000 less the 7,000 IRA is 83,000, under 85,000: all 2,000 deducted.
+        Assert.Equal(81000, Amount(form, "TextAGI"))
+        ' 2024: 3,000 over 80,000 is 1/5 of 15,000, so 1,600 is deducted.
+        Press(form, Keys.F3)
+        Assert.Equal(81400, Amount(form, "TextAGI"))
+        ' 2026: the threshold is 85,000 again.
+        Press(form, Keys.F3)
+        Assert.Equal(81000, Amount(form, "TextAGI"))
+    End Sub
 End Class
