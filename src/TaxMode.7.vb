@@ -283,7 +283,7 @@ Partial Public Class TaxMode
                 NoWithholdingUpto = 2200
                 AMTlowerTaxThreshold = 239100
                 AMTExemptionThreshold = 578150
-                AMTItDedThreshold = 88500
+                AMTItDedThreshold = 88100
                 AMTItDedOverallLimit = 250000
                 AMTHighendTaxAdjustingAmount = 3998
                 ExemptionCeiling = 122500 'Greatest amount I have needed to work with so far for exemptions.

@@ -76,4 +76,13 @@ Public Class ComputationTests
         Press(form, Keys.F3) : Press(form, Keys.F3)
         Assert.Equal(1900, Amount(form, "TextTotFedTax"))
     End Sub
+
+    <Fact>
+    Public Sub SingleAMTIn2025HasTheHeadOfHouseholdExemption()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue5", "817000")
+        ' Exemption 88,100 less 25% of 293,400 over 523,600 = 14,750; AMTI after it, all gain, is
+        ' 802,250, 250 above the taxable 802,000, so 20% of 250 more than the regular tax.
+        Assert.Equal(50, Amount(form, "textAMT"))
+    End Sub
 End Class
