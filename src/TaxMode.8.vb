@@ -100,7 +100,7 @@ Partial Public Class TaxMode
 
                 TCWFrom(3) = 207350
                 TCWTo(3) = 311025
-                TCWSubtract(3) = 24893
+                TCWSubtract(3) = 25204.5
                 TCWRate(3) = 35
 
                 TCWFrom(4) = 311025
