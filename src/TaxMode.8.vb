@@ -579,7 +579,7 @@ Partial Public Class TaxMode
         Item4972(12) = "12. Adjusted taxable amount"
         Line4972(12) = InputValue(44)
         If Line4972(12) > 70000 Then
-            Line4972(16) = Line4972(12)     ' Eliminate line 13, 14, 15, 16 straight to 17
+            Line4972(16) = 0     ' No minimum distribution allowance above 70,000
         Else
             Item4972(13) = "13. 50% of line 12"
             Line4972(13) = SmallerOf(Line4972(12) * 0.5, 10000)

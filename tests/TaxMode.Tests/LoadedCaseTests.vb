@@ -97,4 +97,16 @@ Public Class LoadedCaseTests
         Press(form, Keys.F3)
         Assert.Equal(81000, Amount(form, "TextAGI"))
     End Sub
+
+    <Fact>
+    Public Sub ALumpSumAboveSeventyThousandIsTaxedWhole()
+        Dim form = StartForm()
+        Dim items As Double() = Member(form, "InputValue")
+        items(44) = 100000
+        Recompute(form)
+        ' No allowance above 70,000: a tenth, 10,000, at the lump-sum rates is 1,445.10; times 10.
+        Assert.Equal(14451, Amount(form, "TextLumpsum"))
+        Press(form, Keys.F3) : Press(form, Keys.F3)
+        Assert.Equal(14451, Amount(form, "TextLumpsum"))
+    End Sub
 End Class
