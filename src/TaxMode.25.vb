@@ -583,8 +583,8 @@ Partial Public Class TaxMode
         '        CASH CHARITY - 60% of AGI
 
         CharityItem(1) = "a. Donation amount"
-        ' Only gifts strictly over 250 enter the limit chain. Exactly 250 is left out.
-        If InputValue(79) > 250 Then CharityValue(1) = InputValue(79)
+        ' Every gift entered, of any size, enters the limit chain.
+        If InputValue(79) > 0 Then CharityValue(1) = InputValue(79)
 
         CharityItem(2) = "b. 60% of AGI"
         CharityValue(2) = AGI * 0.6
@@ -599,7 +599,7 @@ Partial Public Class TaxMode
         '        LIMITED To 30% of AGI
 
         CharityItem(5) = "e. Donation amount"
-        If InputValue(80) > 250 Then CharityValue(5) = InputValue(80)
+        If InputValue(80) > 0 Then CharityValue(5) = InputValue(80)
 
         CharityItem(6) = " 30% of AGI"
         CharityValue(6) = AGI * 0.3
@@ -618,7 +618,7 @@ Partial Public Class TaxMode
         '        20% of AGI limit
 
         CharityItem(10) = "j. Donation amount"
-        If InputValue(81) > 250 Then CharityValue(10) = InputValue(81)
+        If InputValue(81) > 0 Then CharityValue(10) = InputValue(81)
 
         CharityItem(11) = "k. 20% of AGI"
         CharityValue(11) = AGI * 0.2

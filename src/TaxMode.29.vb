@@ -85,9 +85,9 @@ Partial Public Class TaxMode
         Item1040A(13) = "13. Carryover amountr"
 
         CharityItem(1) = "a. Donation amount"
-        ' Only gifts above 250 are assigned to the donation slot. The carryover total on line p
-        ' adds the raw inputs.
-        If InputValue(79) > 250 Then CharityValue(1) = InputValue(79)
+        ' Every gift entered is assigned to the donation slot, as the carryover total on line p
+        ' adds the same inputs.
+        If InputValue(79) > 0 Then CharityValue(1) = InputValue(79)
         CharityItem(2) = "b. 60% of AGI"
         CharityValue(2) = AGI * 0.6
         CharityItem(3) = "c. Smaller of Line a & b"
@@ -97,7 +97,7 @@ Partial Public Class TaxMode
         CharityValue(4) = CharityValue(3)
 
         CharityItem(5) = "e. Donation amount"
-        If InputValue(80) > 250 Then CharityValue(5) = InputValue(80)
+        If InputValue(80) > 0 Then CharityValue(5) = InputValue(80)
         CharityItem(6) = " 30% of AGI"
         CharityValue(6) = AGI * 0.3
         CharityItem(7) = "g. Remaining limit: b-c"
@@ -110,7 +110,7 @@ Partial Public Class TaxMode
         CharityValue(9) = SmallerOf(CharityValue(5), CharityValue(8))
 
         CharityItem(10) = "j. Donation amount"
-        If InputValue(81) > 250 Then CharityValue(10) = InputValue(81)
+        If InputValue(81) > 0 Then CharityValue(10) = InputValue(81)
         CharityItem(11) = "k. 20% of AGI"
         CharityValue(11) = AGI * 0.2
         CharityItem(12) = "l. Remaining limit: b-c-i"

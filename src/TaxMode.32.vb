@@ -137,7 +137,7 @@ Partial Public Class TaxMode
         Item1040A(13) = "13. Carryover amountr"
 
         CharityItem(1) = "a. Donation amount"
-        If InputValue(79) > 250 Then CharityValue(1) = InputValue(79)
+        If InputValue(79) > 0 Then CharityValue(1) = InputValue(79)
 
         CharityItem(2) = "b. 60% of AGI"
         CharityValue(2) = AGI * 0.6
@@ -149,7 +149,7 @@ Partial Public Class TaxMode
         CharityValue(4) = CharityValue(3)
 
         CharityItem(5) = "e. Donation amount"
-        If InputValue(80) > 250 Then CharityValue(5) = InputValue(80)
+        If InputValue(80) > 0 Then CharityValue(5) = InputValue(80)
 
         CharityItem(6) = " 30% of AGI"
         CharityValue(6) = AGI * 0.3
@@ -167,7 +167,7 @@ Partial Public Class TaxMode
         CharityValue(9) = SmallerOf(CharityValue(5), CharityValue(8))
 
         CharityItem(10) = "j. Donation amount"
-        If InputValue(81) > 250 Then CharityValue(10) = InputValue(81)
+        If InputValue(81) > 0 Then CharityValue(10) = InputValue(81)
 
         CharityItem(11) = "k. 20% of AGI"
         CharityValue(11) = AGI * 0.2

@@ -79,4 +79,20 @@ Public Class LoadedCaseTests
         Click(form, "btnOkExemptions")
         Assert.Equal(credit, Amount(form, "TextCTC"))
     End Sub
+
+    <Fact>
+    Public Sub CashGiftsOf250OrLessAreDeductedInEachYear()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "100000")
+        Dim items As Double() = Member(form, "InputValue")
+        items(87) = 30000
+        items(79) = 200
+        Recompute(form)
+        ' 30,000 of other deductions and the 200 cash gift, well under 60% of the 100,000 AGI.
+        Assert.Equal(30200, Amount(form, "TextDeds"))
+        Press(form, Keys.F3)
+        Assert.Equal(30200, Amount(form, "TextDeds"))
+        Press(form, Keys.F3)
+        Assert.Equal(30200, Amount(form, "TextDeds"))
+    End Sub
 End Class
