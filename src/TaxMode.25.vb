@@ -741,7 +741,7 @@ Partial Public Class TaxMode
         Line4952(1) = InputValue(78)
 
         Item4952(2) = "2. Carryover from last year"
-        Line4952(2) = InputValue(87)
+        Line4952(2) = InputValue(88)
 
         Item4952(3) = "3. Tot inv interest expense"
         Line4952(3) = InputValue(78) + InputValue(88)
@@ -802,7 +802,7 @@ Partial Public Class TaxMode
     Sub Comps_4952S_2026()
 
         Line4952S(1) = InputValue(78) + InputValue(22)
-        Line4952S(2) = InputValue(87)
+        Line4952S(2) = InputValue(88)
         Line4952S(3) = InputValue(78) + InputValue(88)
 
         Line4952S(11) = InputValue(21) + InputValue(23) +

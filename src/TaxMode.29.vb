@@ -210,7 +210,7 @@ Partial Public Class TaxMode
         Item4952(1) = "1. Investment interest"
         Line4952(1) = InputValue(78)  'current year only
         Item4952(2) = "2. Carryover from last year"
-        Line4952(2) = InputValue(87) 'From last year
+        Line4952(2) = InputValue(88) 'From last year
         Item4952(3) = "3. Tot inv interest expense"
         Line4952(3) = InputValue(78) + InputValue(88)
 
@@ -252,7 +252,7 @@ Partial Public Class TaxMode
         ' Mirrors Comps_4952_2025 but writes only Line4952S, so neither the labels nor
         ' Line1040A(9) are touched.
         Line4952S(1) = InputValue(78) + InputValue(22)  'current year only
-        Line4952S(2) = InputValue(87) 'From last year
+        Line4952S(2) = InputValue(88) 'From last year
         Line4952S(3) = InputValue(78) + InputValue(88)
 
         Line4952S(11) = InputValue(21) + InputValue(23) + SumInput(33, 34) + Abs(InputValue(40)) + InputValue(42)

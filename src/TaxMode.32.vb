@@ -237,7 +237,7 @@ Partial Public Class TaxMode
         Line4952(1) = InputValue(78)
         '2: CF
         Item4952(2) = "2. Carryover from last year"
-        Line4952(2) = InputValue(87)
+        Line4952(2) = InputValue(88)
         '3: 1 + 2
         Item4952(3) = "3. Tot inv interest expense"
         Line4952(3) = InputValue(78) + InputValue(88)
@@ -288,7 +288,7 @@ Partial Public Class TaxMode
         '1
         Line4952S(1) = InputValue(78) + InputValue(22)
         '2: CF
-        Line4952S(2) = InputValue(87)
+        Line4952S(2) = InputValue(88)
         '3: 1 + 2
         Line4952S(3) = InputValue(78) + InputValue(88)
         ''''''''''PART II
