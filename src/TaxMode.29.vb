@@ -85,9 +85,9 @@ Partial Public Class TaxMode
         Item1040A(13) = "13. Carryover amountr"
 
         CharityItem(1) = "a. Donation amount"
-        ' Only gifts above 250 are assigned to the donation slot. The carryover total on line p
-        ' adds the raw inputs.
-        If InputValue(79) > 250 Then CharityValue(1) = InputValue(79)
+        ' Every gift entered is assigned to the donation slot, as the carryover total on line p
+        ' adds the same inputs.
+        If InputValue(79) > 0 Then CharityValue(1) = InputValue(79)
         CharityItem(2) = "b. 60% of AGI"
         CharityValue(2) = AGI * 0.6
         CharityItem(3) = "c. Smaller of Line a & b"
@@ -97,7 +97,7 @@ Partial Public Class TaxMode
         CharityValue(4) = CharityValue(3)
 
         CharityItem(5) = "e. Donation amount"
-        If InputValue(80) > 250 Then CharityValue(5) = InputValue(80)
+        If InputValue(80) > 0 Then CharityValue(5) = InputValue(80)
         CharityItem(6) = " 30% of AGI"
         CharityValue(6) = AGI * 0.3
         CharityItem(7) = "g. Remaining limit: b-c"
@@ -110,7 +110,7 @@ Partial Public Class TaxMode
         CharityValue(9) = SmallerOf(CharityValue(5), CharityValue(8))
 
         CharityItem(10) = "j. Donation amount"
-        If InputValue(81) > 250 Then CharityValue(10) = InputValue(81)
+        If InputValue(81) > 0 Then CharityValue(10) = InputValue(81)
         CharityItem(11) = "k. 20% of AGI"
         CharityValue(11) = AGI * 0.2
         CharityItem(12) = "l. Remaining limit: b-c-i"
@@ -210,7 +210,7 @@ Partial Public Class TaxMode
         Item4952(1) = "1. Investment interest"
         Line4952(1) = InputValue(78)  'current year only
         Item4952(2) = "2. Carryover from last year"
-        Line4952(2) = InputValue(87) 'From last year
+        Line4952(2) = InputValue(88) 'From last year
         Item4952(3) = "3. Tot inv interest expense"
         Line4952(3) = InputValue(78) + InputValue(88)
 
@@ -252,7 +252,7 @@ Partial Public Class TaxMode
         ' Mirrors Comps_4952_2025 but writes only Line4952S, so neither the labels nor
         ' Line1040A(9) are touched.
         Line4952S(1) = InputValue(78) + InputValue(22)  'current year only
-        Line4952S(2) = InputValue(87) 'From last year
+        Line4952S(2) = InputValue(88) 'From last year
         Line4952S(3) = InputValue(78) + InputValue(88)
 
         Line4952S(11) = InputValue(21) + InputValue(23) + SumInput(33, 34) + Abs(InputValue(40)) + InputValue(42)
