@@ -106,4 +106,16 @@ Public Class ExplanationTests
         Press(form, Keys.F3)
         Assert.DoesNotContain("EARNED INCOME CREDIT", Support(form))
     End Sub
+
+    <Fact>
+    Public Sub TheEstimatedTaxReportAsksForTheShortfallItComputed()
+        Dim form = StartForm()
+        Press(form, Keys.F3) : Press(form, Keys.F3)
+        TypeInto(form, "txtValue3", "80000")
+        TypeInto(form, "txtValue0", "7500")
+        Click(form, "btnEstimatedTaxReport")
+        ' 2026 tax 8,765: 90% is 7,888, 388 over the 7,500 paid; 8,765 - 7,500 = 1,265 is past the 1,000 floor.
+        Assert.Matches("Add'l Estimated Tax Due +388", Support(form))
+        Assert.DoesNotContain("No Estimated Tax Payment Required", Support(form))
+    End Sub
 End Class
