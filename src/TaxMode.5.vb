@@ -285,7 +285,6 @@ Partial Public Class TaxMode
 
         Item1040(34) = "34. Tax Overpaid"
         Line1040(34) = PositiveOnly(Line1040(33) - Line1040(24))
-        Line1040(34) = PositiveOnly(Line1040(33) - Line1040(24) - Line1040(28))
 
         Item1040(37) = "37. Tax Due"
         Line1040(37) = PositiveOnly(Line1040(24) - Line1040(33))
@@ -499,7 +498,6 @@ Partial Public Class TaxMode
 
         Item1040(34) = "34. Tax Overpaid"
         Line1040(34) = PositiveOnly(Line1040(33) - Line1040(24))
-        Line1040(34) = PositiveOnly(Line1040(33) - Line1040(24) - Line1040(28))
 
         Item1040(37) = "37. Tax Due"
         Line1040(37) = PositiveOnly(Line1040(24) - Line1040(33))

@@ -121,7 +121,6 @@ Partial Public Class TaxMode
     For LineNo As Integer = 27 To 31 : Line1040(32) = Line1040(32) + Line1040(LineNo) : Next
     Item1040(33) = "33. Total payments" : Line1040(33) = Line1040(25) + Line1040(26) + Line1040(32)
     Item1040(34) = "34. Tax Overpaid" : Line1040(34) = PositiveOnly(Line1040(33) - Line1040(24))
-    Line1040(34) = PositiveOnly(Line1040(33) - Line1040(24) - Line1040(28))
     ' Tax due is zero whenever total payments cover total tax.
     Item1040(37) = "37. Tax Due" : Line1040(37) = PositiveOnly(Line1040(24) - Line1040(33))
     ' These two run last because the summary reads their results.
