@@ -98,7 +98,7 @@ Partial Public Class TaxMode
             s1 = s1 & vPrint(24, "Total tax", Line1040(24))
             s1 = s1 & vPrint(33, "Inc Tax Withheld", Line1040(33))
 
-            If Line1040S2(3) + Line1040S2(22) <> 0 Then
+            If Line1040S2(3) + Line1040S2(10) <> 0 Then
                 s1 = s1 & crlf
                 s1 = s1 & vPrintAlpha(0, "ADDITIONAL TAXES", "")
                 s1 = s1 & "Lines from IRS Form 1040 (" & Trim(Str(i1)) & ") & Sch 2 " & crlf
