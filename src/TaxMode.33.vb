@@ -522,7 +522,7 @@ Partial Public Class TaxMode
         LIne1040ES(39) = InputValue(123)
         Item1040ES(40) = "Total Tax Withheld"
         LIne1040ES(40) = LIne1040ES(34) + LIne1040ES(35) + LIne1040ES(36) + LIne1040ES(37) + LIne1040ES(38) + LIne1040ES(39)
-        If LIne1040ES(33) - LIne1040ES(40) < 1000 Then
+        If LIne1040ES(33) - LIne1040ES(40) <= 0 Or LIne1040ES(32) - LIne1040ES(40) < 1000 Then
             Item1040ES(41) = "*No Estimated Tax Payment Required*"
             LIne1040ES(41) = 0
             Item1040ES(42) = " "

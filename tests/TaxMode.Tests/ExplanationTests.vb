@@ -117,5 +117,12 @@ Public Class ExplanationTests
         ' 2026 tax 8,765: 90% is 7,888, 388 over the 7,500 paid; 8,765 - 7,500 = 1,265 is past the 1,000 floor.
         Assert.Matches("Add'l Estimated Tax Due +388", Support(form))
         Assert.DoesNotContain("No Estimated Tax Payment Required", Support(form))
+        ' 2025 (90% of the tax is 788 over the 7,500) and 2024 (997 over) ask for it too.
+        Press(form, Keys.F3)
+        Click(form, "btnEstimatedTaxReport")
+        Assert.DoesNotContain("No Estimated Tax Payment Required", Support(form))
+        Press(form, Keys.F3)
+        Click(form, "btnEstimatedTaxReport")
+        Assert.DoesNotContain("No Estimated Tax Payment Required", Support(form))
     End Sub
 End Class
