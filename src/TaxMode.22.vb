@@ -514,7 +514,7 @@ Partial Public Class TaxMode
             If Settings(12) = 0 And updatesAvalability Then
                 Me.lblBodyMessage.Text = "Please wait for newer version instalation to start"
                 Dim UpdaterExe As String = ProgDir & "txUpdater.exe"
-                Dim wUpdatesURL As String = "http://www.vendor.example/Updates/"
+                Dim wUpdatesURL As String = "https://www.vendor.example/Updates/"
                 Dim wFile As String = "TaxModeSetup.msi"
                 Dim LocalFile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\TaxMode\" & wFile
                 Dim Path As String = Nothing

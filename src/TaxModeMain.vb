@@ -16,7 +16,7 @@ Partial Public Class TaxMode
             e.Cancel = True
         Else
 
-            Dim updateFolderWebPath As String = "http://updates.example/Updates/"
+            Dim updateFolderWebPath As String = "https://updates.example/Updates/"
             Dim fileName As String = "TaxModeSetup.msi"
             Dim lagFn As String = ProgDir & fileName
             Dim urlFn As String = Nothing 'lag sti + filnavn
