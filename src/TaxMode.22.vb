@@ -520,9 +520,9 @@ Partial Public Class TaxMode
                 Dim Path As String = Nothing
                 Dim WClient As New System.Net.WebClient()
                 Path = wUpdatesURL & wFile
-                WClient.DownloadFile(Path, LocalFile)
 
                 Try
+                    WClient.DownloadFile(Path, LocalFile)
                     NormalExit()
                 Catch ex As Exception
                     txtMsgbox.Text = "Can't run TaxModeSetup.msi " & ex.Message
