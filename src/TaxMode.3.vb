@@ -422,14 +422,14 @@ Partial Public Class TaxMode
                 ' 26020001.
                 VersionNumber = Val(Mid(ver, 1, 2)) * 1000000 + Val(Mid(ver, 4, 2)) * 10000 + Val(Mid(ver, 7, 4))
                 ' Files above 13101701 are sparse: group numbers one per line until the
-                ' "InputValues" line, then index/value line pairs until "End". Both marker lines
-                ' are required to leave these loops.
+                ' "InputValues" line, then index/value line pairs until "End". These loops end at
+                ' the marker lines, or at the end of a file that lacks them.
                 If VersionNumber > 13101701 Then
                     Dim line As String
                     Dim v As String
                     Do
                         line = reader.ReadLine
-                        If line = "InputValues" Then
+                        If line = "InputValues" Or line Is Nothing Then
                             Exit Do
                         End If
                         i1 = Val(line)
@@ -442,7 +442,7 @@ Partial Public Class TaxMode
                             Dim x As String = reader.ReadLine
                             InputValue(i1) = Val(x)
                         End If
-                    Loop Until v = "End"
+                    Loop Until v = "End" Or v Is Nothing
                 Else
                     ' Older files skip one line, then hold 201 values in order for indices 0 to
                     ' 200. They carry no group list, so ModeEntryForOldFiles sets the modes.
@@ -473,7 +473,7 @@ Partial Public Class TaxMode
                     Dim v As String
                     Do
                         line = reader.ReadLine
-                        If line = "InputValues" Then
+                        If line = "InputValues" Or line Is Nothing Then
                             Exit Do
                         End If
                         i1 = Val(line)
@@ -486,7 +486,7 @@ Partial Public Class TaxMode
                             Dim x As String = reader.ReadLine
                             InputValue(i1) = Val(x)
                         End If
-                    Loop Until v = "End"
+                    Loop Until v = "End" Or v Is Nothing
                 Else
                     A = reader.ReadLine
                     For i = 0 To 200
