@@ -389,12 +389,13 @@ Partial Public Class TaxMode
                     ' the zero set by StartNewPlan.
                     Do Until aa = "InputValues"
                         aa = reader.ReadLine()
-                        If aa = "InputValues" Then Exit Do
+                        If aa = "InputValues" Or aa Is Nothing Then Exit Do
                         i1 = Val(aa)
                         GroupMode(i1) = "Full"
                     Loop
                     Do Until c2 = "End"
                         c2 = reader.ReadLine
+                        If c2 Is Nothing Then Exit Do
                         If c2 <> "End" Then
                             i1 = Val(c2)
                             Dim temp22 As String = reader.ReadLine
