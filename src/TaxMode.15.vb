@@ -180,7 +180,7 @@ Partial Public Class TaxMode
         End If
 
         If Settings(9) = 0 Then
-            btnStayOnTopNo.Tag = "on"
+            btnStayOnTopNo.Tag = "off"
 
             btnStayOnTopNo_click(Nothing, Nothing)
             Me.TopMost = False
@@ -193,7 +193,7 @@ Partial Public Class TaxMode
         ' Both 0 and 10 in Settings(5) select the small size. btnSizeSmall_click stores 10.
         If Settings(5) = 0 Or Settings(5) = 10 Then
 
-            btnSizeSmall.Tag = "on"
+            btnSizeSmall.Tag = "off"
             btnSizeSmall_click(Nothing, Nothing)
 
         Else
@@ -220,11 +220,11 @@ Partial Public Class TaxMode
 
         ' Settings(10) is 0 when tooltips are on.
         If Settings(10) = 0 Then
-            btnTooltipOptionYes.Tag = "on"
+            btnTooltipOptionYes.Tag = "off"
             btnTooltipOptionYes_click(Nothing, Nothing)
             ToolTip1.Active = True
         Else
-            btnTooltipOptionNo.Tag = "on"
+            btnTooltipOptionNo.Tag = "off"
             btnTooltipOptionNo_click(Nothing, Nothing)
             ToolTip1.Active = False
         End If

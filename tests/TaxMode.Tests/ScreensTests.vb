@@ -264,4 +264,13 @@ Public Class ScreensTests
         Assert.Equal("", Find(Of TextBox)(form, "txtValue3").Text)
         Assert.Equal(0, Amount(form, "TextTotFedTax"))
     End Sub
+
+    <Fact>
+    Public Sub TheSettingsPanelMarksTheSavedSizeTooltipAndStayOnTopChoices()
+        Dim form = StartForm()
+        Click(form, "btnSettings")
+        Assert.Equal(Drawing.Color.White, Find(Of Control)(form, "btnSizeSmall").ForeColor)
+        Assert.Equal(Drawing.Color.White, Find(Of Control)(form, "btnTooltipOptionYes").ForeColor)
+        Assert.Equal(Drawing.Color.White, Find(Of Control)(form, "btnStayOnTopNo").ForeColor)
+    End Sub
 End Class
