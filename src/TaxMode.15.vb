@@ -214,7 +214,7 @@ Partial Public Class TaxMode
         Else
             btnStartupLocationDM.Tag = "off"
             btnStartupLocationDM_click(Nothing, Nothing)
-            btnStartupLocationNone.Tag = "on"
+            btnStartupLocationNone.Tag = "off"
         End If
 
 
