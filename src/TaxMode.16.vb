@@ -307,6 +307,7 @@ Handles btnShowMenuNo.Click
 
             btnShowMenuYes.ForeColor = Color.Black
             btnShowMenuNo.ForeColor = Color.White
+            SettingsChanged = True
             ' This border change has no IsInitialized check and runs whenever the option switches
             ' to No.
             Me.FormBorderStyle = FormBorderStyle.None
