@@ -490,12 +490,13 @@ Handles btnDefaults0.Click, btnDefaults1.Click, btnDefaults2.Click, btnDefaults3
     Private Sub btnOKChangeInputItem_Click(sender As Object, e As System.EventArgs) _
     Handles btnOKChangeInputItem.Click
 
+        ' With no row selected there is nothing to store, and the list stays open.
+        If ListBoxInputItems.SelectedIndex = -1 Then Exit Sub
         ' For groups 1 and 2, UserGroupRep holds a list index. For the other groups it holds an
         ' InputItem index.
         If ButtonGroup = 1 Then
             UserGroupRep(ButtonGroup) = _
             ListBoxInputItems.SelectedIndex
-            ' With no row selected, SelectedIndex is -1 and that value is stored as it is.
             InputValue(1) = UserGroupRep(ButtonGroup)
 
             FilingStatus = ListBoxInputItems.SelectedItem
