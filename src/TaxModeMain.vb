@@ -396,7 +396,7 @@ Partial Public Class TaxMode
 
             number = Val(txtValue2.Text)
 
-            If Trim(Str(number)) = txtValue2.Text And number <= 100 Then
+            If Trim(Str(number)) = txtValue2.Text And number <= 100 And number = Int(number) Then
                 InputValue(10) = number
                 SetFilingStatus(FilingStatus)
                 TaxTables(TaxYear)
