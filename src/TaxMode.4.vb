@@ -281,7 +281,7 @@ Partial Public Class TaxMode
             InputValue(i) = 0
         Next i
 
-        For i As Integer = 131 To 140
+        For i As Integer = 131 To 141
             InputValue(i) = 0
         Next i
 

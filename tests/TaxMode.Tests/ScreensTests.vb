@@ -264,4 +264,19 @@ Public Class ScreensTests
         Assert.Equal("", Find(Of TextBox)(form, "txtValue3").Text)
         Assert.Equal(0, Amount(form, "TextTotFedTax"))
     End Sub
+
+    <Fact>
+    Public Sub AClearedCountOfChildrenUnder6IsForgotten()
+        Dim form = StartForm()
+        Dim under6 = Find(Of ComboBox)(form, "dropdownChildrenUnder6")
+        Click(form, "Button2")
+        under6.Text = "2"
+        Click(form, "btnOkExemptions")
+        Click(form, "Button2")
+        under6.Text = ""
+        Click(form, "btnOkExemptions")
+        Assert.Equal(0.0, CType(Member(form, "InputValue"), Double())(141))
+        Assert.Equal("0", Find(Of TextBox)(form, "txtValue2").Text)
+    End Sub
+
 End Class
