@@ -482,10 +482,10 @@ Partial Public Class TaxMode
         TextLumpsum0.Width = CInt(112 * SizeFactor)
 
         TextEIC.Width = CInt(100 * SizeFactor)
-        TextEIC.Width = CInt(112 * SizeFactor)
+        TextEIC0.Width = CInt(112 * SizeFactor)
 
         TextCTC.Width = CInt(100 * SizeFactor)
-        TextCTC.Width = CInt(112 * SizeFactor)
+        TextCTC0.Width = CInt(112 * SizeFactor)
 
         TextCredits.Width = CInt(100 * SizeFactor)
         TextCredits0.Width = CInt(112 * SizeFactor)

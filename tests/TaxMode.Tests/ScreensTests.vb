@@ -279,4 +279,11 @@ Public Class ScreensTests
         Assert.Equal("0", Find(Of TextBox)(form, "txtValue2").Text)
     End Sub
 
+    <Fact>
+    Public Sub TheCreditBoxesTakeTheWidthOfTheOtherResults()
+        Dim form = StartForm()
+        ' The small size keeps the designer's widths: 100 for each result box.
+        Assert.Equal(100, Find(Of TextBox)(form, "TextEIC").Width)
+        Assert.Equal(100, Find(Of TextBox)(form, "TextCTC").Width)
+    End Sub
 End Class
