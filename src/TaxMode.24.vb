@@ -354,9 +354,9 @@ Partial Public Class TaxMode
         lblChildrenUnder18.Left = CInt(41 * SizeFactor)
         lblChildrenUnder18.Top = CInt(50 * SizeFactor)
 
-        chkTunder25.Width = CInt(79 * SizeFactor)
-        chkTunder25.Height = CInt(20 * SizeFactor)
-        chkTunder25.Font = New Font("Arial Narrow", CInt(8 * SizeFactor), FontStyle.Regular)
+        lblChildrenUnder18.Width = CInt(79 * SizeFactor)
+        lblChildrenUnder18.Height = CInt(20 * SizeFactor)
+        lblChildrenUnder18.Font = New Font("Arial Narrow", CInt(8 * SizeFactor), FontStyle.Regular)
 
         dropdownChildrenUnder6.Left = CInt(120 * SizeFactor)
         dropdownChildrenUnder6.Top = CInt(46 * SizeFactor)
@@ -367,9 +367,9 @@ Partial Public Class TaxMode
         lblChildrenUnder6.Left = CInt(155 * SizeFactor)
         lblChildrenUnder6.Top = CInt(50 * SizeFactor)
 
-        chkTunder25.Width = CInt(79 * SizeFactor)
-        chkTunder25.Height = CInt(20 * SizeFactor)
-        chkTunder25.Font = New Font("Arial Narrow", CInt(8 * SizeFactor), FontStyle.Regular)
+        lblChildrenUnder6.Width = CInt(79 * SizeFactor)
+        lblChildrenUnder6.Height = CInt(20 * SizeFactor)
+        lblChildrenUnder6.Font = New Font("Arial Narrow", CInt(8 * SizeFactor), FontStyle.Regular)
 
         ' These eligibility checkboxes stack down the left edge at y 66, 83, 100 and 118. The row
         ' of four at y 138 follows, then the OK and Cancel buttons at y 159.
