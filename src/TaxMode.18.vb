@@ -32,6 +32,8 @@ Partial Public Class TaxMode
             TextRegTax0.Visible = False
             TextSETax0.Visible = False
             TextAMT0.Visible = False
+            TextNIIT0.Visible = False
+            TextMedicareTax0.Visible = False
             TextTotFedTax0.Visible = False
             TextEIC0.Visible = False
             TextCTC0.Visible = False
@@ -59,7 +61,7 @@ Partial Public Class TaxMode
             textRefundOverpaid0.Text = ""
             ' The stored comparison figures are zeroed here so that a later compare starts from a
             ' new snapshot.
-            RefundOverpaid = 0
+            RefundOverpaid0 = 0
             TextDifference.Visible = False
             lblDifference.Visible = False
             Line61Comp0 = 0
