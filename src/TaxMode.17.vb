@@ -232,6 +232,7 @@ Partial Public Class TaxMode
         txtValue7.ForeColor = Color.Black
         txtValue8.ForeColor = Color.Black
         txtValue9.ForeColor = Color.Black
+        txtValue0.ForeColor = Color.Black
     End Sub
     ''' <summary>
     ''' This returns at once. Confirmed is set to 1 or 0 only later, when YES or NO is clicked, so
@@ -243,7 +244,7 @@ Partial Public Class TaxMode
         pnlYesNo.BringToFront()
         btnPnlYesNoYES.Visible = True
         btnPnlYesNoNO.Visible = True
-        btnMsgboxOK.Focus()
+        btnPnlYesNoYES.Focus()
 
     End Sub
     Private Sub btnPnlYesNoYES_Click(sender As Object, e As EventArgs) Handles btnPnlYesNoYES.Click
