@@ -737,8 +737,8 @@ Partial Public Class TaxMode
 
                     DG.Rows(e.RowIndex).ErrorText = "This input must be numeric and positive"
                     e.Cancel = True
-
-                    DG.Rows(e.RowIndex).ErrorText = String.Empty
+                    txtMsgbox.Text = "ERROR: This input must be numeric and positive"
+                    MessageBox()
 
                 End If
 
