@@ -281,7 +281,7 @@ Partial Public Class TaxMode
             InputValue(i) = 0
         Next i
 
-        For i As Integer = 131 To 140
+        For i As Integer = 131 To 141
             InputValue(i) = 0
         Next i
 
@@ -737,8 +737,8 @@ Partial Public Class TaxMode
 
                     DG.Rows(e.RowIndex).ErrorText = "This input must be numeric and positive"
                     e.Cancel = True
-
-                    DG.Rows(e.RowIndex).ErrorText = String.Empty
+                    txtMsgbox.Text = "ERROR: This input must be numeric and positive"
+                    MessageBox()
 
                 End If
 

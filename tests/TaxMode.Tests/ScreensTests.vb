@@ -273,4 +273,26 @@ Public Class ScreensTests
         Assert.Equal(Drawing.Color.White, Find(Of Control)(form, "btnTooltipOptionYes").ForeColor)
         Assert.Equal(Drawing.Color.White, Find(Of Control)(form, "btnStayOnTopNo").ForeColor)
     End Sub
+
+    <Fact>
+    Public Sub AClearedCountOfChildrenUnder6IsForgotten()
+        Dim form = StartForm()
+        Dim under6 = Find(Of ComboBox)(form, "dropdownChildrenUnder6")
+        Click(form, "Button2")
+        under6.Text = "2"
+        Click(form, "btnOkExemptions")
+        Click(form, "Button2")
+        under6.Text = ""
+        Click(form, "btnOkExemptions")
+        Assert.Equal(0.0, CType(Member(form, "InputValue"), Double())(141))
+        Assert.Equal("0", Find(Of TextBox)(form, "txtValue2").Text)
+    End Sub
+
+    <Fact>
+    Public Sub TheCreditBoxesTakeTheWidthOfTheOtherResults()
+        Dim form = StartForm()
+        ' The small size keeps the designer's widths: 100 for each result box.
+        Assert.Equal(100, Find(Of TextBox)(form, "TextEIC").Width)
+        Assert.Equal(100, Find(Of TextBox)(form, "TextCTC").Width)
+    End Sub
 End Class
