@@ -224,10 +224,11 @@ Partial Public Class TaxMode
                         lblDifference.Text = "Refund increased by " & Formatted(ComparedTaxRefund - ComparedTaxRefund0)
                         lblDifference.BackColor = Color.Green
                         lblDifference.ForeColor = Color.White
-                    ElseIf ComparedTaxRefund = 0 Then
-                        lblDifference.Text = "Refund reduced to zero"
+                    ElseIf ComparedTaxRefund = ComparedTaxRefund0 Then
+                        lblDifference.Text = "* No change in tax *"
                         lblDifference.BackColor = Color.Yellow
                         lblDifference.ForeColor = Color.Black
+                        lblDifference.Width = 0
                     ElseIf (ComparedTaxRefund < ComparedTaxRefund0) Then
                         lblDifference.Text = "Refund decreased by " & Formatted(Abs(ComparedTaxRefund - ComparedTaxRefund0))
                         lblDifference.BackColor = Color.Green

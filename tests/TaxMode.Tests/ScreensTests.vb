@@ -176,6 +176,25 @@ Public Class ScreensTests
     End Sub
 
     <Fact>
+    Public Sub F4WithTheFirstRefundAgainShowsNoChange()
+        Dim form = StartForm()
+        TypeInto(form, "txtValue3", "50000")
+        TypeInto(form, "txtValue0", "10000")
+        Press(form, Keys.F4)
+        TypeInto(form, "txtValue0", "11000")
+        Assert.Equal("Refund increased by 1,000", Find(Of Label)(form, "lblDifference").Text)
+        TypeInto(form, "txtValue0", "10000")
+        Assert.Equal("* No change in tax *", Find(Of Label)(form, "lblDifference").Text)
+        ' 2026's summary compares the same way, from a 2026 baseline.
+        Press(form, Keys.F4)
+        Press(form, Keys.F3) : Press(form, Keys.F3)
+        Press(form, Keys.F4)
+        TypeInto(form, "txtValue0", "11000")
+        TypeInto(form, "txtValue0", "10000")
+        Assert.Equal("* No change in tax *", Find(Of Label)(form, "lblDifference").Text)
+    End Sub
+
+    <Fact>
     Public Sub F4KeepsTheFirstTotalAndTheBarShowsTheDifference()
         Dim form = StartForm()
         TypeInto(form, "txtValue3", "50000")
