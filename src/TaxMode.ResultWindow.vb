@@ -14,9 +14,6 @@ Partial Public Class TaxMode
 
         Dim ColSpacing As Double
         Dim LineSpacing As Integer
-        Dim LineStart As Integer
-        Dim Line As Integer
-        Dim LineWithSpacing As Integer
 
         Dim HeadingFields As Integer
         Dim TotalFields As Integer
