@@ -1,4 +1,3 @@
-Imports WindowsApplication1.HelpText
 Imports System.ComponentModel
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports System.Math

@@ -1,9 +1,4 @@
 Option Explicit On
-Imports WindowsApplication1.County.CountyTax
-Imports WindowsApplication1.County.CountyInputs
-Imports WindowsApplication1.txReturnTotal
-Imports WindowsApplication1.TextFieldGotoNext
-Imports WindowsApplication1.txBackupFiles
 Imports Microsoft.Win32
 Imports System.IO
 Imports System.Security.Cryptography

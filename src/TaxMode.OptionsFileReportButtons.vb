@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports System.Web
 Imports System.Data.OleDb
 Imports System.Drawing.Printing
-Imports WindowsApplication1.CButtonLib
+Imports CButtonLib
 Imports System.Management
 Imports System.IO.TextWriter
 Imports System.IO.StreamWriter

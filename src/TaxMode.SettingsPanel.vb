@@ -1,4 +1,3 @@
-Imports WindowsApplication1.DepartmentSettings
 Imports System.Management
 Imports System.IO 'for DriveInfo, and text file saving 8Feb2011
 Imports System.Security.Cryptography 'for MD5 hash, 11Feb2011
