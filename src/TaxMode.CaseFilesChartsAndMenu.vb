@@ -528,7 +528,7 @@ Partial Public Class TaxMode
         If TaxYear = Year3 Then i1 = Year1
         If TaxYear = Year1 Then i1 = Year2
         If TaxYear = Year2 Then i1 = Year3
-        With SwitchYearTo2011F3ToolStripMenuItem
+        With SwitchTaxYearToolStripMenuItem
             ' The Mid statement overwrites four characters starting at position 20, so the caption
             ' must hold the year there.
             Mid(.Text, 20, 4) = Trim(Str(i1))
@@ -554,7 +554,7 @@ Partial Public Class TaxMode
         End If
     End Sub
 
-    Private Sub SwitchYearTo2011F3ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SwitchYearTo2011F3ToolStripMenuItem.Click
+    Private Sub SwitchTaxYearToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SwitchTaxYearToolStripMenuItem.Click
         SwitchYear()
     End Sub
 
@@ -599,7 +599,7 @@ Partial Public Class TaxMode
         If Settings(9) = 0 Then
         End If
     End Sub
-    Private Sub TaxModeFunctioKeys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TaxModeFunctionkeys.Click
+    Private Sub TaxModeFunctionKeys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TaxModeFunctionkeys.Click
         TopMost = 0
         System.Windows.Forms.Help.ShowHelp(Me.Label1, ProgDir + "TaxModeFunctionKeys.htm")
         If Settings(9) = 0 Then

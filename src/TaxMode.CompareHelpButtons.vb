@@ -252,7 +252,7 @@ Partial Public Class TaxMode
         End If
     End Sub
 
-    Private Sub btnQuickDataInput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFAQs.Click
+    Private Sub btnFAQs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFAQs.Click
         TopMost = False
         Help.ShowHelp(Label1, ProgDir & "TaxModeFAQs.htm")
         If Settings(9) = 0 Then

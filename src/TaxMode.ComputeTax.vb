@@ -132,7 +132,7 @@ Partial Public Class TaxMode
         Line1040(85) = Line1040S1(10)
         Line1040(8) = Line1040S1(10)
 
-        Comps_SocialSecrityTax_2026()
+        Comps_SocialSecurityTax_2026()
 
         Item1040(84) = " 6a.Social security benefits"
         Line1040(84) = SSIWorksheetLine(1)
@@ -356,7 +356,7 @@ Partial Public Class TaxMode
         Line1040(85) = Line1040S1(10)
         Line1040(8) = Line1040S1(10)
 
-        Comps_SocialSecrityTax_2025()
+        Comps_SocialSecurityTax_2025()
 
         Item1040(84) = " 6a.Social security benefits"
         Line1040(84) = SSIWorksheetLine(1)

@@ -48,7 +48,7 @@ Partial Public Class TaxMode
     Comps_SETax_2024() : Comps_1040D_2024()
     Item1040(7) = " 7. Capital gain/loss" : Comps_1040S1_Additions_2024()
     Item1040(8) = " 8. Other income" : Line1040(85) = Line1040S1(10) : Line1040(8) = Line1040S1(10)
-    Comps_SocialSecrityTax_2024()
+    Comps_SocialSecurityTax_2024()
     Item1040(84) = " 6a.Social security benefits" : Line1040(84) = SSIWorksheetLine(1)
     Item1040(6) = " 6b.Taxable social security" : Line1040(6) = SSIWorksheetLine(18)
     Item1040(9) = " 9. Total income" : Line1040(9) = Line1040(1) + Line1040(2) + Line1040(3) + Line1040(4) + Line1040(5) _

@@ -64,7 +64,7 @@ Partial Public Class TaxMode
     ''' <summary>
     ''' Only the caption of the current group is restored; its item range is kept.
     ''' </summary>
-    Private Sub btnCaptionChageOrig_Click(sender As Object, e As EventArgs) Handles btnCaptionChageOrig.Click
+    Private Sub btnCaptionChangeOrig_Click(sender As Object, e As EventArgs) Handles btnCaptionChangeOrig.Click
         UserButtonCaption(ButtonGroup) = OrigButtonCaption(ButtonGroup)
         UserCaptionsCustomize()
         CustomizedButtonCaptions()
@@ -72,7 +72,7 @@ Partial Public Class TaxMode
         pnlInputDefaults.Visible = True
     End Sub
 
-    Private Sub btnChangeInputtems_Click(sender As Object, e As EventArgs) Handles btnChangeInputtems.Click
+    Private Sub btnChangeInputItems_Click(sender As Object, e As EventArgs) Handles btnChangeInputItems.Click
         Dim I As Integer
         pnlButtonCaption.Visible = False
         pnlChangeInputItems.Visible = True
@@ -84,9 +84,9 @@ Partial Public Class TaxMode
         ' The labels index InputItem with the stored group bounds, so those bounds must be valid
         ' InputItem indices.
         lblUserStartInChangeItems.Text = InputItem(UserGroup(ButtonGroup, 0))
-        lblUserEndInChageItems.Text = InputItem(UserGroup(ButtonGroup, 1))
-        lblOrigStartInChageItems.Text = InputItem(OrigGroup(ButtonGroup, 0))
-        lblOrigEndInChageItems.Text = InputItem(OrigGroup(ButtonGroup, 1))
+        lblUserEndInChangeItems.Text = InputItem(UserGroup(ButtonGroup, 1))
+        lblOrigStartInChangeItems.Text = InputItem(OrigGroup(ButtonGroup, 0))
+        lblOrigEndInChangeItems.Text = InputItem(OrigGroup(ButtonGroup, 1))
         ListBoxStart.Items.Clear()
         ListBoxEnd.Items.Clear()
         ' Both lists offer items 11 to 150 (140 entries), so InputItem must hold at least 151
@@ -353,7 +353,7 @@ Partial Public Class TaxMode
             SupportDisplay()
         ElseIf lstOptions.SelectedItem Is "Results on IRS tax form lines" Then
             SwitchOffCharts()
-            Call AllOfTheAboveToolStripMenuItem_Click(Nothing, Nothing)
+            Call ToolStripFormAll_Click(Nothing, Nothing)
         ElseIf lstOptions.SelectedItem Is "Full report print" Then
             If IsFree = True Then
                 NotAvailableinFreeVersion()
@@ -453,10 +453,10 @@ Partial Public Class TaxMode
                 Case "agi" : Call lblAGI_Click(Nothing, Nothing)
                 Case "deds" : Call lblDeds_Click(Nothing, Nothing)
                 Case "qbid" : Call lblqbid_Click(Nothing, Nothing)
-                Case "exemps" : Call lblDExemps_Click(Nothing, Nothing)
+                Case "exemps" : Call lblExemps_Click(Nothing, Nothing)
                 Case "ti" : Call lblTI_Click(Nothing, Nothing)
                 Case "regtax" : Call lblRegTax_Click(Nothing, Nothing)
-                Case "netfedtax" : Call lblNetFedTax_Click(Nothing, Nothing)
+                Case "netfedtax" : Call lblTotFedTax_Click(Nothing, Nothing)
                 Case "bracket" : Call TaxBracketText_Click(Nothing, Nothing)
                 Case "amt" : Call lblAMT_Click(Nothing, Nothing)
                 Case "se" : Call lblSETax_Click(Nothing, Nothing)

@@ -17,15 +17,15 @@ Partial Class TaxMode
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents btnCaptionChangeOK As System.Windows.Forms.Button
     Friend WithEvents btnCaptionChangeCancel As System.Windows.Forms.Button
-    Friend WithEvents btnCaptionChageOrig As System.Windows.Forms.Button
+    Friend WithEvents btnCaptionChangeOrig As System.Windows.Forms.Button
     Friend WithEvents lblCurrentCaption As System.Windows.Forms.Label
     Friend WithEvents lblOrigCaption As System.Windows.Forms.Label
-    Friend WithEvents lblCahngeCaptionTo As System.Windows.Forms.Label
+    Friend WithEvents lblChangeCaptionTo As System.Windows.Forms.Label
     Friend WithEvents lblCurrentCaptionValue As System.Windows.Forms.Label
     Friend WithEvents lblOrigCaptionValue As System.Windows.Forms.Label
     Friend WithEvents NewCaptionText As System.Windows.Forms.TextBox
     Friend WithEvents lblCaptionLengthLimit As System.Windows.Forms.Label
-    Friend WithEvents btnChangeInputtems As System.Windows.Forms.Button
+    Friend WithEvents btnChangeInputItems As System.Windows.Forms.Button
     Friend WithEvents pnlButtonCaption As System.Windows.Forms.Panel
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents btnOKChangeInputItem As System.Windows.Forms.Button
@@ -43,16 +43,16 @@ Partial Class TaxMode
     Friend WithEvents btnOkInChangeItems As System.Windows.Forms.Button
     Friend WithEvents btnCancelInChangeItems As System.Windows.Forms.Button
     Friend WithEvents btnOrigInChangeItems As System.Windows.Forms.Button
-    Friend WithEvents lblCurrentInChageItems As System.Windows.Forms.Label
-    Friend WithEvents lblOriginalInChageItems As System.Windows.Forms.Label
-    Friend WithEvents lblChangeToInChageItems As System.Windows.Forms.Label
+    Friend WithEvents lblCurrentInChangeItems As System.Windows.Forms.Label
+    Friend WithEvents lblOriginalInChangeItems As System.Windows.Forms.Label
+    Friend WithEvents lblChangeToInChangeItems As System.Windows.Forms.Label
     Friend WithEvents ListBoxStart As System.Windows.Forms.ListBox
     Friend WithEvents lblUserStartInChangeItems As System.Windows.Forms.Label
-    Friend WithEvents lblOrigStartInChageItems As System.Windows.Forms.Label
+    Friend WithEvents lblOrigStartInChangeItems As System.Windows.Forms.Label
     Friend WithEvents lblFirstItemInChangeItems As System.Windows.Forms.Label
     Friend WithEvents lblLastItemInChangeItems As System.Windows.Forms.Label
-    Friend WithEvents lblUserEndInChageItems As System.Windows.Forms.Label
-    Friend WithEvents lblOrigEndInChageItems As System.Windows.Forms.Label
+    Friend WithEvents lblUserEndInChangeItems As System.Windows.Forms.Label
+    Friend WithEvents lblOrigEndInChangeItems As System.Windows.Forms.Label
     Friend WithEvents ListBoxEnd As System.Windows.Forms.ListBox
     Friend WithEvents lblButtonNameInChangeItems As System.Windows.Forms.Label
     Friend WithEvents pnlChangeInputItems As System.Windows.Forms.Panel

@@ -100,7 +100,7 @@ Partial Class TaxMode
         Me.ToolStripFormAll = New System.Windows.Forms.ToolStripMenuItem()
         Me.TurnStaticCompareOnToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TurnDynamicCompareOnToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SwitchYearTo2011F3ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SwitchTaxYearToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TaxModeOverview = New System.Windows.Forms.ToolStripMenuItem()
         Me.TaxModeUsingTaxModeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TaxModeFunctionkeys = New System.Windows.Forms.ToolStripMenuItem()
@@ -149,16 +149,16 @@ Partial Class TaxMode
         Me.lblInactiveCode = New System.Windows.Forms.Label()
         Me.pnlActivationCodeOK = New System.Windows.Forms.Panel()
         Me.btnActivationCodeSuccessful = New System.Windows.Forms.Button()
-        Me.lblActivationCoddeSuccessful = New System.Windows.Forms.Label()
-        Me.lblActivaltionCode = New System.Windows.Forms.Label()
+        Me.lblActivationCodeSuccessful = New System.Windows.Forms.Label()
+        Me.lblActivationOKPanelTop = New System.Windows.Forms.Label()
         Me.pnlButtonCaption = New System.Windows.Forms.Panel()
         Me.btnCaptionChangeOK = New System.Windows.Forms.Button()
         Me.btnCaptionChangeCancel = New System.Windows.Forms.Button()
-        Me.btnCaptionChageOrig = New System.Windows.Forms.Button()
-        Me.btnChangeInputtems = New System.Windows.Forms.Button()
+        Me.btnCaptionChangeOrig = New System.Windows.Forms.Button()
+        Me.btnChangeInputItems = New System.Windows.Forms.Button()
         Me.NewCaptionText = New System.Windows.Forms.TextBox()
         Me.lblCaptionLengthLimit = New System.Windows.Forms.Label()
-        Me.lblCahngeCaptionTo = New System.Windows.Forms.Label()
+        Me.lblChangeCaptionTo = New System.Windows.Forms.Label()
         Me.lblOrigCaptionValue = New System.Windows.Forms.Label()
         Me.lblOrigCaption = New System.Windows.Forms.Label()
         Me.lblCurrentCaptionValue = New System.Windows.Forms.Label()
@@ -182,13 +182,13 @@ Partial Class TaxMode
         Me.btnOrigInChangeItems = New System.Windows.Forms.Button()
         Me.ListBoxStart = New System.Windows.Forms.ListBox()
         Me.ListBoxEnd = New System.Windows.Forms.ListBox()
-        Me.lblOrigStartInChageItems = New System.Windows.Forms.Label()
-        Me.lblOrigEndInChageItems = New System.Windows.Forms.Label()
+        Me.lblOrigStartInChangeItems = New System.Windows.Forms.Label()
+        Me.lblOrigEndInChangeItems = New System.Windows.Forms.Label()
         Me.lblUserStartInChangeItems = New System.Windows.Forms.Label()
-        Me.lblUserEndInChageItems = New System.Windows.Forms.Label()
-        Me.lblChangeToInChageItems = New System.Windows.Forms.Label()
-        Me.lblOriginalInChageItems = New System.Windows.Forms.Label()
-        Me.lblCurrentInChageItems = New System.Windows.Forms.Label()
+        Me.lblUserEndInChangeItems = New System.Windows.Forms.Label()
+        Me.lblChangeToInChangeItems = New System.Windows.Forms.Label()
+        Me.lblOriginalInChangeItems = New System.Windows.Forms.Label()
+        Me.lblCurrentInChangeItems = New System.Windows.Forms.Label()
         Me.lblFirstItemInChangeItems = New System.Windows.Forms.Label()
         Me.lblLastItemInChangeItems = New System.Windows.Forms.Label()
         Me.lblButtonNameInChangeItems = New System.Windows.Forms.Label()
@@ -885,8 +885,8 @@ Partial Class TaxMode
         Me.pnlActivationCodeOK.BackColor = System.Drawing.Color.WhiteSmoke
         Me.pnlActivationCodeOK.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pnlActivationCodeOK.Controls.Add(Me.btnActivationCodeSuccessful)
-        Me.pnlActivationCodeOK.Controls.Add(Me.lblActivationCoddeSuccessful)
-        Me.pnlActivationCodeOK.Controls.Add(Me.lblActivaltionCode)
+        Me.pnlActivationCodeOK.Controls.Add(Me.lblActivationCodeSuccessful)
+        Me.pnlActivationCodeOK.Controls.Add(Me.lblActivationOKPanelTop)
         Me.pnlActivationCodeOK.Location = New System.Drawing.Point(5, 332)
         Me.pnlActivationCodeOK.Name = "pnlActivationCodeOK"
         Me.pnlActivationCodeOK.Size = New System.Drawing.Size(310, 182)
@@ -902,28 +902,28 @@ Partial Class TaxMode
         Me.btnActivationCodeSuccessful.Text = "OK"
         Me.btnActivationCodeSuccessful.UseVisualStyleBackColor = True
         '
-        'lblActivationCoddeSuccessful
+        'lblActivationCodeSuccessful
         '
-        Me.lblActivationCoddeSuccessful.AutoSize = False
-        Me.lblActivationCoddeSuccessful.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblActivationCoddeSuccessful.ForeColor = System.Drawing.Color.Green
-        Me.lblActivationCoddeSuccessful.Location = New System.Drawing.Point(0, 70)
-        Me.lblActivationCoddeSuccessful.Name = "lblActivationCoddeSuccessful"
-        Me.lblActivationCoddeSuccessful.Size = New System.Drawing.Size(308, 24)
-        Me.lblActivationCoddeSuccessful.Text = "Activation successful"
-        Me.lblActivationCoddeSuccessful.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.lblActivationCodeSuccessful.AutoSize = False
+        Me.lblActivationCodeSuccessful.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblActivationCodeSuccessful.ForeColor = System.Drawing.Color.Green
+        Me.lblActivationCodeSuccessful.Location = New System.Drawing.Point(0, 70)
+        Me.lblActivationCodeSuccessful.Name = "lblActivationCodeSuccessful"
+        Me.lblActivationCodeSuccessful.Size = New System.Drawing.Size(308, 24)
+        Me.lblActivationCodeSuccessful.Text = "Activation successful"
+        Me.lblActivationCodeSuccessful.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'lblActivaltionCode
+        'lblActivationOKPanelTop
         '
-        Me.lblActivaltionCode.AutoSize = False
-        Me.lblActivaltionCode.BackColor = System.Drawing.Color.SteelBlue
-        Me.lblActivaltionCode.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblActivaltionCode.ForeColor = System.Drawing.Color.White
-        Me.lblActivaltionCode.Location = New System.Drawing.Point(0, 0)
-        Me.lblActivaltionCode.Name = "lblActivaltionCode"
-        Me.lblActivaltionCode.Size = New System.Drawing.Size(308, 22)
-        Me.lblActivaltionCode.Text = "Premium activation"
-        Me.lblActivaltionCode.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.lblActivationOKPanelTop.AutoSize = False
+        Me.lblActivationOKPanelTop.BackColor = System.Drawing.Color.SteelBlue
+        Me.lblActivationOKPanelTop.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblActivationOKPanelTop.ForeColor = System.Drawing.Color.White
+        Me.lblActivationOKPanelTop.Location = New System.Drawing.Point(0, 0)
+        Me.lblActivationOKPanelTop.Name = "lblActivationOKPanelTop"
+        Me.lblActivationOKPanelTop.Size = New System.Drawing.Size(308, 22)
+        Me.lblActivationOKPanelTop.Text = "Premium activation"
+        Me.lblActivationOKPanelTop.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'pnlButtonCaption
         '
@@ -931,11 +931,11 @@ Partial Class TaxMode
         Me.pnlButtonCaption.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pnlButtonCaption.Controls.Add(Me.btnCaptionChangeOK)
         Me.pnlButtonCaption.Controls.Add(Me.btnCaptionChangeCancel)
-        Me.pnlButtonCaption.Controls.Add(Me.btnCaptionChageOrig)
-        Me.pnlButtonCaption.Controls.Add(Me.btnChangeInputtems)
+        Me.pnlButtonCaption.Controls.Add(Me.btnCaptionChangeOrig)
+        Me.pnlButtonCaption.Controls.Add(Me.btnChangeInputItems)
         Me.pnlButtonCaption.Controls.Add(Me.NewCaptionText)
         Me.pnlButtonCaption.Controls.Add(Me.lblCaptionLengthLimit)
-        Me.pnlButtonCaption.Controls.Add(Me.lblCahngeCaptionTo)
+        Me.pnlButtonCaption.Controls.Add(Me.lblChangeCaptionTo)
         Me.pnlButtonCaption.Controls.Add(Me.lblOrigCaptionValue)
         Me.pnlButtonCaption.Controls.Add(Me.lblOrigCaption)
         Me.pnlButtonCaption.Controls.Add(Me.lblCurrentCaptionValue)
@@ -965,23 +965,23 @@ Partial Class TaxMode
         Me.btnCaptionChangeCancel.Text = "Cancel"
         Me.btnCaptionChangeCancel.UseVisualStyleBackColor = True
         '
-        'btnCaptionChageOrig
+        'btnCaptionChangeOrig
         '
-        Me.btnCaptionChageOrig.Location = New System.Drawing.Point(156, 150)
-        Me.btnCaptionChageOrig.Name = "btnCaptionChageOrig"
-        Me.btnCaptionChageOrig.Size = New System.Drawing.Size(70, 26)
-        Me.btnCaptionChageOrig.TabIndex = 2
-        Me.btnCaptionChageOrig.Text = "Original"
-        Me.btnCaptionChageOrig.UseVisualStyleBackColor = True
+        Me.btnCaptionChangeOrig.Location = New System.Drawing.Point(156, 150)
+        Me.btnCaptionChangeOrig.Name = "btnCaptionChangeOrig"
+        Me.btnCaptionChangeOrig.Size = New System.Drawing.Size(70, 26)
+        Me.btnCaptionChangeOrig.TabIndex = 2
+        Me.btnCaptionChangeOrig.Text = "Original"
+        Me.btnCaptionChangeOrig.UseVisualStyleBackColor = True
         '
-        'btnChangeInputtems
+        'btnChangeInputItems
         '
-        Me.btnChangeInputtems.Location = New System.Drawing.Point(232, 150)
-        Me.btnChangeInputtems.Name = "btnChangeInputtems"
-        Me.btnChangeInputtems.Size = New System.Drawing.Size(74, 26)
-        Me.btnChangeInputtems.TabIndex = 3
-        Me.btnChangeInputtems.Text = "Input items"
-        Me.btnChangeInputtems.UseVisualStyleBackColor = True
+        Me.btnChangeInputItems.Location = New System.Drawing.Point(232, 150)
+        Me.btnChangeInputItems.Name = "btnChangeInputItems"
+        Me.btnChangeInputItems.Size = New System.Drawing.Size(74, 26)
+        Me.btnChangeInputItems.TabIndex = 3
+        Me.btnChangeInputItems.Text = "Input items"
+        Me.btnChangeInputItems.UseVisualStyleBackColor = True
         '
         'NewCaptionText
         '
@@ -999,12 +999,12 @@ Partial Class TaxMode
         Me.lblCaptionLengthLimit.Name = "lblCaptionLengthLimit"
         Me.lblCaptionLengthLimit.Text = "(13 characters at most)"
         '
-        'lblCahngeCaptionTo
+        'lblChangeCaptionTo
         '
-        Me.lblCahngeCaptionTo.AutoSize = True
-        Me.lblCahngeCaptionTo.Location = New System.Drawing.Point(6, 73)
-        Me.lblCahngeCaptionTo.Name = "lblCahngeCaptionTo"
-        Me.lblCahngeCaptionTo.Text = "New caption:"
+        Me.lblChangeCaptionTo.AutoSize = True
+        Me.lblChangeCaptionTo.Location = New System.Drawing.Point(6, 73)
+        Me.lblChangeCaptionTo.Name = "lblChangeCaptionTo"
+        Me.lblChangeCaptionTo.Text = "New caption:"
         '
         'lblOrigCaptionValue
         '
@@ -1177,13 +1177,13 @@ Partial Class TaxMode
         Me.pnlChangeInputItems.Controls.Add(Me.btnOrigInChangeItems)
         Me.pnlChangeInputItems.Controls.Add(Me.ListBoxStart)
         Me.pnlChangeInputItems.Controls.Add(Me.ListBoxEnd)
-        Me.pnlChangeInputItems.Controls.Add(Me.lblOrigStartInChageItems)
-        Me.pnlChangeInputItems.Controls.Add(Me.lblOrigEndInChageItems)
+        Me.pnlChangeInputItems.Controls.Add(Me.lblOrigStartInChangeItems)
+        Me.pnlChangeInputItems.Controls.Add(Me.lblOrigEndInChangeItems)
         Me.pnlChangeInputItems.Controls.Add(Me.lblUserStartInChangeItems)
-        Me.pnlChangeInputItems.Controls.Add(Me.lblUserEndInChageItems)
-        Me.pnlChangeInputItems.Controls.Add(Me.lblChangeToInChageItems)
-        Me.pnlChangeInputItems.Controls.Add(Me.lblOriginalInChageItems)
-        Me.pnlChangeInputItems.Controls.Add(Me.lblCurrentInChageItems)
+        Me.pnlChangeInputItems.Controls.Add(Me.lblUserEndInChangeItems)
+        Me.pnlChangeInputItems.Controls.Add(Me.lblChangeToInChangeItems)
+        Me.pnlChangeInputItems.Controls.Add(Me.lblOriginalInChangeItems)
+        Me.pnlChangeInputItems.Controls.Add(Me.lblCurrentInChangeItems)
         Me.pnlChangeInputItems.Controls.Add(Me.lblFirstItemInChangeItems)
         Me.pnlChangeInputItems.Controls.Add(Me.lblLastItemInChangeItems)
         Me.pnlChangeInputItems.Controls.Add(Me.lblButtonNameInChangeItems)
@@ -1237,25 +1237,25 @@ Partial Class TaxMode
         Me.ListBoxEnd.Size = New System.Drawing.Size(116, 43)
         Me.ListBoxEnd.TabIndex = 4
         '
-        'lblOrigStartInChageItems
+        'lblOrigStartInChangeItems
         '
-        Me.lblOrigStartInChageItems.AutoSize = False
-        Me.lblOrigStartInChageItems.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblOrigStartInChageItems.Location = New System.Drawing.Point(70, 70)
-        Me.lblOrigStartInChageItems.Name = "lblOrigStartInChageItems"
-        Me.lblOrigStartInChageItems.Size = New System.Drawing.Size(116, 26)
-        Me.lblOrigStartInChageItems.Text = ""
-        Me.lblOrigStartInChageItems.UseMnemonic = False
+        Me.lblOrigStartInChangeItems.AutoSize = False
+        Me.lblOrigStartInChangeItems.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblOrigStartInChangeItems.Location = New System.Drawing.Point(70, 70)
+        Me.lblOrigStartInChangeItems.Name = "lblOrigStartInChangeItems"
+        Me.lblOrigStartInChangeItems.Size = New System.Drawing.Size(116, 26)
+        Me.lblOrigStartInChangeItems.Text = ""
+        Me.lblOrigStartInChangeItems.UseMnemonic = False
         '
-        'lblOrigEndInChageItems
+        'lblOrigEndInChangeItems
         '
-        Me.lblOrigEndInChageItems.AutoSize = False
-        Me.lblOrigEndInChageItems.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblOrigEndInChageItems.Location = New System.Drawing.Point(190, 70)
-        Me.lblOrigEndInChageItems.Name = "lblOrigEndInChageItems"
-        Me.lblOrigEndInChageItems.Size = New System.Drawing.Size(116, 26)
-        Me.lblOrigEndInChageItems.Text = ""
-        Me.lblOrigEndInChageItems.UseMnemonic = False
+        Me.lblOrigEndInChangeItems.AutoSize = False
+        Me.lblOrigEndInChangeItems.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblOrigEndInChangeItems.Location = New System.Drawing.Point(190, 70)
+        Me.lblOrigEndInChangeItems.Name = "lblOrigEndInChangeItems"
+        Me.lblOrigEndInChangeItems.Size = New System.Drawing.Size(116, 26)
+        Me.lblOrigEndInChangeItems.Text = ""
+        Me.lblOrigEndInChangeItems.UseMnemonic = False
         '
         'lblUserStartInChangeItems
         '
@@ -1267,36 +1267,36 @@ Partial Class TaxMode
         Me.lblUserStartInChangeItems.Text = ""
         Me.lblUserStartInChangeItems.UseMnemonic = False
         '
-        'lblUserEndInChageItems
+        'lblUserEndInChangeItems
         '
-        Me.lblUserEndInChageItems.AutoSize = False
-        Me.lblUserEndInChageItems.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblUserEndInChageItems.Location = New System.Drawing.Point(190, 42)
-        Me.lblUserEndInChageItems.Name = "lblUserEndInChageItems"
-        Me.lblUserEndInChageItems.Size = New System.Drawing.Size(116, 26)
-        Me.lblUserEndInChageItems.Text = ""
-        Me.lblUserEndInChageItems.UseMnemonic = False
+        Me.lblUserEndInChangeItems.AutoSize = False
+        Me.lblUserEndInChangeItems.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblUserEndInChangeItems.Location = New System.Drawing.Point(190, 42)
+        Me.lblUserEndInChangeItems.Name = "lblUserEndInChangeItems"
+        Me.lblUserEndInChangeItems.Size = New System.Drawing.Size(116, 26)
+        Me.lblUserEndInChangeItems.Text = ""
+        Me.lblUserEndInChangeItems.UseMnemonic = False
         '
-        'lblChangeToInChageItems
+        'lblChangeToInChangeItems
         '
-        Me.lblChangeToInChageItems.AutoSize = True
-        Me.lblChangeToInChageItems.Location = New System.Drawing.Point(4, 100)
-        Me.lblChangeToInChageItems.Name = "lblChangeToInChageItems"
-        Me.lblChangeToInChageItems.Text = "Change to:"
+        Me.lblChangeToInChangeItems.AutoSize = True
+        Me.lblChangeToInChangeItems.Location = New System.Drawing.Point(4, 100)
+        Me.lblChangeToInChangeItems.Name = "lblChangeToInChangeItems"
+        Me.lblChangeToInChangeItems.Text = "Change to:"
         '
-        'lblOriginalInChageItems
+        'lblOriginalInChangeItems
         '
-        Me.lblOriginalInChageItems.AutoSize = True
-        Me.lblOriginalInChageItems.Location = New System.Drawing.Point(4, 70)
-        Me.lblOriginalInChageItems.Name = "lblOriginalInChageItems"
-        Me.lblOriginalInChageItems.Text = "Original:"
+        Me.lblOriginalInChangeItems.AutoSize = True
+        Me.lblOriginalInChangeItems.Location = New System.Drawing.Point(4, 70)
+        Me.lblOriginalInChangeItems.Name = "lblOriginalInChangeItems"
+        Me.lblOriginalInChangeItems.Text = "Original:"
         '
-        'lblCurrentInChageItems
+        'lblCurrentInChangeItems
         '
-        Me.lblCurrentInChageItems.AutoSize = True
-        Me.lblCurrentInChageItems.Location = New System.Drawing.Point(4, 42)
-        Me.lblCurrentInChageItems.Name = "lblCurrentInChageItems"
-        Me.lblCurrentInChageItems.Text = "Current:"
+        Me.lblCurrentInChangeItems.AutoSize = True
+        Me.lblCurrentInChangeItems.Location = New System.Drawing.Point(4, 42)
+        Me.lblCurrentInChangeItems.Name = "lblCurrentInChangeItems"
+        Me.lblCurrentInChangeItems.Text = "Current:"
         '
         'lblFirstItemInChangeItems
         '
@@ -4200,7 +4200,7 @@ Partial Class TaxMode
         '
         'AnalysisToolStripMenuItem
         '
-        Me.AnalysisToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TurnStaticCompareOnToolStripMenuItem, Me.TurnDynamicCompareOnToolStripMenuItem, Me.SwitchYearTo2011F3ToolStripMenuItem})
+        Me.AnalysisToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TurnStaticCompareOnToolStripMenuItem, Me.TurnDynamicCompareOnToolStripMenuItem, Me.SwitchTaxYearToolStripMenuItem})
         Me.AnalysisToolStripMenuItem.Name = "AnalysisToolStripMenuItem"
         Me.AnalysisToolStripMenuItem.Padding = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.AnalysisToolStripMenuItem.Size = New System.Drawing.Size(64, 20)
@@ -4218,11 +4218,11 @@ Partial Class TaxMode
         Me.TurnDynamicCompareOnToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
         Me.TurnDynamicCompareOnToolStripMenuItem.Text = "Turn dynamic compare on  (F5)"
         '
-        'SwitchYearTo2011F3ToolStripMenuItem
+        'SwitchTaxYearToolStripMenuItem
         '
-        Me.SwitchYearTo2011F3ToolStripMenuItem.Name = "SwitchYearTo2011F3ToolStripMenuItem"
-        Me.SwitchYearTo2011F3ToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
-        Me.SwitchYearTo2011F3ToolStripMenuItem.Text = "Switch tax year to 2024  (F3)"
+        Me.SwitchTaxYearToolStripMenuItem.Name = "SwitchTaxYearToolStripMenuItem"
+        Me.SwitchTaxYearToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
+        Me.SwitchTaxYearToolStripMenuItem.Text = "Switch tax year to 2024  (F3)"
         '
         'HelpToolStripMenuItem
         '

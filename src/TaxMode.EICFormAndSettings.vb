@@ -57,7 +57,7 @@ Partial Public Class TaxMode
 
     End Sub
 
-    Private Sub AllOfTheAboveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ToolStripFormAll.Click
+    Private Sub ToolStripFormAll_Click(sender As Object, e As EventArgs) Handles ToolStripFormAll.Click
         ' Setting the flag before calling each form handler makes every handler append to the
         ' shared text t instead of replacing it. Clearing t first keeps the last report out of the
         ' combined one. The call order below is the order of sections in the combined report.

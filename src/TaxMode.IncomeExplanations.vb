@@ -520,7 +520,7 @@ Partial Public Class TaxMode
 
     End Sub
 
-    Private Sub lblDExemps_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TextExemps.Click, lblExemps.Click
+    Private Sub lblExemps_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TextExemps.Click, lblExemps.Click
 
     End Sub
 

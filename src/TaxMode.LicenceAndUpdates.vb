@@ -506,7 +506,7 @@ Partial Public Class TaxMode
                 btnSettings_ClickButtonArea(Nothing, Nothing)
             End If
         Else
-            If Settings(12) = 0 And updatesAvalability Then
+            If Settings(12) = 0 And updatesAvailability Then
                 Me.lblBodyMessage.Text = "Please wait for newer version instalation to start"
                 Dim UpdaterExe As String = ProgDir & "txUpdater.exe"
                 Dim wUpdatesURL As String = "https://www.vendor.example/Updates/"
@@ -535,12 +535,12 @@ Partial Public Class TaxMode
 
     Private Sub timerUpd_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerUpd.Tick
         chkUpdates()
-        If automaticUpdates And updatesAvalability Then
+        If automaticUpdates And updatesAvailability Then
             If Not bw.IsBusy = True Then
                 bw.RunWorkerAsync()
             End If
         End If
-        If updatesAvalability Then
+        If updatesAvailability Then
             Me.txUpdates.Visible = True
         Else
             Me.txUpdates.Visible = False

@@ -25,7 +25,7 @@ Partial Class TaxMode
     Friend WithEvents AnalysisToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TurnStaticCompareOnToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TurnDynamicCompareOnToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SwitchYearTo2011F3ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SwitchTaxYearToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents lblVerNumber As System.Windows.Forms.Label
     Friend WithEvents lblVer As System.Windows.Forms.Label
     Friend WithEvents btnOptionsx As System.Windows.Forms.Button

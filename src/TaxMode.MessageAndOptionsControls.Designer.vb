@@ -1,8 +1,8 @@
 Partial Class TaxMode
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents lblActivationCoddeSuccessful As System.Windows.Forms.Label
-    Friend WithEvents lblActivaltionCode As System.Windows.Forms.Label
+    Friend WithEvents lblActivationCodeSuccessful As System.Windows.Forms.Label
+    Friend WithEvents lblActivationOKPanelTop As System.Windows.Forms.Label
     Friend WithEvents lblNeedActivation As System.Windows.Forms.Label
     Friend WithEvents lblActivationCodeValue As System.Windows.Forms.Label
     Friend WithEvents QuickDataEntryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

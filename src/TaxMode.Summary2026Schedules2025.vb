@@ -428,7 +428,7 @@ Partial Public Class TaxMode
             Line1040(7) = 0
         End If
     End Sub
-    Sub Comps_SocialSecrityTax_2025()
+    Sub Comps_SocialSecurityTax_2025()
         SSIWorksheetItem(1) = " 1. Social Security income"
         SSIWorksheetLine(1) = InputValue(37)
         SSIWorksheetItem(2) = " 2. Half of Line 1"
@@ -453,7 +453,7 @@ Partial Public Class TaxMode
             SSIWorksheetItem(7) = " 7. Line 5-line 6"
             SSIWorksheetLine(7) = SSIWorksheetLine(5) - SSIWorksheetLine(6)
             SSIWorksheetItem(8) = " 8. Threshold"
-            SSIWorksheetLine(8) = SSITheshold()
+            SSIWorksheetLine(8) = SSIThreshold()
             SSIWorksheetItem(9) = " 9. Line 7 - Line 8"
             SSIWorksheetLine(9) = PositiveOnly(Abs(SSIWorksheetLine(7)) - Abs(SSIWorksheetLine(8)))
             If SSIWorksheetLine(9) = 0 Then

@@ -3,7 +3,7 @@ Imports CButtonLib
 Partial Public Class TaxMode
     Inherits System.Windows.Forms.Form
 
-    Private Sub lblNetFedTax_Click(sender As System.Object, e As System.EventArgs) Handles TextTotFedTax.Click, lblTotFedTax.Click
+    Private Sub lblTotFedTax_Click(sender As System.Object, e As System.EventArgs) Handles TextTotFedTax.Click, lblTotFedTax.Click
 
         Dim i As Integer
         Dim s1 As String = ""

@@ -291,9 +291,9 @@ Partial Public Class TaxMode
     ''' <summary>
     ''' These read the TaxYear member and return 0 before 2017.
     ''' </summary>
-    Public Function SSITheshold() As Double
+    Public Function SSIThreshold() As Double
         If TaxYear >= 2017 Then
-            SSITheshold = BaseOnFilingStatus(25000, 32000, 25000, 25000, 32000)
+            SSIThreshold = BaseOnFilingStatus(25000, 32000, 25000, 25000, 32000)
         End If
     End Function
     Public Function SSIexclusion() As Double

@@ -132,7 +132,7 @@ Partial Public Class TaxMode
     Dim FilePath As String
     Dim AddOnDeduction As Double
     Dim ExpirationDate As String
-    Dim updatesAvalability As Boolean
+    Dim updatesAvailability As Boolean
     Dim automaticUpdates As Boolean
     Dim ActivationCode As String
     Dim blnDownloadCompleted As Boolean

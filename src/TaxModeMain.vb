@@ -47,7 +47,7 @@ Partial Public Class TaxMode
                 pos = tmp.IndexOf("-")
                 tmp = tmp.Substring(4, pos - 4)
                 If tmp <> CurrentVersion.ToString Then
-                    updatesAvalability = True
+                    updatesAvailability = True
                     Return True
                 End If
             End If
@@ -61,7 +61,7 @@ Partial Public Class TaxMode
         objtmpWriter.Close()
         Dim updaterProcess As Process
 
-        If updatesAvalability And automaticUpdates Then
+        If updatesAvailability And automaticUpdates Then
             Dim updaterFile As String
             updaterFile = ProgDir & "txUpdater.exe"
             updaterProcess = Process.Start(updaterFile)

@@ -249,7 +249,7 @@ Public Class ScreensTests
         Assert.Contains("U.S. INDIVIDUAL INCOME TAX RETURN", support.Text)
         Assert.Contains("3,965", support.Text)
         Dim analysis = CType(Member(form, "AnalysisToolStripMenuItem"), ToolStripMenuItem)
-        Dim switchYear = CType(Member(form, "SwitchYearTo2011F3ToolStripMenuItem"), ToolStripMenuItem)
+        Dim switchYear = CType(Member(form, "SwitchTaxYearToolStripMenuItem"), ToolStripMenuItem)
         analysis.PerformClick()
         Assert.Equal("Switch tax year to 2024  (F3)", switchYear.Text)
         switchYear.PerformClick()
