@@ -398,26 +398,24 @@ Partial Public Class TaxMode
         ' ReDim without Preserve zeroes every simplified-form line, so a previous Comps_8995_2024
         ' run leaves nothing behind.
         ReDim Line8995(20)
-        ' All of these are Integer. A Temp slot of 0 means free. Slot 0 is never filled, so the
+        ' All of these are Integer. A QBIInput slot of 0 means free. Slot 0 is never filled, so the
         ' arrays are used from index 1.
-        Dim i, Entity, Temp(6), TempW2(6), TempBasis(6) As Integer
-        Dim TempQBI As Double
-        Dim PosType, PercToTHresh, ReducAMount As Double
+        Dim i, Entity, QBIInput(6), W2WagesInput(6), BasisInput(6) As Integer
+        Dim Phase_Percentage, PercentPhase As Double
 
-        TempQBI = InputValue(12) + InputValue(13) + InputValue(17) + InputValue(18) + InputValue(41)
         ' Entities(0) counts the positive QBI inputs, and Entities(1..n) holds a 0/1 flag per
-        ' entity. Temp gets its next free slot in the same pass, so Temp(i), TempW2(i) and
-        ' TempBasis(i) always belong to Entities(i), in input order 12, 13, 17, 18, 41.
+        ' entity. QBIInput gets its next free slot in the same pass, so QBIInput(i), W2WagesInput(i) and
+        ' BasisInput(i) always belong to Entities(i), in input order 12, 13, 17, 18, 41.
         Entities(0) = 0
 
         If InputValue(12) > 0 Then
             Entities(0) = Entities(0) + 1
             Entities(Entities(0)) = 1
             For i = 1 To 5
-                If Temp(i) = 0 Then
-                    Temp(i) = 12
-                    TempBasis(i) = 45
-                    TempW2(i) = 46
+                If QBIInput(i) = 0 Then
+                    QBIInput(i) = 12
+                    BasisInput(i) = 45
+                    W2WagesInput(i) = 46
                     Exit For
                 End If
             Next
@@ -427,10 +425,10 @@ Partial Public Class TaxMode
             Entities(0) = Entities(0) + 1
             Entities(Entities(0)) = 0
             For i = 1 To 5
-                If Temp(i) = 0 Then
-                    Temp(i) = 13
-                    TempBasis(i) = 47
-                    TempW2(i) = 48
+                If QBIInput(i) = 0 Then
+                    QBIInput(i) = 13
+                    BasisInput(i) = 47
+                    W2WagesInput(i) = 48
                     Exit For
                 End If
             Next
@@ -440,10 +438,10 @@ Partial Public Class TaxMode
             Entities(0) = Entities(0) + 1
             Entities(Entities(0)) = 1
             For i = 1 To 5
-                If Temp(i) = 0 Then
-                    Temp(i) = 17
-                    TempBasis(i) = 49
-                    TempW2(i) = 50
+                If QBIInput(i) = 0 Then
+                    QBIInput(i) = 17
+                    BasisInput(i) = 49
+                    W2WagesInput(i) = 50
                     Exit For
                 End If
             Next
@@ -453,56 +451,53 @@ Partial Public Class TaxMode
             Entities(0) = Entities(0) + 1
             Entities(Entities(0)) = 0
             For i = 1 To 5
-                If Temp(i) = 0 Then
-                    Temp(i) = 18
-                    TempBasis(i) = 51
-                    TempW2(i) = 52
+                If QBIInput(i) = 0 Then
+                    QBIInput(i) = 18
+                    BasisInput(i) = 51
+                    W2WagesInput(i) = 52
                     Exit For
                 End If
             Next
         End If
 
-        ' Input 41 gets no basis or W-2 index, so its TempBasis and TempW2 stay 0.
+        ' Input 41 gets no basis or W-2 index, so its BasisInput and W2WagesInput stay 0.
         If InputValue(41) > 0 Then
             Entities(0) = Entities(0) + 1
             Entities(Entities(0)) = 0
             For i = 1 To 5
-                If Temp(i) = 0 Then
-                    Temp(i) = 41
+                If QBIInput(i) = 0 Then
+                    QBIInput(i) = 41
                     Exit For
                 End If
             Next
         End If
 
         Item8995A(2) = "2. QBI trade, business, aggrgtn"
-        Line8995A(2, 1) = InputValue(Temp(1))
-        Line8995A(2, 2) = InputValue(Temp(2))
-        Line8995A(2, 3) = InputValue(Temp(3))
-        Line8995A(2, 4) = InputValue(Temp(4))
-        Line8995A(2, 5) = InputValue(Temp(5))
+        Line8995A(2, 1) = InputValue(QBIInput(1))
+        Line8995A(2, 2) = InputValue(QBIInput(2))
+        Line8995A(2, 3) = InputValue(QBIInput(3))
+        Line8995A(2, 4) = InputValue(QBIInput(4))
+        Line8995A(2, 5) = InputValue(QBIInput(5))
         '3
         Item8995A(3) = "3. 20% of line 2"
         Item8995A(13) = "13. QBI deduction for Entity"
         For Entity = 1 To Entities(0)
             Line8995A(3, Entity) = Line8995A(2, Entity) * 0.2
-            PosType = 0
-            PercToTHresh = 0
-            ReducAMount = 0
+            Phase_Percentage = 0
+            PercentPhase = 0
             If TempTaxableIncome > QBIthresholdStart Then
                 If TempTaxableIncome - QBIthresholdStart <= QBIthresholdEnd - QBIthresholdStart Then
 
                     If Entities(Entity) = 0 Then
-                        PosType = 1
+                        Phase_Percentage = 1
                     Else
                         ' QBIthresholdEnd must exceed QBIthresholdStart, or this Double division
                         ' yields Infinity or NaN.
-                        PercToTHresh = (TempTaxableIncome - QBIthresholdStart) / (QBIthresholdEnd - QBIthresholdStart)
+                        PercentPhase = (TempTaxableIncome - QBIthresholdStart) / (QBIthresholdEnd - QBIthresholdStart)
 
-                        PosType = 1 - PercToTHresh
-                        ReducAMount = Line8995A(3, Entity) * PosType
-
-                        Line8995A(3, Entity) = ReducAMount
-                        Line8995A(2, Entity) = Line8995A(2, Entity) * PosType
+                        Phase_Percentage = 1 - PercentPhase
+                        Line8995A(3, Entity) = Line8995A(3, Entity) * Phase_Percentage
+                        Line8995A(2, Entity) = Line8995A(2, Entity) * Phase_Percentage
                         Item8995A(2) = "2. QBI with phase-in adj"
                     End If
                 End If
@@ -517,10 +512,10 @@ Partial Public Class TaxMode
         '4
         Item8995A(4) = "4. Allocable W-2 wages"
         If TempTaxableIncome > QBIthresholdStart Then
-            Line8995A(4, 1) = InputValue(TempW2(1))
-            Line8995A(4, 2) = InputValue(TempW2(2))
-            Line8995A(4, 3) = InputValue(TempW2(3))
-            Line8995A(4, 4) = InputValue(TempW2(4))
+            Line8995A(4, 1) = InputValue(W2WagesInput(1))
+            Line8995A(4, 2) = InputValue(W2WagesInput(2))
+            Line8995A(4, 3) = InputValue(W2WagesInput(3))
+            Line8995A(4, 4) = InputValue(W2WagesInput(4))
 
             '5
             Item8995A(5) = "5. Multiply line 4 by 50%"
@@ -536,10 +531,10 @@ Partial Public Class TaxMode
             Next
             '7
             Item8995A(7) = "7. Basis of qualified property"
-            Line8995A(7, 1) = InputValue(TempBasis(1))
-            Line8995A(7, 2) = InputValue(TempBasis(2))
-            Line8995A(7, 3) = InputValue(TempBasis(3))
-            Line8995A(7, 4) = InputValue(TempBasis(4))
+            Line8995A(7, 1) = InputValue(BasisInput(1))
+            Line8995A(7, 2) = InputValue(BasisInput(2))
+            Line8995A(7, 3) = InputValue(BasisInput(3))
+            Line8995A(7, 4) = InputValue(BasisInput(4))
 
             '8
             Item8995A(8) = "8. Multiply line 4 by 2.5%"
@@ -593,11 +588,11 @@ Partial Public Class TaxMode
                     Line8995A(26, Entity) = Line8995A(17, Entity) - Line8995A(25, Entity)
                     Line8995A(12, Entity) = Line8995A(26, Entity)
                     If Entities(Entity) = 0 Then
-                        PosType = 1
+                        Phase_Percentage = 1
                     Else
-                        PosType = 1 - Line8995A(24, 0)
+                        Phase_Percentage = 1 - Line8995A(24, 0)
                         Line8995A(25, Entity) = Line8995A(2, Entity) * Line8995A(24, 0)
-                        Line8995A(26, Entity) = Line8995A(3, Entity) * PosType
+                        Line8995A(26, Entity) = Line8995A(3, Entity) * Phase_Percentage
 
                         Line8995A(12, Entity) = Line8995A(26, Entity)
                     End If

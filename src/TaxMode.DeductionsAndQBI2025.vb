@@ -328,14 +328,12 @@ Partial Public Class TaxMode
         ReDim Line8995(20)
         ' Each array holds InputValue indexes by entity slot 1 to 5. Zero marks a free slot, and
         ' slot 0 is unused.
-        Dim W2Wages(6) As Integer, AssetBaseOnly(6) As Integer, BasisAsset(6) As Integer
-        Dim loop1 As Integer, SumAssetBasis As Double, TempLine16 As Double
-        Dim SumQBI As Double
+        Dim QBIInput(6) As Integer, BasisInput(6) As Integer, W2WagesInput(6) As Integer
+        Dim loop1 As Integer, PercentPhase As Double
         Dim Phase_Percentage As Double
 
-        SumQBI = InputValue(12) + InputValue(13) + InputValue(17) + InputValue(18) + InputValue(41)
         ' Entities(0) counts the entities, and Entities(1..5) holds each one's 0 or 1 flag in the
-        ' same slot order as W2Wages.
+        ' same slot order as QBIInput.
         Entities(0) = 0
         If InputValue(12) > 0 Then
             Entities(0) = Entities(0) + 1
@@ -343,44 +341,44 @@ Partial Public Class TaxMode
             For loop1 = 1 To 5
                 ' Setting loop1 to 5 ends the For after the first free slot is filled, so each
                 ' input takes exactly one slot.
-                If W2Wages(loop1) = 0 Then W2Wages(loop1) = 12 : AssetBaseOnly(loop1) = 45 : BasisAsset(loop1) = 46 : loop1 = 5
+                If QBIInput(loop1) = 0 Then QBIInput(loop1) = 12 : BasisInput(loop1) = 45 : W2WagesInput(loop1) = 46 : loop1 = 5
             Next loop1
         End If
         If InputValue(13) > 0 Then
             Entities(0) = Entities(0) + 1
             Entities(Entities(0)) = 0
             For loop1 = 1 To 5
-                If W2Wages(loop1) = 0 Then W2Wages(loop1) = 13 : AssetBaseOnly(loop1) = 47 : BasisAsset(loop1) = 48 : loop1 = 5
+                If QBIInput(loop1) = 0 Then QBIInput(loop1) = 13 : BasisInput(loop1) = 47 : W2WagesInput(loop1) = 48 : loop1 = 5
             Next loop1
         End If
         If InputValue(17) > 0 Then
             Entities(0) = Entities(0) + 1
             Entities(Entities(0)) = 1
             For loop1 = 1 To 5
-                If W2Wages(loop1) = 0 Then W2Wages(loop1) = 17 : AssetBaseOnly(loop1) = 49 : BasisAsset(loop1) = 50 : loop1 = 5
+                If QBIInput(loop1) = 0 Then QBIInput(loop1) = 17 : BasisInput(loop1) = 49 : W2WagesInput(loop1) = 50 : loop1 = 5
             Next loop1
         End If
         If InputValue(18) > 0 Then
             Entities(0) = Entities(0) + 1
             Entities(Entities(0)) = 0
             For loop1 = 1 To 5
-                If W2Wages(loop1) = 0 Then W2Wages(loop1) = 18 : AssetBaseOnly(loop1) = 51 : BasisAsset(loop1) = 52 : loop1 = 5
+                If QBIInput(loop1) = 0 Then QBIInput(loop1) = 18 : BasisInput(loop1) = 51 : W2WagesInput(loop1) = 52 : loop1 = 5
             Next loop1
         End If
         If InputValue(41) > 0 Then
             Entities(0) = Entities(0) + 1
             Entities(Entities(0)) = 0
             For loop1 = 1 To 5
-                If W2Wages(loop1) = 0 Then W2Wages(loop1) = 41 : loop1 = 5  'Line 32 does not have quals property (only wages)
+                If QBIInput(loop1) = 0 Then QBIInput(loop1) = 41 : loop1 = 5  'Line 32 does not have quals property (only wages)
             Next loop1
         End If
 
         Item8995A(2) = "2. QBI trade, business, aggrgtn"
-        Line8995A(2, 1) = InputValue(W2Wages(1))
-        Line8995A(2, 2) = InputValue(W2Wages(2))
-        Line8995A(2, 3) = InputValue(W2Wages(3))
-        Line8995A(2, 4) = InputValue(W2Wages(4))
-        Line8995A(2, 5) = InputValue(W2Wages(5))
+        Line8995A(2, 1) = InputValue(QBIInput(1))
+        Line8995A(2, 2) = InputValue(QBIInput(2))
+        Line8995A(2, 3) = InputValue(QBIInput(3))
+        Line8995A(2, 4) = InputValue(QBIInput(4))
+        Line8995A(2, 5) = InputValue(QBIInput(5))
 
         Item8995A(3) = "3. 20% of line 2"
         Item8995A(13) = "13. QBI deduction for Entity"
@@ -388,18 +386,16 @@ Partial Public Class TaxMode
             Line8995A(3, loop1) = Line8995A(2, loop1) * 0.2
             Phase_Percentage = 0
 
-            SumAssetBasis = 0
-            TempLine16 = 0
+            PercentPhase = 0
             If TempTaxableIncome > QBIthresholdStart Then
                 If (TempTaxableIncome - QBIthresholdStart) <= (QBIthresholdEnd - QBIthresholdStart) Then
                     'If entity 0 then no adjustment
                     If Entities(loop1) = 0 Then
                         Phase_Percentage = 1
                     Else
-                        SumAssetBasis = (TempTaxableIncome - QBIthresholdStart) / (QBIthresholdEnd - QBIthresholdStart)  'phase_in_percent
-                        Phase_Percentage = 1 - SumAssetBasis
-                        TempLine16 = Line8995A(3, loop1) * Phase_Percentage
-                        Line8995A(3, loop1) = TempLine16
+                        PercentPhase = (TempTaxableIncome - QBIthresholdStart) / (QBIthresholdEnd - QBIthresholdStart)  'phase_in_percent
+                        Phase_Percentage = 1 - PercentPhase
+                        Line8995A(3, loop1) = Line8995A(3, loop1) * Phase_Percentage
                         Line8995A(2, loop1) = Line8995A(2, loop1) * Phase_Percentage
                         Item8995A(2) = "2. QBI with phase-in adj"
                     End If
@@ -421,10 +417,10 @@ Partial Public Class TaxMode
         Item8995A(4) = "4. Allocable W-2 wages"
 
         If TempTaxableIncome > QBIthresholdStart Then
-            Line8995A(4, 1) = InputValue(BasisAsset(1))
-            Line8995A(4, 2) = InputValue(BasisAsset(2))
-            Line8995A(4, 3) = InputValue(BasisAsset(3))
-            Line8995A(4, 4) = InputValue(BasisAsset(4))
+            Line8995A(4, 1) = InputValue(W2WagesInput(1))
+            Line8995A(4, 2) = InputValue(W2WagesInput(2))
+            Line8995A(4, 3) = InputValue(W2WagesInput(3))
+            Line8995A(4, 4) = InputValue(W2WagesInput(4))
             Item8995A(5) = "5. Multiply line 4 by 50%"
             Item8995A(6) = "6. Multiply line 4 by 25%"
             For loop1 = 1 To Entities(0)
@@ -436,10 +432,10 @@ Partial Public Class TaxMode
             Next loop1
 
             Item8995A(7) = "7. Basis of qualified property"
-            Line8995A(7, 1) = InputValue(AssetBaseOnly(1))
-            Line8995A(7, 2) = InputValue(AssetBaseOnly(2))
-            Line8995A(7, 3) = InputValue(AssetBaseOnly(3))
-            Line8995A(7, 4) = InputValue(AssetBaseOnly(4))
+            Line8995A(7, 1) = InputValue(BasisInput(1))
+            Line8995A(7, 2) = InputValue(BasisInput(2))
+            Line8995A(7, 3) = InputValue(BasisInput(3))
+            Line8995A(7, 4) = InputValue(BasisInput(4))
             Item8995A(8) = "8. Multiply line 4 by 2.5%"
             For loop1 = 1 To Entities(0)
                 Line8995A(8, loop1) = Line8995A(7, loop1) * 0.025

@@ -7,23 +7,21 @@ Partial Public Class TaxMode
 	Sub Comps_8995A_2026()
 		'8995-2026
 		ReDim Line8995(20)
-		' Each slot 1 to 5 holds the InputValue indexes for one entity: Bx its QBI, Dx its
-		' property basis, Gx its W-2 wages. Slot 0 is never filled.
-		Dim Dx(6), Bx(6), Gx(6), i As Integer
+		' Each slot 1 to 5 holds the InputValue indexes for one entity: QBIInput its QBI, BasisInput its
+		' property basis, W2WagesInput its W-2 wages. Slot 0 is never filled.
+		Dim BasisInput(6), QBIInput(6), W2WagesInput(6), i As Integer
 		Dim Percent, PercentPhase As Double
-		Dim LineTwoSum, PhaseAmount As Double
-		LineTwoSum = InputValue(12) + InputValue(13) + InputValue(17) + InputValue(18) + InputValue(41) 'sum of Ln 2 coulmns
 		' Entities is filled in the fixed order of inputs 12, 13, 17, 18, 41, so entity slot i and
-		' Bx slot i refer to the same input.
+		' QBIInput slot i refer to the same input.
 		Entities(0) = 0 'Entities(0) is total entities
 		If InputValue(12) > 0 Then
 			Entities(0) += 1
 			Entities(Entities(0)) = 1 'Entities(i) = 1 is individual 
 			For i = 1 To 5
-				If Bx(i) = 0 Then
-					Bx(i) = 12
-					Dx(i) = 45
-					Gx(i) = 46
+				If QBIInput(i) = 0 Then
+					QBIInput(i) = 12
+					BasisInput(i) = 45
+					W2WagesInput(i) = 46
 					' Setting i to 5 ends the slot search once one slot is filled, so each
 					' positive input takes exactly one slot, the first still zero.
 					i = 5
@@ -34,10 +32,10 @@ Partial Public Class TaxMode
 			Entities(0) += 1
 			Entities(Entities(0)) = 0 'Entities(i) = 0 is S-corp
 			For i = 1 To 5
-				If Bx(i) = 0 Then
-					Bx(i) = 13
-					Dx(i) = 47
-					Gx(i) = 48
+				If QBIInput(i) = 0 Then
+					QBIInput(i) = 13
+					BasisInput(i) = 47
+					W2WagesInput(i) = 48
 					i = 5
 				End If
 			Next
@@ -46,10 +44,10 @@ Partial Public Class TaxMode
 			Entities(0) += 1
 			Entities(Entities(0)) = 1
 			For i = 1 To 5
-				If Bx(i) = 0 Then
-					Bx(i) = 17
-					Dx(i) = 49
-					Gx(i) = 50
+				If QBIInput(i) = 0 Then
+					QBIInput(i) = 17
+					BasisInput(i) = 49
+					W2WagesInput(i) = 50
 					i = 5
 				End If
 			Next
@@ -58,10 +56,10 @@ Partial Public Class TaxMode
 			Entities(0) += 1
 			Entities(Entities(0)) = 0
 			For i = 1 To 5
-				If Bx(i) = 0 Then
-					Bx(i) = 18
-					Dx(i) = 51
-					Gx(i) = 52
+				If QBIInput(i) = 0 Then
+					QBIInput(i) = 18
+					BasisInput(i) = 51
+					W2WagesInput(i) = 52
 					i = 5
 				End If
 			Next
@@ -70,8 +68,8 @@ Partial Public Class TaxMode
 			Entities(0) += 1
 			Entities(Entities(0)) = 0
 			For i = 1 To 5
-				If Bx(i) = 0 Then
-					Bx(i) = 41
+				If QBIInput(i) = 0 Then
+					QBIInput(i) = 41
 					i = 5
 				End If
 			Next
@@ -79,7 +77,7 @@ Partial Public Class TaxMode
 
 		Item8995A(2) = "2. QBI trade, business, aggrgtn"
 		For i = 1 To 5
-			Line8995A(2, i) = InputValue(Bx(i))
+			Line8995A(2, i) = InputValue(QBIInput(i))
 		Next
 		Item8995A(3) = "3. 20% of line 2"
 		Item8995A(13) = "13. QBI deduction for Entity"
@@ -87,7 +85,6 @@ Partial Public Class TaxMode
 			Line8995A(3, i) = Line8995A(2, i) * 0.2
 			Percent = 0
 			PercentPhase = 0
-			PhaseAmount = 0
 			' Inside the phase-in range, an entity whose flag is 1 has QBI and 20% amount scaled
 			' down. Example: start 200000, end 300000, income 250000 gives PercentPhase 0.5, so a
 			' 20% amount of 10000 becomes 5000.
@@ -98,8 +95,7 @@ Partial Public Class TaxMode
 					Else
 						PercentPhase = (TempTaxableIncome - QBIthresholdStart) / (QBIthresholdEnd - QBIthresholdStart)
 						Percent = 1 - PercentPhase
-						PhaseAmount = Line8995A(3, i) * Percent
-						Line8995A(3, i) = PhaseAmount
+						Line8995A(3, i) = Line8995A(3, i) * Percent
 						Line8995A(2, i) = Line8995A(2, i) * Percent
 						Item8995A(2) = "2. QBI with phase-in adj"
 					End If
@@ -116,7 +112,7 @@ Partial Public Class TaxMode
 		Item8995A(4) = "4. Allocable W-2 wages"
 		If TempTaxableIncome > QBIthresholdStart Then
 			For i = 1 To 4
-				Line8995A(4, i) = InputValue(Gx(i))
+				Line8995A(4, i) = InputValue(W2WagesInput(i))
 			Next
 			Item8995A(5) = "5. Multiply line 4 by 50%"
 			Item8995A(6) = "6. Multiply line 4 by 25%"
@@ -130,7 +126,7 @@ Partial Public Class TaxMode
 			Next
 			Item8995A(7) = "7. Basis of qualified property"
 			For i = 1 To 4
-				Line8995A(7, i) = InputValue(Dx(i))
+				Line8995A(7, i) = InputValue(BasisInput(i))
 			Next
 			Item8995A(8) = "8. Multiply line 4 by 2.5%"
 			For i = 1 To Entities(0)
