@@ -50,8 +50,8 @@ Partial Public Class TaxMode
             LineStudentLoan(6) = LineStudentLoan(4) - LineStudentLoan(5)
 
             '7: Allowed ratio for line 6
-            Dim h = BaseOnFilingStatus(15000, 30000, 15000, 15000, 15000)
-            LineStudentLoan(7) = LineStudentLoan(6) / h
+            Dim divisor = BaseOnFilingStatus(15000, 30000, 15000, 15000, 15000)
+            LineStudentLoan(7) = LineStudentLoan(6) / divisor
             '8: 7 x 1
             ItemStudentLoan(7) = "7. Ratio for Line 6"
             If LineStudentLoan(7) > 1 Then LineStudentLoan(7) = 1

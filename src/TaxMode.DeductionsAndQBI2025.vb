@@ -38,23 +38,23 @@ Partial Public Class TaxMode
         Line1040A(35) = MAGI
         ' Arguments follow the J,O,S,M,W order noted before the seniors section; one filing status
         ' gets half of each limit.
-        Dim MAGIL2 As Double = BaseOnFilingStatus(600000, 600000, 300000, 600000, 600000)
-        Dim MAGIL1 As Double = BaseOnFilingStatus(500000, 500000, 250000, 500000, 500000)
+        Dim SALTPhaseDownEnd As Double = BaseOnFilingStatus(600000, 600000, 300000, 600000, 600000)
+        Dim SALTPhaseDownStart As Double = BaseOnFilingStatus(500000, 500000, 250000, 500000, 500000)
         Item1040A(36) = "   SALT Limit"
-        If MAGI > MAGIL2 Then
+        If MAGI > SALTPhaseDownEnd Then
             Line1040A(38) = 10000
             If FilingStatus = "Separate" Then Line1040A(38) = 5000
             Item1040A(39) = "   Net SALT Limit"
             Line1040A(39) = Line1040A(38)
-        ElseIf MAGI > MAGIL1 Then 'Comp line 6 = line 36*30%
+        ElseIf MAGI > SALTPhaseDownStart Then 'Comp line 6 = line 36*30%
             Item1040A(37) = "   SALT Excess"
-            Line1040A(37) = MAGI - MAGIL1
+            Line1040A(37) = MAGI - SALTPhaseDownStart
             Item1040A(38) = "   SALT Reduction"
             ' Thirty percent of the MAGI excess comes off the limit. For example, MAGI 20,000 over
             ' the lower limit reduces it by 6,000.
-            Line1040A(38) = (MAGI - MAGIL1) * 0.3
+            Line1040A(38) = (MAGI - SALTPhaseDownStart) * 0.3
             Item1040A(39) = "   Net SALT Limit"
-            Line1040A(39) = Line1040A(34) - ((MAGI - MAGIL1) * 0.3)
+            Line1040A(39) = Line1040A(34) - ((MAGI - SALTPhaseDownStart) * 0.3)
         End If
 
         Item1040A(40) = "5e. Deductible amount"

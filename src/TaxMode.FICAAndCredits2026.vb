@@ -120,13 +120,13 @@ Partial Public Class TaxMode
     Line8960(9) = Line4952(8)
 
     Item8960(10) = "9b. State Tax (Prorated)"
-    Dim x As Double
+    Dim prorate As Double
     ' Dividing by a zero Line1040(22) gives Infinity or NaN in Double arithmetic rather than an
     ' error. The guard two lines down keeps that value from being used.
-    x = (Line4952(11) + InputValue(25) + InputValue(26)) / Line1040(22)                 ' is undefined when both are zero
+    prorate = (Line4952(11) + InputValue(25) + InputValue(26)) / Line1040(22)                 ' is undefined when both are zero
     ' The ratio is capped at 1, so at most the whole of Line1040A(5) is prorated.
-    If x > 1 Then x = 1
-    If Line1040(22) > 0 Then Line8960(10) = Line1040A(5) * x
+    If prorate > 1 Then prorate = 1
+    If Line1040(22) > 0 Then Line8960(10) = Line1040A(5) * prorate
     Item8960(11) = "11. Total deductions"
     Line8960(11) = Line8960(9) + Line8960(10)
     Item8960(12) = "12. Net investment inc"
@@ -324,14 +324,14 @@ Partial Public Class TaxMode
     Line8812(9) = BaseOnFilingStatus(200000, 400000, 200000, 200000, 200000)
     Item8812(10) = "10. Subtract line 9 from 3"
     Line8812(10) = PositiveOnly(Line8812(3) - Line8812(9))
-    Dim ui As Integer
+    Dim Thousands As Integer
     ' This rounds any excess up to the next 1000, and exact multiples stay as they are. For
     ' example, 12345 becomes 13000 while 12000 stays 12000. CInt rounds to the nearest value, so
     ' Int is used to take the floor.
-    ui = CInt(Line8812(10) / 1000)
-    If (Line8812(10) > 0) And (Line8812(10) / 1000 <> ui) Then
-      ui = CInt(Int(Line8812(10) / 1000))
-      Line8812(10) = 1000 * (ui + 1)
+    Thousands = CInt(Line8812(10) / 1000)
+    If (Line8812(10) > 0) And (Line8812(10) / 1000 <> Thousands) Then
+      Thousands = CInt(Int(Line8812(10) / 1000))
+      Line8812(10) = 1000 * (Thousands + 1)
     End If
     Item8812(11) = "11. Multiply line 10 by 5%"
     ' For example, an excess of 13000 reduces the credit by 650.

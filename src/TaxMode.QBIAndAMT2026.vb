@@ -318,7 +318,7 @@ Partial Public Class TaxMode
 		Item1040SET(6) = "6. Combined SE tax base"
 		Line1040SET(6) = Line1040SET(3) * 0.9235
 		' Below 400, no SE tax is figured for partners; the S-owner section still runs.
-		If Line1040SET(6) < 400 Then Line1040SET(12) = 0 : GoTo PartnersTaxDed 'no SSS tax
+		If Line1040SET(6) < 400 Then Line1040SET(12) = 0 : GoTo SOwnersSETax 'no SSS tax
 		Item1040SET(7) = "7. Max amount s/t SS tax"
 		Line1040SET(7) = SEMaxIncome(TaxYear)
 		Item1040SET(8) = "8d. Wages, tips, W2 income"
@@ -339,7 +339,7 @@ Partial Public Class TaxMode
 		Item1040SET(13) = "13. SE tax deduction "
 		Line1040SET(13) = Line1040SET(12) / 2
 
-PartnersTaxDed:
+SOwnersSETax:
 		'--------------------------SELF-EMPLOYEMENT TAX for S-owners----------------------------
 		Item1040SES(1) = "1. Net farm income/loss"
 		Line1040SES(1) = InputValue(18)
@@ -351,7 +351,7 @@ PartnersTaxDed:
 		Line1040SES(4) = Line1040SES(3) * 0.9235
 		Item1040SES(6) = "6. Combined SE tax base"
 		Line1040SES(6) = Line1040SES(3) * 0.9235
-		If Line1040SES(6) < 400 Then Line1040SES(12) = 0 : GoTo STaxcredits 'no SSS tax
+		If Line1040SES(6) < 400 Then Line1040SES(12) = 0 : GoTo CombinedSETax 'no SSS tax
 		Item1040SES(7) = "7. Max amount s/t SS tax"
 		Line1040SES(7) = SEMaxIncome(TaxYear)
 
@@ -370,7 +370,7 @@ PartnersTaxDed:
 		Item1040SES(13) = "13. SE tax deduction "
 		Line1040SES(13) = Line1040SES(12) / 2
 
-STaxcredits:
+CombinedSETax:
 		'----------------------Self-employment Tax---------------------------------
 		Item1040S2(4) = "Self-employment tax"
 		' Partner and S-owner amounts are added into a single SE tax.
@@ -420,19 +420,19 @@ STaxcredits:
 
 
 		Item6251(4) = "4. AMT taxable income"
-		Dim i As Integer, j As Double
-		' Adjustments 2a to 2e are kept at indexes 61 to 64; j is local, so it starts at zero on
+		Dim i As Integer, Sumline2 As Double
+		' Adjustments 2a to 2e are kept at indexes 61 to 64; Sumline2 is local, so it starts at zero on
 		' each call.
 		For i = 61 To 64
-			j += Line6251(i)
+			Sumline2 += Line6251(i)
 		Next
-		Line6251(4) = Line6251(1) + j + Line6251(3)
+		Line6251(4) = Line6251(1) + Sumline2 + Line6251(3)
 
 		Item6251(5) = "5. Exemption"
 		' The full exemption applies without calling the phase-out only when neither age box is
 		' checked and AMTI is at or under the threshold.
 		If Not chkAge18.Checked And Not chkAge24.Checked And Line6251(4) <= AMTExemptionThreshold Then
-			Line6251(5) = AMTItDedThreshold
+			Line6251(5) = AMTExemptionAmount
 		Else
 			Line6251(5) = AMTExemption_2026(TaxYear)
 		End If
@@ -575,7 +575,7 @@ STaxcredits:
 			Exit Function
 		End If
 
-		Line6251Exemption(1) = AMTItDedThreshold
+		Line6251Exemption(1) = AMTExemptionAmount
 		Item6251Exemption(1) = "1. Based on filing status"
 
 		Line6251Exemption(2) = Line6251(4)

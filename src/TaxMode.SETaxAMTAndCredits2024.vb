@@ -117,7 +117,7 @@ Partial Public Class TaxMode
 
         Item6251(5) = "5. Exemption"
         If chkAge18.Checked = False And chkAge24.Checked = False And Line6251(4) <= AMTExemptionThreshold Then
-            Line6251(5) = AMTItDedThreshold
+            Line6251(5) = AMTExemptionAmount
         Else
             Line6251(5) = AMTExemption_2024(TaxYear)
         End If
@@ -258,7 +258,7 @@ Partial Public Class TaxMode
             AMTExemption_2024 = 0
         Else
             'AMT exemption for <18 ot <24 students:
-            Line6251Exemption(1) = AMTItDedThreshold
+            Line6251Exemption(1) = AMTExemptionAmount
             Item6251Exemption(1) = "1. Based on filing status"
             Line6251Exemption(2) = Line6251(4)
             Item6251Exemption(2) = "2. AMT income"
@@ -430,11 +430,11 @@ Partial Public Class TaxMode
         Item1040ES(9) = "9. Self-Emp tax"
         LIne1040ES(9) = Line1040S2(4)
         Item1040ES(10) = "10. Other Taxes"
-        Dim otax As Double = 0 'other tax is not incl above
+        Dim OtherTaxes As Double = 0 'other tax is not incl above
         For i As Integer = 110 To 116
-            otax += InputValue(i)
+            OtherTaxes += InputValue(i)
         Next
-        LIne1040ES(10) = otax
+        LIne1040ES(10) = OtherTaxes
         Item1040ES(54) = "11a. Tot inc tax"
         LIne1040ES(54) = LIne1040ES(8) + LIne1040ES(9) + LIne1040ES(10)
         Item1040ES(55) = "11b. Tax Credits"
@@ -559,10 +559,10 @@ Partial Public Class TaxMode
         ' Converting to Integer can round rather than truncate, so the comparison below only
         ' detects a remainder. Any excess is then raised to the next whole 1,000: 1,001 becomes
         ' 2,000 and cuts the credit by 100, while an exact 3,000 stays and cuts 150.
-        Dim ln As Integer = Line8812(10) / 1000
-        If Line8812(10) > 0 And Line8812(10) / 1000 <> ln Then 'it has a remainder 
-            ln = Int(Line8812(10) / 1000)
-            Line8812(10) = 1000 * (ln + 1)
+        Dim Thousands As Integer = Line8812(10) / 1000
+        If Line8812(10) > 0 And Line8812(10) / 1000 <> Thousands Then 'it has a remainder 
+            Thousands = Int(Line8812(10) / 1000)
+            Line8812(10) = 1000 * (Thousands + 1)
         End If
         Item8812(11) = "11. Multiply line 10 by 5%"
         Line8812(11) = Line8812(10) * 0.05

@@ -128,7 +128,7 @@ Partial Public Class TaxMode
         ' it. When either age box is checked, the phase-out function always runs so the child
         ' limit can apply.
         If chkAge18.Checked = False And chkAge24.Checked = False And Line6251(4) <= AMTExemptionThreshold Then
-            Line6251(5) = AMTItDedThreshold
+            Line6251(5) = AMTExemptionAmount
         Else
             Line6251(5) = AMTExemption_2025(TaxYear)
         End If
@@ -261,7 +261,7 @@ Partial Public Class TaxMode
         ' At or above the filing-status limit no exemption remains. The worksheet lines are not
         ' filled on this return.
         If Line6251(4) >= exemptionFinalLimit Then Return 0
-        Line6251Exemption(1) = AMTItDedThreshold : Item6251Exemption(1) = "1. Based on filing status"
+        Line6251Exemption(1) = AMTExemptionAmount : Item6251Exemption(1) = "1. Based on filing status"
         Line6251Exemption(2) = Line6251(4) : Item6251Exemption(2) = "2. AMT income"
         Line6251Exemption(3) = AMTphaseoutIncomeLevel : Item6251Exemption(3) = "3. Treshold on filing status"
         Line6251Exemption(4) = PositiveOnly(Line6251Exemption(2) - Line6251Exemption(3)) : Item6251Exemption(4) = "4. Line 2 - Line 3"
@@ -420,11 +420,11 @@ Partial Public Class TaxMode
         Item1040ES(9) = "9. Self-Emp tax"
         LIne1040ES(9) = Line1040S2(4)
         Item1040ES(10) = "10. Other Taxes"
-        Dim i As Integer, Sum_Renamed As Double
+        Dim i As Integer, OtherTaxes As Double
         For i = 110 To 116
-            Sum_Renamed = Sum_Renamed + InputValue(i)
+            OtherTaxes = OtherTaxes + InputValue(i)
         Next i
-        LIne1040ES(10) = Sum_Renamed
+        LIne1040ES(10) = OtherTaxes
         Item1040ES(54) = "11a. Tot inc tax"
         LIne1040ES(54) = LIne1040ES(8) + LIne1040ES(9) + LIne1040ES(10) 'Needed for Form 2210
         Item1040ES(55) = "11b. Tax Credits"  'Prepaid tax credit only

@@ -514,29 +514,29 @@ Partial Public Class TaxMode
         Item1040A(35) = "5d1. MAGI"
         Line1040A(35) = MAGI
 
-        Dim SALTthresholdStart As Double = BaseOnFilingStatus(600000, 600000, 300000, 600000, 600000)
-        Dim SALTthresholdEnd As Double = BaseOnFilingStatus(500000, 500000, 250000, 500000, 500000)
+        Dim SALTPhaseDownEnd As Double = BaseOnFilingStatus(600000, 600000, 300000, 600000, 600000)
+        Dim SALTPhaseDownStart As Double = BaseOnFilingStatus(500000, 500000, 250000, 500000, 500000)
 
         Item1040A(36) = "   SALT Limit"
         ' The higher threshold is tested first, so the ElseIf phase-down applies only when MAGI
         ' lies between the two thresholds.
-        If MAGI > SALTthresholdStart Then
+        If MAGI > SALTPhaseDownEnd Then
             Line1040A(38) = 10000
             If FilingStatus = "Separate" Then Line1040A(38) = 5000
             Item1040A(39) = "   Net SALT Limit"
             Line1040A(39) = Line1040A(38)
-        ElseIf MAGI > SALTthresholdEnd Then
+        ElseIf MAGI > SALTPhaseDownStart Then
             Item1040A(37) = "   SALT Excess"
-            Line1040A(37) = MAGI - SALTthresholdEnd
+            Line1040A(37) = MAGI - SALTPhaseDownStart
 
             Item1040A(38) = "   SALT Reduction"
-            Line1040A(38) = (MAGI - SALTthresholdEnd) * 0.3
+            Line1040A(38) = (MAGI - SALTPhaseDownStart) * 0.3
 
             Item1040A(39) = "   Net SALT Limit"
             ' The limit drops by 30% of MAGI above the lower threshold. For example, with a 40,000
             ' limit and MAGI 550,000 (not Separate), the excess is 50,000, the reduction 15,000,
             ' and the net limit 25,000.
-            Line1040A(39) = Line1040A(34) - ((MAGI - SALTthresholdEnd) * 0.3)
+            Line1040A(39) = Line1040A(34) - ((MAGI - SALTPhaseDownStart) * 0.3)
         End If
 
         '    Ln 5e - total of limited taxes

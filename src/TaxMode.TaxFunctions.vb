@@ -508,14 +508,14 @@ Partial Public Class TaxMode
     End Function
     ''' <summary>
     ''' This returns 0 unless TaxYear is 2026 or later and AMT income (Line6251(4)) is below
-    ''' AMTItDedThreshold.
+    ''' AMTExemptionAmount.
     ''' </summary>
     Public Function AMTExemption(ByVal TaxYear As Integer) As Double
         If TaxYear >= 2026 Then
             Dim t1 As Double
-            t1 = AMTItDedThreshold
+            t1 = AMTExemptionAmount
             If Line6251(4) < t1 Then
-                Line6251Exemption(1) = AMTItDedThreshold
+                Line6251Exemption(1) = AMTExemptionAmount
                 Item6251Exemption(1) = "1. Based on filing status"
 
                 Line6251Exemption(2) = Line6251(4)

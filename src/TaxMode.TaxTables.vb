@@ -14,10 +14,10 @@ Partial Public Class TaxMode
     Public Sub TaxTables(ByVal TaxYear As Integer)
         'Federal Forms 1040 Tax Tables!
 
-        Dim AllDependants As Double = CDbl(InputValue(3)) + CDbl(InputValue(4))
-        ' Only the Joint/QualWidow branches add AllAges65 into the standard deduction. The other
-        ' statuses multiply the add-on by AllDependants alone.
-        Dim AllAges65 As Double = CDbl(InputValue(6)) + CDbl(InputValue(7))
+        Dim TaxpayerAgedOrBlindCount As Double = InputValue(3) + InputValue(4)
+        ' Only the Joint/QualWidow branches add SpouseAgedOrBlindCount into the standard deduction. The other
+        ' statuses multiply the add-on by TaxpayerAgedOrBlindCount alone.
+        Dim SpouseAgedOrBlindCount As Double = InputValue(6) + InputValue(7)
         ' Reset on every call. Every filing-status branch sets both again, so they stay zero only
         ' for a year that matches no branch.
         QBIthresholdStart = 0 'No Section 199A personal service business exclusion adjustment.
@@ -64,9 +64,9 @@ Partial Public Class TaxMode
                 FromAmount(7) = 640600 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
 
                 AddOnDeduction = 2050 '<--std ded add on
-                ' With one dependant counted in InputValue(3) + InputValue(4): 16100 + 2050 × 1 =
+                ' With one box ticked in InputValue(3) + InputValue(4): 16100 + 2050 × 1 =
                 ' 18150.
-                StandardDeduction = 16100 + AddOnDeduction * AllDependants
+                StandardDeduction = 16100 + AddOnDeduction * TaxpayerAgedOrBlindCount
                 ExtraDeduction = 6000 '<---UNIFORM extra deduction for all filing status...if age 65 or blind.
                 SeniorsDeductionThreshold = 75000
                 Deductionthreshold = 261500 'Phaseout of Deductions
@@ -84,7 +84,7 @@ Partial Public Class TaxMode
                 NoWithholdingUpto = 2200 '------------------------------------
                 AMTlowerTaxThreshold = 244500
                 AMTExemptionThreshold = 500000
-                AMTItDedThreshold = 90100
+                AMTExemptionAmount = 90100
                 AMTItDedOverallLimit = 250000
                 AMTHighendTaxAdjustingAmount = 3998
                 ' With ExemptionDivisionFactor 2500, this ceiling covers 122500 / 2500 = 49 steps.
@@ -124,7 +124,7 @@ Partial Public Class TaxMode
                 FromAmount(6) = 256200 : ToAmount(6) = 640600 : TaxRate(6) = 35
                 FromAmount(7) = 640600 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
                 AddOnDeduction = 2050
-                StandardDeduction = 24150 + AddOnDeduction * AllDependants
+                StandardDeduction = 24150 + AddOnDeduction * TaxpayerAgedOrBlindCount
                 CapGain0threshold = 66200 '##NOTA Really Used without change!
                 CapGain15threshold = 579600
                 ExtraDeduction = 6000
@@ -134,7 +134,7 @@ Partial Public Class TaxMode
                 NoWithholdingUpto = 2200 '-----------------------------------------------------
                 AMTlowerTaxThreshold = 244500
                 AMTExemptionThreshold = 500000  '<-*****This has no actual phaseout.
-                AMTItDedThreshold = 90100
+                AMTExemptionAmount = 90100
                 AMTItDedOverallLimit = 275000
                 AMTHighendTaxAdjustingAmount = 3998
                 ExemptionCeiling = 122500 'Greatest amount I have needed to work with so far for exemptions.
@@ -166,8 +166,8 @@ Partial Public Class TaxMode
                 FromAmount(7) = 768700 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
 
                 AddOnDeduction = 1650 '<--std ded add on for EACH person at age 65 or blind..($1,550 in 2023).
-                ' With one dependant and one person aged 65: 32200 + 1650 × (1 + 1) = 35500.
-                StandardDeduction = 32200 + AddOnDeduction * (AllDependants + AllAges65)
+                ' With the taxpayer aged 65 and the spouse blind: 32200 + 1650 × (1 + 1) = 35500.
+                StandardDeduction = 32200 + AddOnDeduction * (TaxpayerAgedOrBlindCount + SpouseAgedOrBlindCount)
                 CapGain0threshold = 98900 '##NOTA Really Used without change!
                 CapGain15threshold = 613700
                 ExtraDeduction = 6000 '<---UNIFORM extra deduction for all filing status...if age 65 or blind.
@@ -176,7 +176,7 @@ Partial Public Class TaxMode
                 CapGainthreshold = 450000
                 AMTlowerTaxThreshold = 244500
                 AMTExemptionThreshold = 1000000
-                AMTItDedThreshold = 140200
+                AMTExemptionAmount = 140200
                 AMTItDedOverallLimit = 300000
                 AMTHighendTaxAdjustingAmount = 3998
                 ExemptionCeiling = 122500 'Greatest amount I have needed to work with so far for exemptions.
@@ -211,7 +211,7 @@ Partial Public Class TaxMode
                 ' 2 = 365600).
                 FromAmount(7) = 384350 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
                 AddOnDeduction = 1650
-                StandardDeduction = 16100 + AddOnDeduction * AllDependants
+                StandardDeduction = 16100 + AddOnDeduction * TaxpayerAgedOrBlindCount
                 CapGain0threshold = 49450
                 CapGain15threshold = 306850
                 ExtraDeduction = 6000
@@ -220,7 +220,7 @@ Partial Public Class TaxMode
                 ' / 2 = 122250, 300000 / 2 = 150000 and 3998 / 2 = 1999.
                 AMTlowerTaxThreshold = 122250
                 AMTExemptionThreshold = 500000 '<-*****This has no actual phaseout.
-                AMTItDedThreshold = 70100
+                AMTExemptionAmount = 70100
                 AMTItDedOverallLimit = 150000
                 AMTHighendTaxAdjustingAmount = 1999
                 ' 61250 = 122500 / 2, matching the phaseout span 218150 − 156900. With a divisor
@@ -270,7 +270,7 @@ Partial Public Class TaxMode
                 FromAmount(6) = 250525 : ToAmount(6) = 626350 : TaxRate(6) = 35
                 FromAmount(7) = 626350 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
                 AddOnDeduction = 2000 '<--std ded add on
-                StandardDeduction = 15000 + AddOnDeduction * AllDependants
+                StandardDeduction = 15000 + AddOnDeduction * TaxpayerAgedOrBlindCount
                 ExtraDeduction = 6000
                 SeniorsDeductionThreshold = 75000
                 Deductionthreshold = 261500 'Phaseout of Deductions
@@ -283,7 +283,7 @@ Partial Public Class TaxMode
                 NoWithholdingUpto = 2200
                 AMTlowerTaxThreshold = 239100
                 AMTExemptionThreshold = 578150
-                AMTItDedThreshold = 88100
+                AMTExemptionAmount = 88100
                 AMTItDedOverallLimit = 250000
                 AMTHighendTaxAdjustingAmount = 3998
                 ExemptionCeiling = 122500 'Greatest amount I have needed to work with so far for exemptions.
@@ -313,8 +313,8 @@ Partial Public Class TaxMode
                 FromAmount(6) = 250500 : ToAmount(6) = 626350 : TaxRate(6) = 35
                 FromAmount(7) = 626350 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
                 AddOnDeduction = 2000 '<--std ded add on
-                ' 22500 + 2000 × AllDependants; with two dependants that is 26500.
-                StandardDeduction = 22500 + AddOnDeduction * AllDependants
+                ' 22500 + 2000 × TaxpayerAgedOrBlindCount; with both boxes ticked that is 26500.
+                StandardDeduction = 22500 + AddOnDeduction * TaxpayerAgedOrBlindCount
                 ExtraDeduction = 6000
                 SeniorsDeductionThreshold = 75000
                 NIITthreshold = 200000
@@ -322,7 +322,7 @@ Partial Public Class TaxMode
                 NoWithholdingUpto = 2200
                 AMTlowerTaxThreshold = 239100
                 AMTExemptionThreshold = 578150 '<-*****This has no actual phaseout.
-                AMTItDedThreshold = 88100
+                AMTExemptionAmount = 88100
                 AMTItDedOverallLimit = 275000
                 AMTHighendTaxAdjustingAmount = 3998
                 ExemptionCeiling = 122500 'Greatest amount I have needed to work with so far for exemptions.
@@ -351,15 +351,15 @@ Partial Public Class TaxMode
                 FromAmount(6) = 501050 : ToAmount(6) = 751600 : TaxRate(6) = 35
                 FromAmount(7) = 751600 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
                 AddOnDeduction = 1600 '<--std ded add on
-                ' Joint 2025 with one dependant and two people aged 65: 30000 + 1600 × 3 = 34800.
-                StandardDeduction = 30000 + AddOnDeduction * (AllDependants + AllAges65)
+                ' Joint 2025 with the taxpayer blind and both aged 65: 30000 + 1600 × 3 = 34800.
+                StandardDeduction = 30000 + AddOnDeduction * (TaxpayerAgedOrBlindCount + SpouseAgedOrBlindCount)
                 ExtraDeduction = 6000
                 SeniorsDeductionThreshold = 150000
                 NIITthreshold = 250000
                 CapGainthreshold = 450000
                 AMTlowerTaxThreshold = 239100
                 AMTExemptionThreshold = 1156300
-                AMTItDedThreshold = 137000
+                AMTExemptionAmount = 137000
                 AMTItDedOverallLimit = 300000
                 AMTHighendTaxAdjustingAmount = 3998
                 ExemptionCeiling = 122500 'Greatest amount I have needed to work with so far for exemptions.
@@ -391,12 +391,12 @@ Partial Public Class TaxMode
                 ' Matches 751600 / 2 for the Joint top bracket above.
                 FromAmount(7) = 375800 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
                 AddOnDeduction = 1600
-                StandardDeduction = 15000 + AddOnDeduction * AllDependants
+                StandardDeduction = 15000 + AddOnDeduction * TaxpayerAgedOrBlindCount
                 ExtraDeduction = 6000
                 SeniorsDeductionThreshold = 75000
                 AMTlowerTaxThreshold = 119550
                 AMTExemptionThreshold = 578150
-                AMTItDedThreshold = 68500
+                AMTExemptionAmount = 68500
                 AMTItDedOverallLimit = 150000
                 AMTHighendTaxAdjustingAmount = 1999
                 ExemptionCeiling = 61250 'Greatest amount I have needed to work with so far for exemptions.
@@ -444,7 +444,7 @@ Partial Public Class TaxMode
                 FromAmount(6) = 243725 : ToAmount(6) = 609350 : TaxRate(6) = 35
                 FromAmount(7) = 609350 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
                 AddOnDeduction = 1950 '<--std ded add on
-                StandardDeduction = 14600 + AddOnDeduction * AllDependants
+                StandardDeduction = 14600 + AddOnDeduction * TaxpayerAgedOrBlindCount
                 Deductionthreshold = 261500 'Phaseout of Deductions
                 Exemptionthreshold = 261500
                 ExemptionPhaseoutStart = 261500 'Exemptions phaseout
@@ -455,7 +455,7 @@ Partial Public Class TaxMode
                 NoWithholdingUpto = 2200
                 AMTlowerTaxThreshold = 232600
                 AMTExemptionThreshold = 578150
-                AMTItDedThreshold = 85700
+                AMTExemptionAmount = 85700
                 AMTItDedOverallLimit = 250000
                 AMTHighendTaxAdjustingAmount = 3998
                 ExemptionCeiling = 122500 'Greatest amount I have needed to work with so far for exemptions.
@@ -481,13 +481,13 @@ Partial Public Class TaxMode
                 FromAmount(6) = 243700 : ToAmount(6) = 609350 : TaxRate(6) = 35
                 FromAmount(7) = 609350 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
                 AddOnDeduction = 1950 '<--std ded add on
-                StandardDeduction = 21900 + AddOnDeduction * AllDependants
+                StandardDeduction = 21900 + AddOnDeduction * TaxpayerAgedOrBlindCount
                 NIITthreshold = 200000
                 CapGainthreshold = 425000
                 NoWithholdingUpto = 2200
                 AMTlowerTaxThreshold = 232600
                 AMTExemptionThreshold = 578150 '<-*****Really has no actual phaseout.
-                AMTItDedThreshold = 85700
+                AMTExemptionAmount = 85700
                 AMTItDedOverallLimit = 275000
                 AMTHighendTaxAdjustingAmount = 3998
                 ExemptionCeiling = 122500 'Greatest amount I have needed to work with so far for exemptions.
@@ -513,14 +513,14 @@ Partial Public Class TaxMode
                 FromAmount(6) = 487450 : ToAmount(6) = 731200 : TaxRate(6) = 35
                 FromAmount(7) = 731200 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
                 AddOnDeduction = 1550 '<--std ded add on
-                ' 29200 + 1550 × (AllDependants + AllAges65); with two people aged 65 that is
+                ' 29200 + 1550 × (TaxpayerAgedOrBlindCount + SpouseAgedOrBlindCount); with two people aged 65 that is
                 ' 32300.
-                StandardDeduction = 29200 + AddOnDeduction * (AllDependants + AllAges65)
+                StandardDeduction = 29200 + AddOnDeduction * (TaxpayerAgedOrBlindCount + SpouseAgedOrBlindCount)
                 NIITthreshold = 250000
                 CapGainthreshold = 450000 '-------------------------------
                 AMTlowerTaxThreshold = 232600
                 AMTExemptionThreshold = 1156300
-                AMTItDedThreshold = 133300
+                AMTExemptionAmount = 133300
                 AMTItDedOverallLimit = 300000
                 AMTHighendTaxAdjustingAmount = 3998
                 ExemptionCeiling = 122500 'Greatest amount I have needed to work with so far for exemptions.
@@ -549,10 +549,10 @@ Partial Public Class TaxMode
                 ' 731200 / 2 = 365600, half the Joint top bracket start.
                 FromAmount(7) = 365600 : ToAmount(7) = 10 ^ 18 : TaxRate(7) = 37
                 AddOnDeduction = 1550 '<--std ded add on
-                StandardDeduction = 14600 + AddOnDeduction * AllDependants
+                StandardDeduction = 14600 + AddOnDeduction * TaxpayerAgedOrBlindCount
                 AMTlowerTaxThreshold = 116300
                 AMTExemptionThreshold = 578150
-                AMTItDedThreshold = 66650
+                AMTExemptionAmount = 66650
                 AMTItDedOverallLimit = 150000
                 AMTHighendTaxAdjustingAmount = 1999
                 ExemptionCeiling = 61250 'Greatest amount I have needed to work with so far for exemptions.

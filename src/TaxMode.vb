@@ -160,7 +160,7 @@ Partial Public Class TaxMode
     Dim MedicareSurchargeRate As Double
     Dim NIITaxRate As Double
     Dim AMTlowerTaxThreshold As Integer
-    Dim AMTItDedThreshold As Integer
+    Dim AMTExemptionAmount As Integer
     Dim AMTItDedOverallLimit As Integer
     Dim AMTSeparateLowerThreshold As Integer
     Dim AMTSeparateHigherThreshold As Integer
