@@ -153,7 +153,7 @@ Partial Public Class TaxMode
     End Sub
     Private Sub ChartDisplay(ByVal chartType As Int16)
         Dim Chart_Net_Income_Percent As Double
-        Dim A_Net_Y As String
+        Dim Chart_Net_Income_Label As String
         Dim Chart_AMT_Percent As Double
         Dim Chart_Lumpsum_Percent As Double
         Dim Chart_Social_Security_Percent As Double
@@ -190,8 +190,8 @@ Partial Public Class TaxMode
         Exempts = Val(TextExemps.Text) / Income
         ' Each share is rounded up to a whole percent, so any non-zero tax shows at least 1%. For
         ' example, 12,345 of 100,000 is 12.345, which becomes 13.
-        Dim Chart_Reg_Tax = Math.Ceiling(100 * PositiveOnly(RegTax - Credits) / Income)
-        Dim Chart_SE_Tax = Math.Ceiling(100 * SETax / Income)
+        Dim Chart_Reg_Tax_Percent = Math.Ceiling(100 * PositiveOnly(RegTax - Credits) / Income)
+        Dim Chart_SE_Tax_Percent = Math.Ceiling(100 * SETax / Income)
         Chart_Lumpsum_Percent = Math.Ceiling(100 * Lumpsum / Income)
         Chart_Social_Security_Percent = Math.Ceiling(100 * FICAtax / Income)
         Chart_AMT_Percent = Math.Ceiling(100 * AMT / Income)
@@ -200,10 +200,10 @@ Partial Public Class TaxMode
         Chart_Other_Tax_Percent = Math.Ceiling(100 * SumInput(110, 116) / Income)
         ' Net income is whatever remains of 100 after the rounded-up shares, so the slices always
         ' total 100.
-        Chart_Net_Income_Percent = 100 - Chart_Reg_Tax - Chart_SE_Tax - Chart_AMT_Percent - Chart_Lumpsum_Percent - Chart_Other_Tax_Percent - Chart_Social_Security_Percent - Chart_NII_Tax_Percent - Chart_Medicare_Tax_Percent
-        A_Net_Y = "Net Inc" & Str(Chart_Net_Income_Percent) & "%"
-        Chart_Reg_Tax_Label = "RegTax" & Str(Chart_Reg_Tax) & "%"
-        Chart_SE_Tax_Label = "SETax " & Str(Chart_SE_Tax) & "%"
+        Chart_Net_Income_Percent = 100 - Chart_Reg_Tax_Percent - Chart_SE_Tax_Percent - Chart_AMT_Percent - Chart_Lumpsum_Percent - Chart_Other_Tax_Percent - Chart_Social_Security_Percent - Chart_NII_Tax_Percent - Chart_Medicare_Tax_Percent
+        Chart_Net_Income_Label = "Net Inc" & Str(Chart_Net_Income_Percent) & "%"
+        Chart_Reg_Tax_Label = "RegTax" & Str(Chart_Reg_Tax_Percent) & "%"
+        Chart_SE_Tax_Label = "SETax " & Str(Chart_SE_Tax_Percent) & "%"
         Chart_AMT_Label = "AMT " & Str(Chart_AMT_Percent) & "%"
         Chart_Lumpsum_Label = "Lumpsum " & Str(Chart_Lumpsum_Percent) & "%"
         Chart_Social_Security_Label = "Soc Sec" & Str(Chart_Social_Security_Percent) & "%"
@@ -212,8 +212,8 @@ Partial Public Class TaxMode
         Chart_Medicare_Tax_Label = "Medicare " & Chart_Medicare_Tax_Percent & "%"
 
         ' A zero-percent slice gets a single-space label so no text is drawn for it.
-        If Chart_Reg_Tax = 0 Then Chart_Reg_Tax_Label = " "
-        If Chart_SE_Tax = 0 Then Chart_SE_Tax_Label = " "
+        If Chart_Reg_Tax_Percent = 0 Then Chart_Reg_Tax_Label = " "
+        If Chart_SE_Tax_Percent = 0 Then Chart_SE_Tax_Label = " "
         If Chart_AMT_Percent = 0 Then Chart_AMT_Label = " "
         If Chart_Social_Security_Percent = 0 Then Chart_Social_Security_Label = " "
         If Chart_Other_Tax_Percent = 0 Then Chart_Other_Tax_Label = " "
@@ -249,9 +249,9 @@ Partial Public Class TaxMode
 
         ' The values and labels are paired by position in DataBindXY, so both arrays must keep the
         ' same order.
-        Chart_Array = {Chart_Reg_Tax, Chart_Social_Security_Percent, Chart_SE_Tax, Chart_AMT_Percent, Chart_NII_Tax_Percent, Chart_Medicare_Tax_Percent, Chart_Other_Tax_Percent, Chart_Lumpsum_Percent, Chart_Net_Income_Percent}
-        Dim chartArray2 = {Chart_Reg_Tax_Label, Chart_Social_Security_Label, Chart_SE_Tax_Label, Chart_AMT_Label, Chart_NII_Tax_Label, Chart_Medicare_Tax_Label, Chart_Other_Tax_Label, Chart_Lumpsum_Label, A_Net_Y}
-        Chart1.Series(0).Points.DataBindXY(chartArray2, Chart_Array)
+        Chart_Array = {Chart_Reg_Tax_Percent, Chart_Social_Security_Percent, Chart_SE_Tax_Percent, Chart_AMT_Percent, Chart_NII_Tax_Percent, Chart_Medicare_Tax_Percent, Chart_Other_Tax_Percent, Chart_Lumpsum_Percent, Chart_Net_Income_Percent}
+        Dim Chart_Label_Array = {Chart_Reg_Tax_Label, Chart_Social_Security_Label, Chart_SE_Tax_Label, Chart_AMT_Label, Chart_NII_Tax_Label, Chart_Medicare_Tax_Label, Chart_Other_Tax_Label, Chart_Lumpsum_Label, Chart_Net_Income_Label}
+        Chart1.Series(0).Points.DataBindXY(Chart_Label_Array, Chart_Array)
 
         Chart1.ChartAreas(0).Area3DStyle.Enable3D = True
 
@@ -359,9 +359,9 @@ Partial Public Class TaxMode
             ' sparse format leaves out load as zero and nothing from the previous case survives.
             StartNewPlan()
             Dim FileStream As System.IO.Stream = OpenFileDialog1.OpenFile
-            Dim aa As String
+            Dim groupLine As String
             Using reader As StreamReader = New StreamReader(FileStream)
-                Dim Last As Int32, j2 As Int32, c2 As String
+                Dim Last As Int32, j2 As Int32, indexLine As String
                 A = OpenFileDialog1.FileName
                 Last = Len(A) - 1
                 For j2 = Last To 1 Step -1
@@ -387,17 +387,17 @@ Partial Public Class TaxMode
                     ' Sparse format: one group index per line until the "InputValues" marker, then
                     ' index and value line pairs until "End". Any slot that is not listed keeps
                     ' the zero set by StartNewPlan.
-                    Do Until aa = "InputValues"
-                        aa = reader.ReadLine()
-                        If aa = "InputValues" Or aa Is Nothing Then Exit Do
-                        i1 = Val(aa)
+                    Do Until groupLine = "InputValues"
+                        groupLine = reader.ReadLine()
+                        If groupLine = "InputValues" Or groupLine Is Nothing Then Exit Do
+                        i1 = Val(groupLine)
                         GroupMode(i1) = "Full"
                     Loop
-                    Do Until c2 = "End"
-                        c2 = reader.ReadLine
-                        If c2 Is Nothing Then Exit Do
-                        If c2 <> "End" Then
-                            i1 = Val(c2)
+                    Do Until indexLine = "End"
+                        indexLine = reader.ReadLine
+                        If indexLine Is Nothing Then Exit Do
+                        If indexLine <> "End" Then
+                            i1 = Val(indexLine)
                             Dim temp22 As String = reader.ReadLine
                             InputValue(i1) = Val(temp22)
                         End If
@@ -428,15 +428,15 @@ Partial Public Class TaxMode
             ResultWindow()
         End If
     End Sub
-    Function IsFullMode(ByVal GroupStart As Integer, ByVal GroupEnd As Integer, ByVal GrpRep As Integer) As Boolean
-        Dim ZeroCount As Integer, NonZeroCount As Integer = 0
-        For ZeroCount = GroupStart To GroupEnd
-            If InputValue(ZeroCount) <> 0 Then NonZeroCount = NonZeroCount + 1
+    Function IsFullMode(ByVal GroupStart As Integer, ByVal GroupEnd As Integer, ByVal groupIndex As Integer) As Boolean
+        Dim itemIndex As Integer, NonZeroCount As Integer = 0
+        For itemIndex = GroupStart To GroupEnd
+            If InputValue(itemIndex) <> 0 Then NonZeroCount = NonZeroCount + 1
         Next
         ' One non-zero entry still counts as full when it is not the group's representative slot.
         ' For range 10 to 14 with rep 10, only slot 12 set gives True and only slot 10 set gives
         ' False. An all-zero range is False.
-        If NonZeroCount = 1 And InputValue(UserGroupRep(GrpRep)) = 0 Then NonZeroCount = 2
+        If NonZeroCount = 1 And InputValue(UserGroupRep(groupIndex)) = 0 Then NonZeroCount = 2
         If NonZeroCount >= 2 Then IsFullMode = True Else IsFullMode = False
     End Function
     Function LineNumberStripped(ByVal s1 As String) As String

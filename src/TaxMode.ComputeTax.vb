@@ -179,27 +179,26 @@ Partial Public Class TaxMode
         Item1040(15) = "15. Taxable income"
         Line1040(15) = Line1040(11) - Line1040(14)
 
-        Dim X5, TaxableIncomeRounded As Double
+        Dim TaxableIncome, TaxableIncomeRounded As Double
         Dim P As Integer
 
-        X5 = Line1040(15) : TaxableIncomeRounded = X5
+        TaxableIncome = Line1040(15) : TaxableIncomeRounded = TaxableIncome
 
         ' Below 100,000, tax is figured on the tax-table midpoint instead of the exact amount. For
         ' example, 3 gives 0, 12 gives 10, 1,234 gives 1,237.5 (25 steps up to 3,000) and 45,678
         ' gives 45,675 (50 steps). Zero or negative income falls in the first case and is taxed on
         ' 0. From 100,000 up the exact figure is used.
-        If X5 < 100000 Then
-            If X5 <= 5 Then TaxableIncomeRounded = 0 _
-            Else If X5 <= 15 Then TaxableIncomeRounded = 10 _
-            Else If X5 <= 25 Then TaxableIncomeRounded = 20 _
-            Else If X5 <= 3000 Then TaxableIncomeRounded = Int(X5 / 25) * 25 + 12.5 _
-            Else TaxableIncomeRounded = Int(X5 / 50) * 50 + 25
+        If TaxableIncome < 100000 Then
+            If TaxableIncome <= 5 Then TaxableIncomeRounded = 0 _
+            Else If TaxableIncome <= 15 Then TaxableIncomeRounded = 10 _
+            Else If TaxableIncome <= 25 Then TaxableIncomeRounded = 20 _
+            Else If TaxableIncome <= 3000 Then TaxableIncomeRounded = Int(TaxableIncome / 25) * 25 + 12.5 _
+            Else TaxableIncomeRounded = Int(TaxableIncome / 50) * 50 + 25
         End If
 
         Item1040(90) = "16. Tax"
-        Dim TempX As Double = FedTax(TaxableIncomeRounded)
+        Line1040(90) = FedTax(TaxableIncomeRounded)
         TaxCompUsing = "USING TAX RATE SCHEDULE "
-        Line1040(90) = TempX
 
         ' Reads Bracket as it stands after the FedTax call.
         MainBracket = TaxRate(Bracket)
@@ -397,25 +396,24 @@ Partial Public Class TaxMode
         Item1040(15) = "15. Taxable income"
         Line1040(15) = Line1040(11) - Line1040(14)
 
-        Dim X5, TaxableIncomeRounded As Double
+        Dim TaxableIncome, TaxableIncomeRounded As Double
         Dim P As Integer
 
-        X5 = Line1040(15) : TaxableIncomeRounded = X5
+        TaxableIncome = Line1040(15) : TaxableIncomeRounded = TaxableIncome
 
         ' Same tax-table midpoint rounding as 2026. For example, 1,234 is taxed as 1,237.5 and
         ' 45,678 as 45,675. From 100,000 up the exact amount is used.
-        If X5 < 100000 Then
-            If X5 <= 5 Then TaxableIncomeRounded = 0 _
-            Else If X5 <= 15 Then TaxableIncomeRounded = 10 _
-            Else If X5 <= 25 Then TaxableIncomeRounded = 20 _
-            Else If X5 <= 3000 Then TaxableIncomeRounded = Int(X5 / 25) * 25 + 12.5 _
-            Else TaxableIncomeRounded = Int(X5 / 50) * 50 + 25
+        If TaxableIncome < 100000 Then
+            If TaxableIncome <= 5 Then TaxableIncomeRounded = 0 _
+            Else If TaxableIncome <= 15 Then TaxableIncomeRounded = 10 _
+            Else If TaxableIncome <= 25 Then TaxableIncomeRounded = 20 _
+            Else If TaxableIncome <= 3000 Then TaxableIncomeRounded = Int(TaxableIncome / 25) * 25 + 12.5 _
+            Else TaxableIncomeRounded = Int(TaxableIncome / 50) * 50 + 25
         End If
 
         Item1040(90) = "16. Tax"
-        Dim TempX As Double = FedTax(TaxableIncomeRounded)
+        Line1040(90) = FedTax(TaxableIncomeRounded)
         TaxCompUsing = "USING TAX RATE SCHEDULE "
-        Line1040(90) = TempX
 
         MainBracket = TaxRate(Bracket)
         TextBracket.Text = Str(MainBracket) + "% Bracket"

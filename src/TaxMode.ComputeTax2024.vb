@@ -66,26 +66,25 @@ Partial Public Class TaxMode
     QBIDformUsed = "8995" : If Line8995A(39, 0) > 0 Then QBIDformUsed = "8995A"
     Item1040(14) = "14. Add Line 12 & 13" : Line1040(14) = Line1040(12) + Line1040(13) ' TotalDeducts
     Item1040(15) = "15. Taxable income" : Line1040(15) = Line1040(11) - Line1040(14) ' (TaxableIncome)
-    Dim Str15 As Double = Line1040(15) : Dim TaxableIncome As Double = Str15
+    Dim TaxableIncome As Double = Line1040(15) : Dim TaxableIncomeRounded As Double = TaxableIncome
     ' Below 100000, taxable income is moved to the middle of a band before the tax lookup. Amounts
     ' up to 5 become 0, up to 15 become 10, and up to 25 become 20. Up to 3000 the band is 25
     ' wide, so 1010 becomes 1012.5. Above that the band is 50 wide, so 3010 becomes 3025. At
     ' 100000 and over the exact amount is used, and negative amounts become 0.
-    If Str15 < 100000 Then
-      If Str15 <= 5 Then
-        TaxableIncome = 0
-      ElseIf Str15 <= 15 Then
-        TaxableIncome = 10
-      ElseIf Str15 <= 25 Then
-        TaxableIncome = 20
-      ElseIf Str15 <= 3000 Then
-        TaxableIncome = Int((Str15 / 25)) * 25 + (25 / 2)
+    If TaxableIncome < 100000 Then
+      If TaxableIncome <= 5 Then
+        TaxableIncomeRounded = 0
+      ElseIf TaxableIncome <= 15 Then
+        TaxableIncomeRounded = 10
+      ElseIf TaxableIncome <= 25 Then
+        TaxableIncomeRounded = 20
+      ElseIf TaxableIncome <= 3000 Then
+        TaxableIncomeRounded = Int((TaxableIncome / 25)) * 25 + (25 / 2)
       Else
-        TaxableIncome = Int((Str15 / 50)) * 50 + (50 / 2)
+        TaxableIncomeRounded = Int((TaxableIncome / 50)) * 50 + (50 / 2)
       End If
     End If
-    ' This local Tax hides the class field of the same name, so the field is not updated here.
-    Item1040(90) = "16. Tax" : Dim Tax As Double = FedTax(TaxableIncome) : TaxCompUsing = "USING TAX RATE SCHEDULE " : Line1040(90) = Tax
+    Item1040(90) = "16. Tax" : Line1040(90) = FedTax(TaxableIncomeRounded) : TaxCompUsing = "USING TAX RATE SCHEDULE "
     ' Bracket is not set in this method. It must already hold the index for this tax when this
     ' line runs.
     MainBracket = TaxRate(Bracket)
@@ -139,17 +138,17 @@ Partial Public Class TaxMode
   ''' <summary>
   ''' An empty status counts as Single. An unrecognised string leaves InputValue(1) unchanged.
   ''' </summary>
-  Public Sub SetFilingStatus(FilingStatus As String)
-    If FilingStatus = "" Then FilingStatus = "Single"
-    If FilingStatus = "Single" Then
+  Public Sub SetFilingStatus(status As String)
+    If status = "" Then status = "Single"
+    If status = "Single" Then
       InputValue(1) = 0
-    ElseIf FilingStatus = "Joint" Then
+    ElseIf status = "Joint" Then
       InputValue(1) = 1
-    ElseIf FilingStatus = "Separate" Then
+    ElseIf status = "Separate" Then
       InputValue(1) = 2
-    ElseIf FilingStatus = "HeadOfHous" Then
+    ElseIf status = "HeadOfHous" Then
       InputValue(1) = 3
-    ElseIf FilingStatus = "QualWidow" Then
+    ElseIf status = "QualWidow" Then
       InputValue(1) = 4
     End If
   End Sub

@@ -106,14 +106,14 @@ Partial Public Class TaxMode
     End Sub
 
     Private Sub btnOkInChangeItems_Click(sender As Object, e As EventArgs) Handles btnOkInChangeItems.Click
-        Dim N0, N1 As Integer
-        N0 = ListBoxStart.SelectedIndex
-        N1 = ListBoxEnd.SelectedIndex
+        Dim startIndex, endIndex As Integer
+        startIndex = ListBoxStart.SelectedIndex
+        endIndex = ListBoxEnd.SelectedIndex
         ' Groups 1 (marital status) and 2 (dependents) keep their fixed item ranges; OK just
         ' closes the panel for them.
         If ButtonGroup <> 1 And ButtonGroup <> 2 Then
             ' An end equal to the start is accepted, giving a one-item group.
-            If N1 < N0 Then
+            If endIndex < startIndex Then
                 txtMsgbox.Text = "Ending point for the series must be after the starting point"
                 MessageBox()
             Else
@@ -296,7 +296,7 @@ Partial Public Class TaxMode
             SavePlan()
         ElseIf lstOptions.SelectedItem Is "Move position" Then
             lstOptions.Visible = False
-            ShowFrame()
+            ToggleFrame()
         ElseIf lstOptions.SelectedItem Is "Switch tax year                      F3" Then
             SwitchYear()
         ElseIf lstOptions.SelectedItem Is "Compute/recompute now" Then

@@ -215,7 +215,7 @@ Partial Class TaxMode
         Me.lblAsterisk = New System.Windows.Forms.Label()
         Me.btnSettingsOK = New CButtonLib.CButton()
         Me.lineInSettings = New System.Windows.Forms.Button()
-        Me.CustomizeButton = New System.Windows.Forms.GroupBox()
+        Me.boxCustomize = New System.Windows.Forms.GroupBox()
         Me.chkCustomize = New System.Windows.Forms.RadioButton()
         Me.boxTaxYear = New System.Windows.Forms.GroupBox()
         Me.btnYear3 = New CButtonLib.CButton()
@@ -430,7 +430,7 @@ Partial Class TaxMode
         Me.btnOptions = New CButtonLib.CButton()
         Me.CountryFlag = New System.Windows.Forms.PictureBox()
         Me.lblPlanFile = New System.Windows.Forms.Label()
-        Me.txUpdates = New System.Windows.Forms.Button()
+        Me.btnUpdates = New System.Windows.Forms.Button()
         Me.lblF10ToPrint = New System.Windows.Forms.Label()
         Me.ChartHeader = New System.Windows.Forms.Label()
         Me.lblTaxYearx = New CButtonLib.CButton()
@@ -466,7 +466,7 @@ Partial Class TaxMode
         Me.pnlChangeInputItems.SuspendLayout()
         Me.pnlInputDefaults.SuspendLayout()
         Me.pnlSettings.SuspendLayout()
-        Me.CustomizeButton.SuspendLayout()
+        Me.boxCustomize.SuspendLayout()
         Me.boxTaxYear.SuspendLayout()
         Me.boxStartupCase.SuspendLayout()
         Me.boxShowFrame.SuspendLayout()
@@ -1491,7 +1491,7 @@ Partial Class TaxMode
         Me.pnlSettings.Controls.Add(Me.lblAsterisk)
         Me.pnlSettings.Controls.Add(Me.btnSettingsOK)
         Me.pnlSettings.Controls.Add(Me.lineInSettings)
-        Me.pnlSettings.Controls.Add(Me.CustomizeButton)
+        Me.pnlSettings.Controls.Add(Me.boxCustomize)
         Me.pnlSettings.Controls.Add(Me.boxTaxYear)
         Me.pnlSettings.Controls.Add(Me.boxStartupCase)
         Me.pnlSettings.Controls.Add(Me.boxShowFrame)
@@ -1568,14 +1568,14 @@ Partial Class TaxMode
         Me.lineInSettings.TabStop = False
         Me.lineInSettings.Text = ""
         '
-        'CustomizeButton
+        'boxCustomize
         '
-        Me.CustomizeButton.Controls.Add(Me.chkCustomize)
-        Me.CustomizeButton.Location = New System.Drawing.Point(7, 175)
-        Me.CustomizeButton.Name = "CustomizeButton"
-        Me.CustomizeButton.Size = New System.Drawing.Size(110, 33)
-        Me.CustomizeButton.TabIndex = 7
-        Me.CustomizeButton.Text = "Customize"
+        Me.boxCustomize.Controls.Add(Me.chkCustomize)
+        Me.boxCustomize.Location = New System.Drawing.Point(7, 175)
+        Me.boxCustomize.Name = "boxCustomize"
+        Me.boxCustomize.Size = New System.Drawing.Size(110, 33)
+        Me.boxCustomize.TabIndex = 7
+        Me.boxCustomize.Text = "Customize"
         '
         'chkCustomize
         '
@@ -3932,16 +3932,16 @@ Partial Class TaxMode
         Me.lblPlanFile.Size = New System.Drawing.Size(95, 14)
         Me.lblPlanFile.Text = "New case"
         '
-        'txUpdates
+        'btnUpdates
         '
-        Me.txUpdates.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txUpdates.Location = New System.Drawing.Point(220, 522)
-        Me.txUpdates.Name = "txUpdates"
-        Me.txUpdates.Size = New System.Drawing.Size(95, 22)
-        Me.txUpdates.TabIndex = 59
-        Me.txUpdates.Text = "Updates"
-        Me.txUpdates.UseVisualStyleBackColor = True
-        Me.txUpdates.Visible = False
+        Me.btnUpdates.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnUpdates.Location = New System.Drawing.Point(220, 522)
+        Me.btnUpdates.Name = "btnUpdates"
+        Me.btnUpdates.Size = New System.Drawing.Size(95, 22)
+        Me.btnUpdates.TabIndex = 59
+        Me.btnUpdates.Text = "Updates"
+        Me.btnUpdates.UseVisualStyleBackColor = True
+        Me.btnUpdates.Visible = False
         '
         'lblF10ToPrint
         '
@@ -4399,7 +4399,7 @@ Partial Class TaxMode
         Me.Controls.Add(Me.btnOptions)
         Me.Controls.Add(Me.CountryFlag)
         Me.Controls.Add(Me.lblPlanFile)
-        Me.Controls.Add(Me.txUpdates)
+        Me.Controls.Add(Me.btnUpdates)
         Me.Controls.Add(Me.lblF10ToPrint)
         Me.Controls.Add(Me.ChartHeader)
         Me.Controls.Add(Me.lblTaxYearx)
@@ -4425,7 +4425,7 @@ Partial Class TaxMode
         Me.ToolTip1.SetToolTip(Me.lblTaxYear, "Click to change the tax year and other settings")
         Me.ToolTip1.SetToolTip(Me.CountryFlag, "Click to show or hide the window frame")
         Me.ToolTip1.SetToolTip(Me.lblX, "Exit")
-        Me.ToolTip1.SetToolTip(Me.txUpdates, "A newer version is available")
+        Me.ToolTip1.SetToolTip(Me.btnUpdates, "A newer version is available")
         CType(Me.DG, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.CountryFlag, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
@@ -4457,8 +4457,8 @@ Partial Class TaxMode
         Me.pnlInputDefaults.PerformLayout()
         Me.pnlSettings.ResumeLayout(False)
         Me.pnlSettings.PerformLayout()
-        Me.CustomizeButton.ResumeLayout(False)
-        Me.CustomizeButton.PerformLayout()
+        Me.boxCustomize.ResumeLayout(False)
+        Me.boxCustomize.PerformLayout()
         Me.boxTaxYear.ResumeLayout(False)
         Me.boxTaxYear.PerformLayout()
         Me.boxStartupCase.ResumeLayout(False)

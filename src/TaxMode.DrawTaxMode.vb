@@ -10,7 +10,7 @@ Partial Public Class TaxMode
     Public Sub DrawTaxMode()
 
         ' Sized to 322 x 550 base units, which encloses everything placed below. The keypad ends
-        ' at x 312, and the lowest control, txUpdates, ends at 522 + 22 = 544.
+        ' at x 312, and the lowest control, btnUpdates, ends at 522 + 22 = 544.
         Button99.Width = CInt(322 * SizeFactor)
         Button99.Height = CInt(550 * SizeFactor)
 
@@ -246,12 +246,12 @@ Partial Public Class TaxMode
 
         ' The bottom strip holds CountryFlag at x 150, buttonOk at 105, buttonCancel at 172 and
         ' this box at 220, all near y 522..525. Widening one of them can overlap its neighbour.
-        txUpdates.Left = CInt(220 * SizeFactor)
-        txUpdates.Top = CInt(522 * SizeFactor)
-        txUpdates.Width = CInt(95 * SizeFactor)
-        txUpdates.Height = CInt(22 * SizeFactor)
+        btnUpdates.Left = CInt(220 * SizeFactor)
+        btnUpdates.Top = CInt(522 * SizeFactor)
+        btnUpdates.Width = CInt(95 * SizeFactor)
+        btnUpdates.Height = CInt(22 * SizeFactor)
 
-        txUpdates.Font = New Font("Microsoft Sans Serif", 8 * SizeFactor, FontStyle.Regular)
+        btnUpdates.Font = New Font("Microsoft Sans Serif", 8 * SizeFactor, FontStyle.Regular)
 
         ' Only the size is scaled here. The list keeps whatever location it already has.
         lstStatus.Size = New Point(CInt(120 * SizeFactor), CInt(76 * SizeFactor))

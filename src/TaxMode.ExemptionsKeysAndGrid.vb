@@ -385,7 +385,7 @@ Partial Public Class TaxMode
         ResultWindow()
 
     End Sub
-    Private Sub frmTaxMode1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub TaxMode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
 
         Select Case e.KeyCode
@@ -693,14 +693,14 @@ Partial Public Class TaxMode
                 If e.FormattedValue.ToString = "" Then Exit Sub
 
                 Dim decimal_count As Integer = 0
-                Dim dummy As String
+                Dim ch As String
 
                 For i = 1 To Len(DG.Rows(e.RowIndex).Cells(1).Value)
 
-                    dummy = Mid(e.FormattedValue.ToString, i, 1)
+                    ch = Mid(e.FormattedValue.ToString, i, 1)
 
-                    If dummy = "." Then decimal_count = decimal_count + 1
-                    If dummy = "-" And i > 1 Then
+                    If ch = "." Then decimal_count = decimal_count + 1
+                    If ch = "-" And i > 1 Then
                         e.Cancel = True
                         txtMsgbox.Text = "ERROR: Invalid negative sign midst of the value"
                         MessageBox()
@@ -709,7 +709,7 @@ Partial Public Class TaxMode
                         Exit Sub
                     End If
 
-                    If dummy = "." And decimal_count > 1 Then
+                    If ch = "." And decimal_count > 1 Then
                         e.Cancel = True
                         txtMsgbox.Text = "ERROR: Invalid multiple decimals"
                         MessageBox()
@@ -717,7 +717,7 @@ Partial Public Class TaxMode
                         Exit Sub
                     End If
 
-                    If dummy = "-" Or dummy = "." Or dummy = "0" Or dummy = "1" Or dummy = "2" Or dummy = "3" Or dummy = "4" Or dummy = "5" Or dummy = "6" Or dummy = "7" Or dummy = "8" Or dummy = "9" Or dummy = "$" Or dummy = "" Then
+                    If ch = "-" Or ch = "." Or ch = "0" Or ch = "1" Or ch = "2" Or ch = "3" Or ch = "4" Or ch = "5" Or ch = "6" Or ch = "7" Or ch = "8" Or ch = "9" Or ch = "$" Or ch = "" Then
 
                     Else
 

@@ -530,12 +530,8 @@ Partial Public Class TaxMode
 
         Dim Eol$
         Dim Text$
-        Dim NumA%
-        ' This local i1 hides the class field, so this handler leaves the shared i1 alone while
-        ' the other handlers overwrite it.
-        Dim i1%
+        Dim HeadingYear%
         Text = ""
-        NumA = 0
 
         Eol = CRLF
         SetUpReportScreen()
@@ -543,14 +539,14 @@ Partial Public Class TaxMode
         Text = "TAXABLE INCOME COMPUTATIONS" & Eol
         Text = Text & "---------------------------" & Eol
 
-        i1 = FormYear
+        HeadingYear = FormYear
         If TaxYear = 2022 Then
-            i1 = 2022
+            HeadingYear = 2022
         End If
         If TaxYear >= 2023 Then
-            i1 = TaxYear
+            HeadingYear = TaxYear
         End If
-        Text = Text & "Lines from IRS Form 1040 (" & Trim(Str(i1)) & ")" & Eol
+        Text = Text & "Lines from IRS Form 1040 (" & Trim(Str(HeadingYear)) & ")" & Eol
         Text = Text + Eol
         Text = Text & "Tax Year " & Str(TaxYear) & Eol
 

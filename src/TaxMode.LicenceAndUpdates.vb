@@ -418,7 +418,7 @@ Partial Public Class TaxMode
         Dim url As String = "http://www.vendor.example/purchase_premium.htm"
         Process.Start(url)
     End Sub
-    Private Sub CheckForUpdatesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click, txUpdates.Click
+    Private Sub CheckForUpdatesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click, btnUpdates.Click
         Me.pnlSettings.Visible = False
         Me.pnlMessage.Left = 4 * SizeFactor
         Me.pnlMessage.Top = 335 * SizeFactor
@@ -541,9 +541,9 @@ Partial Public Class TaxMode
             End If
         End If
         If updatesAvailability Then
-            Me.txUpdates.Visible = True
+            Me.btnUpdates.Visible = True
         Else
-            Me.txUpdates.Visible = False
+            Me.btnUpdates.Visible = False
         End If
         Me.TimerUpd.Enabled = False
     End Sub

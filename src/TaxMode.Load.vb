@@ -12,7 +12,7 @@ Partial Public Class TaxMode
     ''' Runs once at startup: settings migration, fixed category tables, saved preferences, optional
     ''' last case, year selection, then a first tax computation.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TaxMode_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'when changing any of the setting, increase "settings.default" of the application design
         'and manually rebuild the project
         If My.Settings.UpgradeRequired Then

@@ -9,7 +9,7 @@ Partial Class TaxMode
     Friend WithEvents TaxModeOverview As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents boxStayOnTopOption As System.Windows.Forms.GroupBox
     Friend WithEvents TaxComputationsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CustomizeButton As System.Windows.Forms.GroupBox
+    Friend WithEvents boxCustomize As System.Windows.Forms.GroupBox
     Friend WithEvents chkCustomize As System.Windows.Forms.RadioButton
     Friend WithEvents IRSFormsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripForm1040 As System.Windows.Forms.ToolStripMenuItem

@@ -21,7 +21,7 @@ Partial Class TaxMode
     Friend WithEvents btnBuyPremiumOk As System.Windows.Forms.Button
     Friend WithEvents txtBuyPremium As System.Windows.Forms.TextBox
     Friend WithEvents btnBuyPremiumCancel As System.Windows.Forms.Button
-    Friend WithEvents txUpdates As System.Windows.Forms.Button
+    Friend WithEvents btnUpdates As System.Windows.Forms.Button
     Friend WithEvents bw As System.ComponentModel.BackgroundWorker
     Friend WithEvents pnlMessage As System.Windows.Forms.Panel
     Friend WithEvents lblFootnote As System.Windows.Forms.Label

@@ -21,7 +21,7 @@ Partial Public Class TaxMode
         Dim RowGap As Integer
         Dim RowGapOffset As Integer
 
-        Dim HeightOffset As Integer
+        Dim ValueBoxXOffset As Integer
 
         ' The chart path returns before fonts, visibility, TxtSupport or ResultWindowPrepared are
         ' touched, so those keep whatever the last table layout left in them.
@@ -35,7 +35,7 @@ Partial Public Class TaxMode
 
         HeadingFields = 0
         RowGapOffset = 0
-        HeightOffset = 0
+        ValueBoxXOffset = 0
 
         FormDisplayed = ""
 
@@ -222,7 +222,7 @@ Partial Public Class TaxMode
 
         ' This value is added only to the x of the main value boxes. It moves them 10 units right
         ' whenever CompareOffTab is nonzero.
-        If CompareOffTab <> 0 Then HeightOffset = 10
+        If CompareOffTab <> 0 Then ValueBoxXOffset = 10
 
         ' TxtSupport is rebuilt from scratch on each table layout. Str puts a leading space before
         ' a non-negative year, and the lines are separated by Chr(13) alone.
@@ -234,10 +234,10 @@ Partial Public Class TaxMode
             ' Every row sits at y = (LineSpacing + RowGapOffset) * RowGap + ResultOffsetLines,
             ' with the label 1 unit lower than its boxes. For example, 6 fields outside compare
             ' mode give RowGap 3 and offset 3, so the label sits at 79 and the boxes at 78, times
-            ' SizeFactor. The main box x adds ExtraTab and HeightOffset to CompareOffTab, while
+            ' SizeFactor. The main box x adds ExtraTab and ValueBoxXOffset to CompareOffTab, while
             ' the comparison box always sits at 211 whatever CompareOffTab is.
             lblAGI.Location = New Point((CompareOffTab + 0) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextAGI.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextAGI.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             textAGI0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             ' Only rows that are shown advance the row index, so hidden fields leave no gap. The
             ' order of these blocks is the on-screen order and also the order of the summary text.
@@ -257,7 +257,7 @@ Partial Public Class TaxMode
             TextDeds.Visible = True
             lblDeds.Visible = True
             lblDeds.Location = New Point((CompareOffTab + 12) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextDeds.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextDeds.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextDeds0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextDeds.Text <> "" Then
@@ -272,7 +272,7 @@ Partial Public Class TaxMode
             TextQBID.Visible = True
             lblQBID.Visible = True
             lblQBID.Location = New Point((CompareOffTab - 6) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextQBID.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextQBID.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextQBID0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextQBID.Text <> "" Then
@@ -287,7 +287,7 @@ Partial Public Class TaxMode
             TextExemps.Visible = True
             lblExemps.Visible = True
             lblExemps.Location = New Point((CompareOffTab + 14) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextExemps.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextExemps.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextExemps0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextExemps.Text <> "" Then
@@ -302,7 +302,7 @@ Partial Public Class TaxMode
             TextTI.Visible = True
             lblTI.Visible = True
             lblTI.Location = New Point((CompareOffTab + ExtraTItab - 15) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextTI.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextTI.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextTI0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextTI.Text <> "" Then
@@ -317,7 +317,7 @@ Partial Public Class TaxMode
             textRegTax.Visible = True
             lblRegTax.Visible = True
             lblRegTax.Location = New Point((CompareOffTab + 6) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            textRegTax.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            textRegTax.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextRegTax0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
 
             If CompareOn = False Then
@@ -346,7 +346,7 @@ Partial Public Class TaxMode
             TextSETax.Visible = True
             lblSETax.Visible = True
             lblSETax.Location = New Point((CompareOffTab + 5) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextSETax.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextSETax.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextSETax0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextSETax.Text <> "" Then
@@ -361,7 +361,7 @@ Partial Public Class TaxMode
             textAMT.Visible = True
             lblAMT.Visible = True
             lblAMT.Location = New Point((CompareOffTab + 14) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            textAMT.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            textAMT.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextAMT0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If textAMT.Text <> "" Then
@@ -377,7 +377,7 @@ Partial Public Class TaxMode
             TextNIIT.Visible = True
             lblNIIT.Visible = True
             lblNIIT.Location = New Point((CompareOffTab - 6) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextNIIT.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextNIIT.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextNIIT0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextNIIT.Text <> "" Then
@@ -392,7 +392,7 @@ Partial Public Class TaxMode
             TextMedicareTax.Visible = True
             lblMedicareTax.Visible = True
             lblMedicareTax.Location = New Point((CompareOffTab - 6) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextMedicareTax.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextMedicareTax.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextMedicareTax0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextMedicareTax.Text <> "" Then
@@ -407,7 +407,7 @@ Partial Public Class TaxMode
             TextLumpsum.Visible = True
             lblLumpsum.Visible = True
             lblLumpsum.Location = New Point((CompareOffTab + 1) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextLumpsum.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextLumpsum.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextLumpsum0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextLumpsum.Text <> "" Then
@@ -425,7 +425,7 @@ Partial Public Class TaxMode
             TextCTC.Visible = True
             lblCTC.Visible = True
             lblCTC.Location = New Point((CompareOffTab - 35) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextCTC.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextCTC.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextCTC0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextCTC.Text <> "" Then
@@ -445,7 +445,7 @@ Partial Public Class TaxMode
             TextTotFedTax.Visible = True
             lblTotFedTax.Visible = True
             lblTotFedTax.Location = New Point((CompareOffTab - 9) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextTotFedTax.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextTotFedTax.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextTotFedTax0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextTotFedTax.Text <> "" Then
@@ -460,7 +460,7 @@ Partial Public Class TaxMode
             TextEIC.Visible = True
             LblEIC.Visible = True
             LblEIC.Location = New Point((CompareOffTab + 10) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextEIC.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextEIC.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextEIC0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextEIC.Text <> "" Then
@@ -475,7 +475,7 @@ Partial Public Class TaxMode
             TextCredits.Visible = True
             lblCredits.Visible = True
             lblCredits.Location = New Point((CompareOffTab - 30) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            TextCredits.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            TextCredits.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             TextCredits0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextCredits.Text <> "" Then
@@ -490,7 +490,7 @@ Partial Public Class TaxMode
             textRefundOverpaid.Visible = True
             lblRefundOverpaid.Visible = True
             lblRefundOverpaid.Location = New Point((CompareOffTab + 3) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            textRefundOverpaid.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            textRefundOverpaid.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             textRefundOverpaid0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If textRefundOverpaid.Text <> "" Then
@@ -507,7 +507,7 @@ Partial Public Class TaxMode
             textFICA.Visible = True
             lblFICA.Visible = True
             lblFICA.Location = New Point((CompareOffTab + 6) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines + 1) * SizeFactor)
-            textFICA.Location = New Point((CompareOffTab + ExtraTab + HeightOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
+            textFICA.Location = New Point((CompareOffTab + ExtraTab + ValueBoxXOffset + 95) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             textFICA0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If textFICA.Text <> "" Then

@@ -676,17 +676,17 @@ Partial Public Class TaxMode
     ''' The range is inclusive at both ends. A reversed range returns 0 instead of summing nothing
     ''' through the loop.
     ''' </summary>
-    Public Function SumInput(ByVal i1 As Integer, ByVal i2 As Integer) As Double
+    Public Function SumInput(ByVal FirstItem As Integer, ByVal LastItem As Integer) As Double
         Dim i As Integer
         Dim Sum As Double
 
         i = 0
         Sum = 0
-        If i1 > i2 Then
+        If FirstItem > LastItem Then
             SumInput = 0
             Exit Function
         End If
-        For i = i1 To i2
+        For i = FirstItem To LastItem
             Sum = Sum + InputValue(i)
         Next
 
@@ -695,14 +695,14 @@ Partial Public Class TaxMode
     ''' <summary>
     ''' This returns the count of nonzero inputs in the inclusive range, not a yes/no flag.
     ''' </summary>
-    Public Function Either(ByVal i1 As Integer, ByVal i2 As Integer) As Integer
+    Public Function Either(ByVal FirstItem As Integer, ByVal LastItem As Integer) As Integer
 
         Dim i As Integer
         Dim temp As Integer
 
         i = 0
         temp = 0
-        For i = i1 To i2
+        For i = FirstItem To LastItem
             If InputValue(i) <> 0 Then temp = temp + 1
         Next i
 
@@ -764,7 +764,7 @@ Partial Public Class TaxMode
 
         Return ""
     End Function
-    Public Function vPrint8995A(ByVal item As Integer, ByVal description As String, ByVal iValue As Integer) As String
+    Public Function vPrint8995A(ByVal item As Integer, ByVal description As String, ByVal row As Integer) As String
 
         Dim i As Integer
         Dim Sum As Double
@@ -778,7 +778,7 @@ Partial Public Class TaxMode
         ' Entities(0) holds the entity count. Columns 1 to Entities(0) of the given row are summed
         ' so a row that is zero for every entity is skipped. Only entities A to E are printed.
         For i = 1 To Entities(0)
-            Sum = Sum + Line8995A(iValue, i)
+            Sum = Sum + Line8995A(row, i)
         Next
 
         If Sum = 0 Then
@@ -786,7 +786,7 @@ Partial Public Class TaxMode
         End If
 
 
-        temp1 = Line8995A(iValue, 1).ToString("###,###,###")
+        temp1 = Line8995A(row, 1).ToString("###,###,###")
 
         ' With several entities, the width is 32 so that "A: " plus the value still ends at column
         ' 35. Entity A is printed even when zero. Later entities are printed only when nonzero.
@@ -797,23 +797,23 @@ Partial Public Class TaxMode
         End If
 
         If Entities(0) > 1 Then
-            temp2 = Line8995A(iValue, 2).ToString("###,###,###")
-            If Line8995A(iValue, 2) <> 0 Then temp = temp & "      B: " & temp2 & vbCrLf
+            temp2 = Line8995A(row, 2).ToString("###,###,###")
+            If Line8995A(row, 2) <> 0 Then temp = temp & "      B: " & temp2 & vbCrLf
         End If
 
         If Entities(0) > 2 Then
-            temp3 = Line8995A(iValue, 3).ToString("###,###,###")
-            If Line8995A(iValue, 3) <> 0 Then temp = temp & "      C: " & temp3 & vbCrLf
+            temp3 = Line8995A(row, 3).ToString("###,###,###")
+            If Line8995A(row, 3) <> 0 Then temp = temp & "      C: " & temp3 & vbCrLf
         End If
 
         If Entities(0) > 3 Then
-            temp4 = Line8995A(iValue, 4).ToString("###,###,###")
-            If Line8995A(iValue, 4) <> 0 Then temp = temp & "      D: " & temp4 & vbCrLf
+            temp4 = Line8995A(row, 4).ToString("###,###,###")
+            If Line8995A(row, 4) <> 0 Then temp = temp & "      D: " & temp4 & vbCrLf
         End If
 
         If Entities(0) > 4 Then
-            temp5 = Line8995A(iValue, 5).ToString("###,###,###")
-            If Line8995A(iValue, 5) <> 0 Then temp = temp & "      E: " & temp5 & vbCrLf
+            temp5 = Line8995A(row, 5).ToString("###,###,###")
+            If Line8995A(row, 5) <> 0 Then temp = temp & "      E: " & temp5 & vbCrLf
         End If
 
         Return temp
@@ -880,15 +880,15 @@ Partial Public Class TaxMode
     ''' This returns the text "1" or "0". Val gives 0 for non-numeric text. ctl2 counts only in
     ''' compare mode.
     ''' </summary>
-    Private Function EitherHasValue(ByVal ctl1 As String, ByVal ctl2 As String) As String
+    Private Function EitherHasValue(ByVal MainText As String, ByVal CompareText As String) As String
         Dim temp As String
 
         temp = "0"
-        If Val(ctl1) > 0 Then
+        If Val(MainText) > 0 Then
             temp = "1"
             Return temp
         End If
-        If CompareOn = True And Val(ctl2) > 0 Then temp = "1"
+        If CompareOn = True And Val(CompareText) > 0 Then temp = "1"
         Return temp
     End Function
 

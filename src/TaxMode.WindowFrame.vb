@@ -61,7 +61,7 @@ Partial Public Class TaxMode
         End If
     End Sub
 
-    Private Sub ShowFrame()
+    Private Sub ToggleFrame()
         If Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None Then
             Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedDialog
         Else
@@ -70,7 +70,7 @@ Partial Public Class TaxMode
     End Sub
 
     Private Sub MovePositionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MovePositionToolStripMenuItem.Click
-        ShowFrame()
+        ToggleFrame()
     End Sub
 
     Private Sub chkFlexMode_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

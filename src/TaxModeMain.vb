@@ -261,7 +261,7 @@ Partial Public Class TaxMode
                     End If
                     InputValue(10) = CLng(Val(txtValue2.Text))
                     If GroupMode(3) = "Full" Or Mode = "Full" Then
-                        ExemptionsUndo()
+                        SaveExemptionsUndo()
                         CountryFlag.Visible = True
                         pnlExemptions.Visible = True
 
@@ -499,13 +499,13 @@ Partial Public Class TaxMode
     End Sub
     Private Sub Button_ClickButtonArea(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button0.ClickButtonArea, Button1.ClickButtonArea, Button2.ClickButtonArea, Button3.ClickButtonArea, _
     Button4.ClickButtonArea, Button5.ClickButtonArea, Button6.ClickButtonArea, Button7.ClickButtonArea, Button8.ClickButtonArea, Button9.ClickButtonArea
-        Dim [Catch] As Control
-        [Catch] = CType(sender, Control)
+        Dim clickedButton As Control
+        clickedButton = CType(sender, Control)
         prevRow = 0 'ensure that the cursor starts at row 1 (Agi) within results pane
         pnlResults.Location = New Point(10, 32)
         pnlResults.Visible = True
 
-        Select Case [Catch].Name
+        Select Case clickedButton.Name
             Case "Button1"
                 FilingStatus = txtValue1.Text
                 CurrentGroup = 1
@@ -517,7 +517,7 @@ Partial Public Class TaxMode
             Case "Button2"
                 CountryFlag.Visible = True
                 pnlExemptions.Visible = True
-                ExemptionsUndo()
+                SaveExemptionsUndo()
                 If btnCancelExemptions.CanFocus Then
                     btnCancelExemptions.Focus()
                 End If
@@ -624,7 +624,7 @@ Partial Public Class TaxMode
         End Select
     End Sub
 
-    Private Sub ExemptionsUndo()
+    Private Sub SaveExemptionsUndo()
         'this gives the user an option of starting over without loading default values
         UndoTemp(1) = CInt(chkTaxpayer.CheckState)
         UndoTemp(2) = CInt(chkTOver65.CheckState)
