@@ -186,7 +186,6 @@ Partial Public Class TaxMode
         ' drawn they no longer hold dollar amounts.
         AGI = Val(TextAGI.Text) / Income
         Deds = Val(TextDeds.Text) / Income
-        Dim Chart_Deductions2 = Val(TextQBID.Text) / Income
         Exempts = Val(TextExemps.Text) / Income
         ' Each share is rounded up to a whole percent, so any non-zero tax shows at least 1%. For
         ' example, 12,345 of 100,000 is 12.345, which becomes 13.
@@ -265,7 +264,7 @@ Partial Public Class TaxMode
         Chart1.Text = "Chart Title"
 
         Chart1.Font = New Font("Arial", CInt(25 * SizeFactor))
-        Chart1.Size = New Point(295 * SizeFactor, 296 * SizeFactor)
+        Chart1.Size = New Size(295 * SizeFactor, 296 * SizeFactor)
         Chart1.Location = New Point(11 * SizeFactor, 33 * SizeFactor)
         Chart1.Visible = True
         If ChartToSave Then
@@ -398,8 +397,7 @@ Partial Public Class TaxMode
                         If indexLine Is Nothing Then Exit Do
                         If indexLine <> "End" Then
                             i1 = Val(indexLine)
-                            Dim temp22 As String = reader.ReadLine
-                            InputValue(i1) = Val(temp22)
+                            InputValue(i1) = Val(reader.ReadLine)
                         End If
 
                     Loop
@@ -442,12 +440,10 @@ Partial Public Class TaxMode
     Function LineNumberStripped(ByVal s1 As String) As String
         ' Keeps the text after the first period and adds a leading space: "12. Wages" becomes "
         ' Wages". With no period, IndexOf is -1 and the whole string is kept.
-        Dim s2 As String = Strings.Right(s1, s1.Length - s1.IndexOf(".") - 1)
-        LineNumberStripped = " " & s2
+        LineNumberStripped = " " & Strings.Right(s1, s1.Length - s1.IndexOf(".") - 1)
     End Function
 
     Private Sub SaveFile()
-        Dim a1 As String
         Dim SaveFileDialog1 As New SaveFileDialog
         Try
             FilePath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\TaxMode\"
@@ -481,8 +477,7 @@ Partial Public Class TaxMode
                 If GroupMode(i1) = "Full" Then
                     ' Str puts a leading space before positive numbers, for example " 3". Val on
                     ' load ignores it.
-                    a1 = Str(Trim(i1))
-                    streamwriter.WriteLine(a1)
+                    streamwriter.WriteLine(Str(i1))
                 End If
             Next
 

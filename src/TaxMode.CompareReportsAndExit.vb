@@ -433,7 +433,7 @@ Partial Public Class TaxMode
         ' 424.5, which becomes 424.
         TxtSupport.Left = CInt(11 * SizeFactor)
         TxtSupport.Top = CInt(33 * SizeFactor)
-        TxtSupport.Size = CType(New Point(CInt(306 * SizeFactor), CInt(283 * SizeFactor)), Size)
+        TxtSupport.Size = New Size(CInt(306 * SizeFactor), CInt(283 * SizeFactor))
         ClickToContinue.Visible = True
         HideDots()
         TextDifference.Visible = False
@@ -675,11 +675,9 @@ Partial Public Class TaxMode
         Dim writer As New StreamWriter(FilePath & "\LastCase.ini")
         writer.WriteLine("ver")
         writer.WriteLine(CurrentVersion)
-        Dim groupLine As String
         For groupIndex As Integer = 0 To 9
             If GroupMode(groupIndex) = "Full" Then
-                groupLine = Str(Trim(CStr(groupIndex)))
-                writer.WriteLine(groupLine)
+                writer.WriteLine(Str(groupIndex))
             End If
         Next
         writer.WriteLine("InputValues")

@@ -254,7 +254,7 @@ Partial Public Class TaxMode
         btnUpdates.Font = New Font("Microsoft Sans Serif", 8 * SizeFactor, FontStyle.Regular)
 
         ' Only the size is scaled here. The list keeps whatever location it already has.
-        lstStatus.Size = New Point(CInt(120 * SizeFactor), CInt(76 * SizeFactor))
+        lstStatus.Size = New Size(CInt(120 * SizeFactor), CInt(76 * SizeFactor))
         lstStatus.Font = New Font("Microsoft Sans Serif", 11 * SizeFactor, FontStyle.Bold)
 
         ' The grid must already have at least two columns when this runs. Otherwise Columns(0) or

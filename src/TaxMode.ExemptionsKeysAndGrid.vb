@@ -619,7 +619,7 @@ Partial Public Class TaxMode
 
         End If
 
-        prevRow = CInt(DG.CurrentRow.Index)
+        prevRow = DG.CurrentRow.Index
 
     End Sub
 
@@ -641,7 +641,7 @@ Partial Public Class TaxMode
         DG.Rows(DG.CurrentRow.Index).Cells(1).Style.ForeColor = Color.White
 
 
-        prevRow = CInt(DG.CurrentRow.Index)
+        prevRow = DG.CurrentRow.Index
 
     End Sub
 
@@ -659,7 +659,7 @@ Partial Public Class TaxMode
         DG.Rows(DG.CurrentRow.Index).Cells(1).Style.ForeColor = Color.White
 
 
-        prevRow = CInt(DG.CurrentRow.Index)
+        prevRow = DG.CurrentRow.Index
 
     End Sub
     Private Sub DG_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DG.CellEnter

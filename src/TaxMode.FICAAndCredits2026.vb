@@ -22,16 +22,13 @@ Partial Public Class TaxMode
     ' Only the social security part is capped at the wage base. Medicare below is charged on the
     ' full compensation net of exclusions.
     FICA(4) = SmallerOf(FICA(3), FICA(1) - FICA(2))
-    Dim x As Double
-    x = SocSecTaxRate
     ' Int(x + 0.49) rounds to whole dollars, with cents of .51 and above rounding up. For example,
     ' 100.50 gives Int(100.99) = 100, and 100.51 gives 101.
-    FICA(5) = Int(FICA(4) * x + 0.49)
+    FICA(5) = Int(FICA(4) * SocSecTaxRate + 0.49)
     ' The rate suffix is added after the rate is known. A rate of 0.062 makes the label "Social
     ' security tax (6.2%)".
-    FICAitem(5) = FICAitem(5) + Trim(Str(x * 100)) + "%)"
-    x = MedicareTaxRate
-    FICA(6) = Int((FICA(1) - FICA(2)) * x + 0.49)
+    FICAitem(5) = FICAitem(5) + Trim(Str(SocSecTaxRate * 100)) + "%)"
+    FICA(6) = Int((FICA(1) - FICA(2)) * MedicareTaxRate + 0.49)
     FICA(7) = FICA(5) + FICA(6)
     ' This runs after FICA(4) has been taken, so clearing the limit only changes what is shown,
     ' not the tax. The limit displays as zero when all compensation was taxed.
@@ -49,10 +46,8 @@ Partial Public Class TaxMode
     FICA(12) = PositiveOnly(InputValue(118))
     FICA(13) = FICAlimit
     FICA(14) = SmallerOf(FICA(13), FICA(11) - FICA(12))
-    x = SocSecTaxRate
-    FICA(15) = Int(FICA(14) * x + 0.49)                 'compute fica on spouse's comp
-    x = MedicareTaxRate
-    FICA(16) = Int((FICA(11) - FICA(12)) * x + 0.49)
+    FICA(15) = Int(FICA(14) * SocSecTaxRate + 0.49)                 'compute fica on spouse's comp
+    FICA(16) = Int((FICA(11) - FICA(12)) * MedicareTaxRate + 0.49)
     FICA(17) = FICA(15) + FICA(16)
     If FICA(11) = FICA(14) Then FICA(13) = 0
     FICAitem(18) = "FICA/Social Security taxes"
@@ -330,7 +325,7 @@ Partial Public Class TaxMode
     ' Int is used to take the floor.
     Thousands = CInt(Line8812(10) / 1000)
     If (Line8812(10) > 0) And (Line8812(10) / 1000 <> Thousands) Then
-      Thousands = CInt(Int(Line8812(10) / 1000))
+      Thousands = Int(Line8812(10) / 1000)
       Line8812(10) = 1000 * (Thousands + 1)
     End If
     Item8812(11) = "11. Multiply line 10 by 5%"

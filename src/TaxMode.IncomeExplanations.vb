@@ -626,7 +626,7 @@ Partial Public Class TaxMode
 
         'DISPLAY FULL COMPUTATIONS OF REGULAR TAX AND TAXABLE INCOME
         'note: regular tax is not QBIDeds or child credit adjustments etc.
-        Dim Eol$, Headtext$
+        Dim Eol$
         Dim NumA%
         Dim Text$
         Text = ""
@@ -677,7 +677,7 @@ Partial Public Class TaxMode
 
         'Supplemental qdcgtline worksheet details (if applicable)  and schedule d tax worksheet diagnostics 
         If Line1040D(16) <> 0 Or LineQDCGTWorksheet(14) <> 0 Then
-            Text = Text & SupplementalDetailsCaption(Headtext)
+            Text = Text & SupplementalDetailsCaption("")
         End If
 
         If Line1040D(16) <> 0 Then

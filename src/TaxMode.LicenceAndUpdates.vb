@@ -508,16 +508,13 @@ Partial Public Class TaxMode
         Else
             If Settings(12) = 0 And updatesAvailability Then
                 Me.lblBodyMessage.Text = "Please wait for newer version instalation to start"
-                Dim UpdaterExe As String = ProgDir & "txUpdater.exe"
                 Dim wUpdatesURL As String = "https://www.vendor.example/Updates/"
                 Dim wFile As String = "TaxModeSetup.msi"
                 Dim LocalFile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\TaxMode\" & wFile
-                Dim Path As String = Nothing
                 Dim WClient As New System.Net.WebClient()
-                Path = wUpdatesURL & wFile
 
                 Try
-                    WClient.DownloadFile(Path, LocalFile)
+                    WClient.DownloadFile(wUpdatesURL & wFile, LocalFile)
                     NormalExit()
                 Catch ex As Exception
                     txtMsgbox.Text = "Can't run TaxModeSetup.msi " & ex.Message

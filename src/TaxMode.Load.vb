@@ -23,8 +23,8 @@ Partial Public Class TaxMode
             My.Settings.Save()
         End If
         Dim i As Integer
-        ' 300 / 300 is 1, so the form starts at 1 by 1 pixel until the layout calls further down.
-        Me.Size = New Point(300 / 300, 300 / 300)
+        ' The form starts at 1 by 1 pixel until the layout calls further down.
+        Me.Size = New Size(1, 1)
 
         ' Called again below if CommercialChecked is still False after settings and captions are
         ' set.
@@ -439,8 +439,7 @@ Partial Public Class TaxMode
                         v = reader.ReadLine
                         If v <> "End" Then
                             i1 = Val(v)
-                            Dim x As String = reader.ReadLine
-                            InputValue(i1) = Val(x)
+                            InputValue(i1) = Val(reader.ReadLine)
                         End If
                     Loop Until v = "End" Or v Is Nothing
                 Else
@@ -483,8 +482,7 @@ Partial Public Class TaxMode
                         v = reader.ReadLine
                         If v <> "End" Then
                             i1 = Val(v)
-                            Dim x As String = reader.ReadLine
-                            InputValue(i1) = Val(x)
+                            InputValue(i1) = Val(reader.ReadLine)
                         End If
                     Loop Until v = "End" Or v Is Nothing
                 Else
@@ -703,36 +701,36 @@ Partial Public Class TaxMode
 
         HideDG()
 
-        ' Trim("") is "", and VB compares Nothing as equal to "", so both blank and unset captions
+        ' VB compares Nothing as equal to "", so both blank and unset captions
         ' fall back to the originals.
-        If UserButtonCaption(1) = Trim("") Then
+        If UserButtonCaption(1) = "" Then
             UserButtonCaption(1) = OrigButtonCaption(1)
         End If
-        If UserButtonCaption(2) = Trim("") Then
+        If UserButtonCaption(2) = "" Then
             UserButtonCaption(2) = OrigButtonCaption(2)
         End If
-        If UserButtonCaption(3) = Trim("") Then
+        If UserButtonCaption(3) = "" Then
             UserButtonCaption(3) = OrigButtonCaption(3)
         End If
-        If UserButtonCaption(4) = Trim("") Then
+        If UserButtonCaption(4) = "" Then
             UserButtonCaption(4) = OrigButtonCaption(4)
         End If
-        If UserButtonCaption(5) = Trim("") Then
+        If UserButtonCaption(5) = "" Then
             UserButtonCaption(5) = OrigButtonCaption(5)
         End If
-        If UserButtonCaption(6) = Trim("") Then
+        If UserButtonCaption(6) = "" Then
             UserButtonCaption(6) = OrigButtonCaption(6)
         End If
-        If UserButtonCaption(7) = Trim("") Then
+        If UserButtonCaption(7) = "" Then
             UserButtonCaption(7) = OrigButtonCaption(7)
         End If
-        If UserButtonCaption(8) = Trim("") Then
+        If UserButtonCaption(8) = "" Then
             UserButtonCaption(8) = OrigButtonCaption(8)
         End If
-        If UserButtonCaption(9) = Trim("") Then
+        If UserButtonCaption(9) = "" Then
             UserButtonCaption(9) = OrigButtonCaption(9)
         End If
-        If UserButtonCaption(0) = Trim("") Then
+        If UserButtonCaption(0) = "" Then
             UserButtonCaption(0) = OrigButtonCaption(0)
         End If
 

@@ -57,7 +57,7 @@ Partial Public Class TaxMode
         ' Only the first call moves the window, so a later resize keeps where the user put it. The
         ' size is always reapplied.
         If Not IsInitialized Then Location = New Point(i1, i2)
-        Size = New Point(i3, i4)
+        Size = New Size(i3, i4)
 
         ' A window that runs past the screen's right or bottom edge is centred on that axis
         ' instead.

@@ -12,10 +12,8 @@ Partial Public Class TaxMode
 
     Public Sub ResultWindow()
 
-        Dim ColSpacing As Double
         Dim LineSpacing As Integer
 
-        Dim HeadingFields As Integer
         Dim TotalFields As Integer
         Dim ResultOffsetLines As Integer
         Dim RowGap As Integer
@@ -30,10 +28,8 @@ Partial Public Class TaxMode
             Exit Sub
         End If
 
-        ColSpacing = 0.5
         LineSpacing = 25
 
-        HeadingFields = 0
         RowGapOffset = 0
         ValueBoxXOffset = 0
 
@@ -175,10 +171,9 @@ Partial Public Class TaxMode
         End If
 
         ' TotalFields / 2 is a Double, and CInt rounds halves to the even integer. So 5 fields
-        ' give 2.5 → 2 → RowGap 4, and 7 fields give 3.5 → 4 → RowGap 2. The inner CInt already
-        ' yields a whole number, so adding 0.49 never changes the result. The full table is 0→6,
+        ' give 2.5 → 2 → RowGap 4, and 7 fields give 3.5 → 4 → RowGap 2. The full table is 0→6,
         ' 4→4, 6→3, 8 or 9→2, and 10 or more→1 or less, which the clamp below raises to 2.
-        RowGap = 6 - CInt(CInt(TotalFields / 2) + 0.49)
+        RowGap = 6 - CInt(TotalFields / 2)
 
         ' With 10 or more fields, RowGap would be 1 or less. It is held at 2, and the pitch drops
         ' from 25 to 20 so that the extra rows fit.

@@ -303,13 +303,11 @@ Partial Public Class TaxMode
         FICA(2) = PositiveOnly(InputValue(117))
         FICA(3) = FICAlimit
         FICA(4) = SmallerOf(FICA(3), FICA(1) - FICA(2))
-        Dim ss As Double = SocSecTaxRate
         ' Int(x + 0.49) rounds to whole dollars with a half going down: 12,400.50 gives 12,400 and
         ' 12,400.51 gives 12,401.
-        FICA(5) = Int(FICA(4) * ss + 0.49)
-        FICAitem(5) &= Trim(Str(ss * 100)) & "%)"
-        ss = MedicareTaxRate
-        FICA(6) = Int((FICA(1) - FICA(2)) * ss + 0.49)
+        FICA(5) = Int(FICA(4) * SocSecTaxRate + 0.49)
+        FICAitem(5) &= Trim(Str(SocSecTaxRate * 100)) & "%)"
+        FICA(6) = Int((FICA(1) - FICA(2)) * MedicareTaxRate + 0.49)
         FICA(7) = FICA(5) + FICA(6)
         ' When all compensation is subject to social security tax, the limit line shows zero.
         If FICA(1) = FICA(4) Then FICA(3) = 0
@@ -325,10 +323,8 @@ Partial Public Class TaxMode
         FICA(12) = PositiveOnly(InputValue(118))
         FICA(13) = FICAlimit
         FICA(14) = SmallerOf(FICA(13), FICA(11) - FICA(12))
-        ss = SocSecTaxRate
-        FICA(15) = Int(FICA(14) * ss + 0.49)
-        ss = MedicareTaxRate
-        FICA(16) = Int((FICA(11) - FICA(12)) * ss + 0.49)
+        FICA(15) = Int(FICA(14) * SocSecTaxRate + 0.49)
+        FICA(16) = Int((FICA(11) - FICA(12)) * MedicareTaxRate + 0.49)
         FICA(17) = FICA(15) + FICA(16)
         If FICA(11) = FICA(14) Then FICA(13) = 0
         FICAitem(18) = "FICA/Social Security taxes"

@@ -31,7 +31,7 @@ Partial Public Class TaxMode
                 Line1040SET(8) = InputValue(11)
                 Item1040SET(9) = "9. Line 7 - Line 8d"
                 Line1040SET(9) = PositiveOnly(Line1040SET(7) - Line1040SET(8))
-                Item1040SET(10) = "10. " & CStr(SETaxRate(TaxYear) * 100) & "% on smaller of 6 or 9"
+                Item1040SET(10) = "10. " & SETaxRate(TaxYear) * 100 & "% on smaller of 6 or 9"
                 ' Adding 0.499 and truncating rounds to whole dollars, with an exact .50 rounding
                 ' down. For example, 46,175 x 12.4% = 5,725.70, which gives 5,726.
                 Line1040SET(10) = Int(SmallerOf(Line1040SET(6), Line1040SET(9)) * SETaxRate(TaxYear) + 0.499)
@@ -66,7 +66,7 @@ Partial Public Class TaxMode
                 Line1040SES(8) = InputValue(16)
                 Item1040SES(9) = "9. Line 7 - Line 8d"
                 Line1040SES(9) = PositiveOnly(Line1040SES(7) - Line1040SES(8))
-                Item1040SES(10) = "10." & CStr(SETaxRate(TaxYear) * 100) & "% on smaller of 6 or 9"
+                Item1040SES(10) = "10." & SETaxRate(TaxYear) * 100 & "% on smaller of 6 or 9"
                 Line1040SES(10) = Int(SmallerOf(Line1040SES(6), Line1040SES(9)) * SETaxRate(TaxYear) + 0.499)
                 Item1040SES(11) = "11. 2.9% of Line 6"
                 Line1040SES(11) = Int(Line1040SES(6) * 0.029 + 0.499)
@@ -291,15 +291,12 @@ Partial Public Class TaxMode
         FICA(3) = FICAlimit           'note ifthe amount IS AMONG INPUT add conditional logic to drive it from the input.
         ' Excluded deferrals reduce wages before the wage-base cap is applied.
         FICA(4) = SmallerOf(FICA(3), FICA(1) - FICA(2))
-        Dim Dtemp As Double
-        Dtemp = SocSecTaxRate
         ' Adding 0.49 and truncating rounds to whole dollars. For example, 50,000 x 6.2% gives
         ' 3,100.
-        FICA(5) = Int(FICA(4) * Dtemp + 0.49)
-        FICAitem(5) = FICAitem(5) & Trim(Str(Dtemp * 100)) & "%)"
-        Dtemp = MedicareTaxRate
+        FICA(5) = Int(FICA(4) * SocSecTaxRate + 0.49)
+        FICAitem(5) = FICAitem(5) & Trim(Str(SocSecTaxRate * 100)) & "%)"
         ' Medicare tax is not capped, so it uses full wages less exclusions.
-        FICA(6) = Int((FICA(1) - FICA(2)) * Dtemp + 0.49)
+        FICA(6) = Int((FICA(1) - FICA(2)) * MedicareTaxRate + 0.49)
         FICA(7) = FICA(5) + FICA(6)
         ' When wages fall under the cap, the limit is zeroed so it is not shown.
         If FICA(1) = FICA(4) Then FICA(3) = 0   'Clears limit sent as warning, not needed
@@ -311,10 +308,8 @@ Partial Public Class TaxMode
         FICA(12) = PositiveOnly(InputValue(118))
         FICA(13) = FICAlimit           'note ifthe amount IS AMONG INPUT add conditional logic to drive it from the input.
         FICA(14) = SmallerOf(FICA(13), FICA(11) - FICA(12))
-        Dtemp = SocSecTaxRate
-        FICA(15) = Int(FICA(14) * Dtemp + 0.49)
-        Dtemp = MedicareTaxRate
-        FICA(16) = Int((FICA(11) - FICA(12)) * Dtemp + 0.49)
+        FICA(15) = Int(FICA(14) * SocSecTaxRate + 0.49)
+        FICA(16) = Int((FICA(11) - FICA(12)) * MedicareTaxRate + 0.49)
         FICA(17) = FICA(15) + FICA(16)
         If FICA(11) = FICA(14) Then FICA(13) = 0
         FICAitem(18) = "FICA/Social Security taxes"
@@ -547,7 +542,7 @@ Partial Public Class TaxMode
         Dim Thousands As Integer
         Thousands = Line8812(10) / 1000      'Get thousands
         If Line8812(10) > 0 And (Line8812(10) / 1000 <> Thousands) Then
-            Thousands = CInt(Int(Line8812(10) / 1000))      'Get thousands
+            Thousands = Int(Line8812(10) / 1000)      'Get thousands
             Line8812(10) = 1000 * (Thousands + 1)        'Round up to next $ 1000
         End If
         Item8812(11) = "11. Multiply line 10 by 5%"

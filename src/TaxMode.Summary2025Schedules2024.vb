@@ -194,7 +194,7 @@ Partial Public Class TaxMode
             lblDifference.Location = New Point(0 * SizeFactor, 250 * SizeFactor) 'newer
             lblDifference.Visible = True
             lblDifference.BringToFront()
-            lblDifference.Size = New Point(Me.Width - 0 * SizeFactor, 18 * SizeFactor)
+            lblDifference.Size = New Size(Me.Width - 0 * SizeFactor, 18 * SizeFactor)
 
             ComparedTax = Line1040(24) - Line1040(27)
             ComparedTaxDue = PositiveOnly(Line1040(24) - Line1040(33))

@@ -107,7 +107,7 @@ Partial Public Class TaxMode
             lblDifference.Location = New Point(0 * SizeFactor, 250 * SizeFactor)
             lblDifference.Visible = True
             lblDifference.BringToFront()
-            lblDifference.Size = New Point(Me.Width - 0 * SizeFactor, 18 * SizeFactor)
+            lblDifference.Size = New Size(Me.Width - 0 * SizeFactor, 18 * SizeFactor)
             ComparedTax = Line1040(24) - Line1040(27)
             ComparedTaxDue = PositiveOnly(Line1040(24) - Line1040(33))
             ComparedTaxRefund = PositiveOnly(Line1040(33) - Line1040(24))
@@ -515,8 +515,7 @@ Partial Public Class TaxMode
             Else
                 ItemStudentLoan(6) = "6. Deductions-threshold"
                 LineStudentLoan(6) = LineStudentLoan(4) - LineStudentLoan(5)
-                Dim AmountBase As Double = 15000
-                AmountBase = BaseOnFilingStatus(15000, 30000, 15000, 15000, 15000)
+                Dim AmountBase As Double = BaseOnFilingStatus(15000, 30000, 15000, 15000, 15000)
                 ' Example: income of 92,500 against a threshold of 85,000 leaves 7,500. Divided by
                 ' 15,000 that gives a ratio of 0.5, so 2,500 interest is reduced by 1,250 to a
                 ' deduction of 1,250.

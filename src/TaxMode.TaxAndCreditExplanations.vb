@@ -131,9 +131,7 @@ Partial Public Class TaxMode
     Private Sub TaxBracketText_Click(sender As System.Object, e As System.EventArgs) Handles TaxBracketText.Click, TextBracket.Click
         ' IF changes made here, make corresponding changes in 1040OL (in Line1040.vb)
 
-        Dim i As Integer
         Dim s1 As String = ""
-        i = 0
         Dim crlf As String = Chr(13) & Chr(10)
         Call SetUpReportScreen()
 
@@ -612,9 +610,7 @@ Partial Public Class TaxMode
     Private Sub TaxOwed_Click(sender As System.Object, e As System.EventArgs) Handles textRefundOverpaid.Click, lblRefundOverpaid.Click
 
         Dim i As Integer
-        Dim s2 As String
         Dim s1 As String = ""
-        s2 = ""
         i = 0
         Dim crlf As String = Chr(13) & Chr(10)
         Call SetUpReportScreen()

@@ -480,9 +480,7 @@ Partial Public Class TaxMode
             t = t & "-----------------------" & cr
             ' Unlike the other reports, the heading uses the tax year itself, with no form-year
             ' mapping.
-            Dim XYear As Integer = TaxYear
-
-            t = t & "Lines of IRS 1040ES (" & Trim(Str(XYear)) & ")" & cr
+            t = t & "Lines of IRS 1040ES (" & Trim(Str(TaxYear)) & ")" & cr
             t = t & cr
             t = t & "Tax Year " & Trim(Str(TaxYear)) & cr
             t = t & cr

@@ -307,8 +307,6 @@ Partial Public Class TaxMode
     ''' 97.2 = 228.1.
     ''' </summary>
     Public Sub ComputeLumpsumTax(ByVal TI As Double)
-        Dim i As Double
-        i = 0
         If TI <= 0 Then
             Tax = 0
             LumpsumTax = 0
@@ -512,9 +510,7 @@ Partial Public Class TaxMode
     ''' </summary>
     Public Function AMTExemption(ByVal TaxYear As Integer) As Double
         If TaxYear >= 2026 Then
-            Dim t1 As Double
-            t1 = AMTExemptionAmount
-            If Line6251(4) < t1 Then
+            If Line6251(4) < AMTExemptionAmount Then
                 Line6251Exemption(1) = AMTExemptionAmount
                 Item6251Exemption(1) = "1. Based on filing status"
 

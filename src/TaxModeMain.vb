@@ -19,14 +19,12 @@ Partial Public Class TaxMode
             Dim updateFolderWebPath As String = "https://updates.example/Updates/"
             Dim fileName As String = "TaxModeSetup.msi"
             Dim lagFn As String = ProgDir & fileName
-            Dim urlFn As String = Nothing 'lag sti + filnavn
             blnDownloadCompleted = True
             Try
                 Dim myWebClient As New System.Net.WebClient()
-                urlFn = updateFolderWebPath + fileName
 
                 ' dette input fila får de fra nettet til sti og fil:
-                myWebClient.DownloadFile(urlFn, lagFn)
+                myWebClient.DownloadFile(updateFolderWebPath + fileName, lagFn)
             Catch ex As Exception
                 blnDownloadCompleted = False
             End Try
@@ -59,12 +57,9 @@ Partial Public Class TaxMode
     Private Sub TaxMode_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         objtmpWriter.Flush()
         objtmpWriter.Close()
-        Dim updaterProcess As Process
 
         If updatesAvailability And automaticUpdates Then
-            Dim updaterFile As String
-            updaterFile = ProgDir & "txUpdater.exe"
-            updaterProcess = Process.Start(updaterFile)
+            Process.Start(ProgDir & "txUpdater.exe")
         End If
         End
     End Sub
@@ -428,7 +423,7 @@ Partial Public Class TaxMode
         End If
 
         TextBox1 = CType(GetControlByName(Me, "txtValue" & CurrentGroup), TextBox) 'This line get the textbox name for the group in question
-        TextBox1.Text = IIf(TextBox1.Text = "", number, number)
+        TextBox1.Text = number
 
         If number <= 9999999999 Then
 
@@ -441,7 +436,7 @@ Partial Public Class TaxMode
 
         Else
             txtMsgbox.Text = "Positive integers upto 9.999.999.999 allowed"
-            TextBox1.Text = IIf(TextBox1.Text = "", "", "")
+            TextBox1.Text = ""
             MessageBox()
         End If
 
