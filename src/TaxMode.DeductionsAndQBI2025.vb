@@ -651,7 +651,7 @@ Partial Public Class TaxMode
             Line1040(90) = LineQDCGTWorksheet(25)
             Line1040(16) = LineQDCGTWorksheet(25)
 
-            TaxCompUsing = "QDCG WORKSHEET USED" & Chr(10)
+            TaxCompUsing = "QDCG WORKSHEET USED" & vbLf
             Item1040(0) = "QDCGW"
             ' The displayed bracket changes only when the worksheet wins. Str adds a leading space
             ' to a positive number.

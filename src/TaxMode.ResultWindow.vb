@@ -220,8 +220,8 @@ Partial Public Class TaxMode
         If CompareOffTab <> 0 Then ValueBoxXOffset = 10
 
         ' TxtSupport is rebuilt from scratch on each table layout. Str puts a leading space before
-        ' a non-negative year, and the lines are separated by Chr(13) alone.
-        TxtSupport.Text = "           TAX YEAR :" & Str(TaxYear) & Chr(13) & Chr(13)
+        ' a non-negative year, and the lines are separated by vbCr alone.
+        TxtSupport.Text = "           TAX YEAR :" & Str(TaxYear) & vbCr & vbCr
 
         If EitherHasValue(TextAGI.Text, textAGI0.Text) = "1" Then
             TextAGI.Visible = True
@@ -241,7 +241,7 @@ Partial Public Class TaxMode
             ' only in the comparison box shows a row but adds nothing to TxtSupport. CDbl throws
             ' if this text is not numeric.
             If TextAGI.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblAGI.Text, CDbl(TextAGI.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblAGI.Text, CDbl(TextAGI.Text)) & vbCr
             End If
         Else
             TextAGI.Visible = False
@@ -256,7 +256,7 @@ Partial Public Class TaxMode
             TextDeds0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextDeds.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblDeds.Text, CDbl(TextDeds.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblDeds.Text, CDbl(TextDeds.Text)) & vbCr
             End If
         Else
             TextDeds.Visible = False
@@ -271,7 +271,7 @@ Partial Public Class TaxMode
             TextQBID0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextQBID.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblQBID.Text, CDbl(TextQBID.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblQBID.Text, CDbl(TextQBID.Text)) & vbCr
             End If
         Else
             TextQBID.Visible = False
@@ -286,7 +286,7 @@ Partial Public Class TaxMode
             TextExemps0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextExemps.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblExemps.Text, CDbl(TextExemps.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblExemps.Text, CDbl(TextExemps.Text)) & vbCr
             End If
         Else
             TextExemps.Visible = False
@@ -301,7 +301,7 @@ Partial Public Class TaxMode
             TextTI0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextTI.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblTI.Text, CDbl(TextTI.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblTI.Text, CDbl(TextTI.Text)) & vbCr
             End If
         Else
             TextTI.Visible = False
@@ -330,7 +330,7 @@ Partial Public Class TaxMode
             TaxBracketText.Visible = False
             RowGap = RowGap + 1
             If textRegTax.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblRegTax.Text, CDbl(textRegTax.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblRegTax.Text, CDbl(textRegTax.Text)) & vbCr
             End If
         Else
             textRegTax.Visible = False
@@ -345,7 +345,7 @@ Partial Public Class TaxMode
             TextSETax0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextSETax.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblSETax.Text, CDbl(TextSETax.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblSETax.Text, CDbl(TextSETax.Text)) & vbCr
             End If
         Else
             TextSETax.Visible = False
@@ -360,7 +360,7 @@ Partial Public Class TaxMode
             TextAMT0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If textAMT.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblAMT.Text, CDbl(textAMT.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblAMT.Text, CDbl(textAMT.Text)) & vbCr
             End If
         Else
             textAMT.Visible = False
@@ -376,7 +376,7 @@ Partial Public Class TaxMode
             TextNIIT0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextNIIT.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblNIIT.Text, CDbl(TextNIIT.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblNIIT.Text, CDbl(TextNIIT.Text)) & vbCr
             End If
         Else
             TextNIIT.Visible = False
@@ -391,7 +391,7 @@ Partial Public Class TaxMode
             TextMedicareTax0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextMedicareTax.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblMedicareTax.Text, CDbl(TextMedicareTax.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblMedicareTax.Text, CDbl(TextMedicareTax.Text)) & vbCr
             End If
         Else
             TextMedicareTax.Visible = False
@@ -406,7 +406,7 @@ Partial Public Class TaxMode
             TextLumpsum0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextLumpsum.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblLumpsum.Text, CDbl(TextLumpsum.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblLumpsum.Text, CDbl(TextLumpsum.Text)) & vbCr
             End If
         Else
             TextLumpsum.Visible = False
@@ -424,7 +424,7 @@ Partial Public Class TaxMode
             TextCTC0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextCTC.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblCTC.Text, CDbl(TextCTC.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblCTC.Text, CDbl(TextCTC.Text)) & vbCr
             End If
         Else
             TextCTC.Visible = False
@@ -444,7 +444,7 @@ Partial Public Class TaxMode
             TextTotFedTax0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextTotFedTax.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblTotFedTax.Text, CDbl(TextTotFedTax.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblTotFedTax.Text, CDbl(TextTotFedTax.Text)) & vbCr
             End If
         Else
             TextTotFedTax.Visible = False
@@ -459,7 +459,7 @@ Partial Public Class TaxMode
             TextEIC0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextEIC.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(LblEIC.Text, CDbl(TextEIC.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(LblEIC.Text, CDbl(TextEIC.Text)) & vbCr
             End If
         Else
             TextEIC.Visible = False
@@ -474,7 +474,7 @@ Partial Public Class TaxMode
             TextCredits0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If TextCredits.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblCredits.Text, CDbl(TextCredits.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblCredits.Text, CDbl(TextCredits.Text)) & vbCr
             End If
         Else
             TextCredits.Visible = False
@@ -489,7 +489,7 @@ Partial Public Class TaxMode
             textRefundOverpaid0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If textRefundOverpaid.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblRefundOverpaid.Text, CDbl(textRefundOverpaid.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblRefundOverpaid.Text, CDbl(textRefundOverpaid.Text)) & vbCr
             End If
         Else
             textRefundOverpaid.Visible = False
@@ -506,7 +506,7 @@ Partial Public Class TaxMode
             textFICA0.Location = New Point((211) * SizeFactor, (LineSpacing * RowGap + RowGapOffset * RowGap + ResultOffsetLines) * SizeFactor)
             RowGap = RowGap + 1
             If textFICA.Text <> "" Then
-                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblFICA.Text, CDbl(textFICA.Text)) & Chr(13)
+                TxtSupport.Text = TxtSupport.Text + vResultPrint(lblFICA.Text, CDbl(textFICA.Text)) & vbCr
             End If
         Else
             textFICA.Visible = False

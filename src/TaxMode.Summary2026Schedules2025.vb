@@ -22,7 +22,7 @@ Partial Public Class TaxMode
         If Val(TextAGI.Text) <= 0 Then
             TextAGI.Text = ""
         End If
-        If CompareOn = 0 Then
+        If Not CompareOn Then
             If Val(TextAGI.Text) <= 0 Then
                 TextAGI.Text = ""
             End If

@@ -10,7 +10,7 @@ Partial Public Class TaxMode
         i = 0
         ' A Windows Forms TextBox starts a new line only on CR followed by LF, so every report
         ' line ends with this pair.
-        Dim crlf As String = Chr(13) & Chr(10)
+        Dim crlf As String = vbCrLf
         Call SetUpReportScreen()
 
         FormDisplayed = "netfedtax"
@@ -132,7 +132,7 @@ Partial Public Class TaxMode
         ' IF changes made here, make corresponding changes in 1040OL (in Line1040.vb)
 
         Dim s1 As String = ""
-        Dim crlf As String = Chr(13) & Chr(10)
+        Dim crlf As String = vbCrLf
         Call SetUpReportScreen()
 
         FormDisplayed = "bracket"
@@ -184,7 +184,7 @@ Partial Public Class TaxMode
         Dim i As Integer
         Dim s1 As String = ""
         i = 0
-        Dim crlf As String = Chr(13) & Chr(10)
+        Dim crlf As String = vbCrLf
         Call SetUpReportScreen()
 
         FormDisplayed = "amt"
@@ -230,7 +230,7 @@ Partial Public Class TaxMode
         Dim i As Integer
         Dim s1 As String = ""
         i = 0
-        Dim crlf As String = Chr(13) & Chr(10)
+        Dim crlf As String = vbCrLf
         Call SetUpReportScreen()
 
         FormDisplayed = "se"
@@ -274,7 +274,7 @@ Partial Public Class TaxMode
         Dim i As Integer
         Dim s1 As String = ""
         i = 0
-        Dim crlf As String = Chr(13) & Chr(10)
+        Dim crlf As String = vbCrLf
         Call SetUpReportScreen()
 
         FormDisplayed = "lumpsum"
@@ -317,7 +317,7 @@ Partial Public Class TaxMode
         Dim i As Integer
         Dim s1 As String = ""
         i = 0
-        Dim crlf As String = Chr(13) & Chr(10)
+        Dim crlf As String = vbCrLf
         Call SetUpReportScreen()
 
         FormDisplayed = "invint"
@@ -371,7 +371,7 @@ Partial Public Class TaxMode
         Dim i As Integer
         Dim s1 As String = ""
         i = 0
-        Dim crlf As String = Chr(13) & Chr(10)
+        Dim crlf As String = vbCrLf
         Call SetUpReportScreen()
 
         FormDisplayed = "eic"
@@ -443,7 +443,7 @@ Partial Public Class TaxMode
         Dim i As Integer
         Dim s1 As String = ""
         i = 0
-        Dim crlf As String = Chr(13) & Chr(10)
+        Dim crlf As String = vbCrLf
         Call SetUpReportScreen()
 
         ' For years before 2022 no text is built, the box is cleared, and FormDisplayed keeps its
@@ -522,7 +522,7 @@ Partial Public Class TaxMode
         Dim i As Integer
         Dim s1 As String = ""
         i = 0
-        Dim crlf As String = Chr(13) & Chr(10)
+        Dim crlf As String = vbCrLf
         Call SetUpReportScreen()
 
         FormDisplayed = "credits"
@@ -612,7 +612,7 @@ Partial Public Class TaxMode
         Dim i As Integer
         Dim s1 As String = ""
         i = 0
-        Dim crlf As String = Chr(13) & Chr(10)
+        Dim crlf As String = vbCrLf
         Call SetUpReportScreen()
 
         FormDisplayed = "owed"

@@ -362,12 +362,12 @@ Partial Public Class TaxMode
     Private Sub txtValue_keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtValue0.KeyDown, txtValue2.KeyDown, txtValue3.KeyDown, txtValue4.KeyDown, txtValue5.KeyDown, txtValue6.KeyDown, txtValue7.KeyDown, txtValue8.KeyDown, txtValue9.KeyDown
         Dim TextBox As Control
         TextBox = CType(sender, Control)
-        If Char.IsDigit(Chr(e.KeyCode)) Or AscW(Chr(e.KeyCode)) = 190 Or IsNumeric(Chr(e.KeyCode)) Or e.KeyData = Keys.Delete _
+        If Char.IsDigit(Chr(e.KeyCode)) Or AscW(Chr(e.KeyCode)) = Keys.OemPeriod Or IsNumeric(Chr(e.KeyCode)) Or e.KeyData = Keys.Delete _
             Or e.KeyCode = Keys.NumPad0 Or e.KeyCode = Keys.NumPad1 Or e.KeyCode = Keys.NumPad2 _
             Or e.KeyCode = Keys.NumPad3 Or e.KeyCode = Keys.NumPad4 Or e.KeyCode = Keys.NumPad5 _
             Or e.KeyCode = Keys.NumPad6 Or e.KeyCode = Keys.NumPad7 Or e.KeyCode = Keys.NumPad8 _
             Or e.KeyCode = Keys.NumPad9 Or e.KeyData = Keys.Back And Len(TextBox.Text) > 0 Then
-            If AscW(Chr(e.KeyCode)) = 190 Then 'accept only one decimal point for values
+            If AscW(Chr(e.KeyCode)) = Keys.OemPeriod Then 'accept only one decimal point for values
                 If TextBox.Text.Contains(".") Then
                     e.SuppressKeyPress = True
                 Else
