@@ -500,151 +500,149 @@ Partial Public Class TaxMode
         If Not AddToReportOnly Then
             t = ""
         End If
-        ' The line break here is c, not vbCrLf, so this list uses whatever separator c currently
-        ' holds.
-        t = t & " CURRENT CASE DATA ITEMS" & c
-        t = t & "------------------------" & c
-        t &= c
-        t = t & "Filing Status" & c
-        t = t & "-------------" & c
+        t = t & " CURRENT CASE DATA ITEMS" & vbCrLf
+        t = t & "------------------------" & vbCrLf
+        t &= vbCrLf
+        t = t & "Filing Status" & vbCrLf
+        t = t & "-------------" & vbCrLf
         Dim i As Integer
         ' The stored filing status is zero-based and is shown one-based. A stored 0 prints as " 1.
         ' " followed by the status name, because Str puts a leading space before positive numbers.
-        t = t & Str(InputValue(1) + 1) & ". " & FilingStatus & c
+        t = t & Str(InputValue(1) + 1) & ". " & FilingStatus & vbCrLf
         If SumInput(2, 10) > 0 Or SumInput(131, 140) > 0 Then
-            t &= c
-            t = t & "Dependents & Exemptions" & c
-            t = t & "-----------------------" & c
+            t &= vbCrLf
+            t = t & "Dependents & Exemptions" & vbCrLf
+            t = t & "-----------------------" & vbCrLf
         End If
         ' Yes/no items are tested for exactly 1, while count items are shown when greater than 0.
         If InputValue(2) = 1 Then
-            t = t & "Taxpayer" & c & c
+            t = t & "Taxpayer" & vbCrLf & vbCrLf
         End If
         If InputValue(3) = 1 Then
-            t = t & "Taxpayer over age 65" & c & c
+            t = t & "Taxpayer over age 65" & vbCrLf & vbCrLf
         End If
         If InputValue(4) = 1 Then
-            t = t & "Taxpayer as blind" & c & c
+            t = t & "Taxpayer as blind" & vbCrLf & vbCrLf
         End If
         If InputValue(5) = 1 Then
-            t = t & "Spouse" & c & c
+            t = t & "Spouse" & vbCrLf & vbCrLf
         End If
         If InputValue(6) = 1 Then
-            t = t & "Spouse over age 65" & c & c
+            t = t & "Spouse over age 65" & vbCrLf & vbCrLf
         End If
         If InputValue(7) = 1 Then
-            t = t & "Spouse as blind" & c & c
+            t = t & "Spouse as blind" & vbCrLf & vbCrLf
         End If
         If InputValue(131) > 0 Then
-            t = t & "Dependents = " & Str(InputValue(131)) & c & c
+            t = t & "Dependents = " & Str(InputValue(131)) & vbCrLf & vbCrLf
         End If
         If InputValue(9) = 1 Then
-            t = t & "Taxpayer is not listed on another tax return" & c & c
+            t = t & "Taxpayer is not listed on another tax return" & vbCrLf & vbCrLf
         End If
         If InputValue(8) > 0 Then
-            t = t & "Dependent children under age 18 = " & Str(InputValue(8)) & c & c
+            t = t & "Dependent children under age 18 = " & Str(InputValue(8)) & vbCrLf & vbCrLf
         End If
         If InputValue(141) > 0 Then
-            t = t & "Dependent children under age 6 = " & Str(InputValue(141)) & c & c
+            t = t & "Dependent children under age 6 = " & Str(InputValue(141)) & vbCrLf & vbCrLf
         End If
         If InputValue(132) = 1 Then
-            t = t & "Taxpayer is under the age 25" & c & c
+            t = t & "Taxpayer is under the age 25" & vbCrLf & vbCrLf
         End If
         If InputValue(133) = 1 Then
-            t = t & "Spouse is under the age 25" & c & c
+            t = t & "Spouse is under the age 25" & vbCrLf & vbCrLf
         End If
         If InputValue(134) = 1 Then
-            t = t & "Taxpayer can be a qualified on another tax return " & c & c
+            t = t & "Taxpayer can be a qualified on another tax return " & vbCrLf & vbCrLf
         End If
         If InputValue(135) = 1 Then
-            t = t & "Taxpayer can be listed as dependent on another txa return" & c & c
+            t = t & "Taxpayer can be listed as dependent on another txa return" & vbCrLf & vbCrLf
         End If
         If InputValue(136) = 1 Then
-            t = t & "Spouse is not legal in US or not here for over 6 months" & c & c
+            t = t & "Spouse is not legal in US or not here for over 6 months" & vbCrLf & vbCrLf
         End If
         If InputValue(137) = 1 Then
-            t = t & "MUST take Itemized Deductions (no Standard Deduction)" & c & c
+            t = t & "MUST take Itemized Deductions (no Standard Deduction)" & vbCrLf & vbCrLf
         End If
         If InputValue(138) = 1 Then
-            t = t & "Taxpayer is under the age of 18" & c & c
+            t = t & "Taxpayer is under the age of 18" & vbCrLf & vbCrLf
         End If
         If InputValue(139) = 1 Then
-            t = t & "Taxpayer is under the age of 24" & c & c
+            t = t & "Taxpayer is under the age of 24" & vbCrLf & vbCrLf
         End If
         If InputValue(140) = 1 Then
-            t = t & "Taxpayer is a student" & c & c
+            t = t & "Taxpayer is a student" & vbCrLf & vbCrLf
         End If
         If InputValue(10) > 0 Then
-            t = t & "Total number of dependents claimed = " & Str(InputValue(10)) & c & c
+            t = t & "Total number of dependents claimed = " & Str(InputValue(10)) & vbCrLf & vbCrLf
         End If
         If SumInput(11, 130) > 0 Then
             If SumInput(11, 20) > 0 Then
-                t &= c
-                t = t & "Earned Income" & c
-                t = t & "-------------" & c
+                t &= vbCrLf
+                t = t & "Earned Income" & vbCrLf
+                t = t & "-------------" & vbCrLf
                 For i = 11 To 20
                     t &= vPrint(i, InputItem(i), InputValue(i))
                 Next
             End If
             If SumInput(21, 24) > 0 Then
-                t &= c
-                t = t & "Interest & Dividends" & c
-                t = t & "--------------------" & c
+                t &= vbCrLf
+                t = t & "Interest & Dividends" & vbCrLf
+                t = t & "--------------------" & vbCrLf
                 For i = 21 To 24
                     t &= vPrint(i, InputItem(i), InputValue(i))
                 Next
             End If
             If SumInput(25, 27) > 0 Then
-                t &= c
-                t = t & "Capital Gain / Loss" & c
-                t = t & "-------------------" & c
+                t &= vbCrLf
+                t = t & "Capital Gain / Loss" & vbCrLf
+                t = t & "-------------------" & vbCrLf
                 For i = 25 To 27
                     t &= vPrint(i, InputItem(i), InputValue(i))
                 Next
             End If
             If SumInput(28, 44) > 0 Then
-                t &= c
-                t = t & "Other Income" & c
-                t = t & "------------" & c
+                t &= vbCrLf
+                t = t & "Other Income" & vbCrLf
+                t = t & "------------" & vbCrLf
                 For i = 28 To 44
                     t &= vPrint(i, InputItem(i), InputValue(i))
                 Next
             End If
             If SumInput(51, 62) > 0 Then
-                t &= c
-                t = t & "Adjustments" & c
-                t = t & "-----------" & c
+                t &= vbCrLf
+                t = t & "Adjustments" & vbCrLf
+                t = t & "-----------" & vbCrLf
                 For i = 51 To 62
                     t &= vPrint(i, InputItem(i), InputValue(i))
                 Next
             End If
             If SumInput(71, 89) > 0 Then
-                t &= c
-                t = t & "Itemized Deductions" & c
-                t = t & "-------------------" & c
+                t &= vbCrLf
+                t = t & "Itemized Deductions" & vbCrLf
+                t = t & "-------------------" & vbCrLf
                 For i = 71 To 89
                     t &= vPrint(i, InputItem(i), InputValue(i))
                 Next
             End If
             If SumInput(101, 116) > 0 Then
-                t &= c
-                t = t & "Tax & Credits" & c
-                t = t & "-------------" & c
+                t &= vbCrLf
+                t = t & "Tax & Credits" & vbCrLf
+                t = t & "-------------" & vbCrLf
                 For i = 101 To 116
                     t &= vPrint(i, InputItem(i), InputValue(i))
                 Next
             End If
             If SumInput(120, 130) > 0 Then
-                t &= c
-                t = t & "Tax Payments" & c
-                t = t & "------------" & c
+                t &= vbCrLf
+                t = t & "Tax Payments" & vbCrLf
+                t = t & "------------" & vbCrLf
                 For i = 120 To 130
                     t &= vPrint(i, InputItem(i), InputValue(i))
                 Next
             End If
         Else
-            t &= c
-            t = t & "  *No data entered*" & c
+            t &= vbCrLf
+            t = t & "  *No data entered*" & vbCrLf
         End If
         ' As in the other builders, TxtSupport is left alone while sections are being collected
         ' into a combined report.

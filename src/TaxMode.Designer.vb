@@ -13,7 +13,6 @@ Partial Class TaxMode
         i5 = 0
         i6 = 0
         t = ""
-        c = vbCrLf
         Tax = 0
         LumpsumTax = 0
         LumpsumDistTax = 0

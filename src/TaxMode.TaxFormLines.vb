@@ -13,9 +13,9 @@ Partial Public Class TaxMode
         If AddToReportOnly = False Then
             t = ""
         End If
-        t = t & " U.S. INDIVIDUAL INCOME TAX RETURN" & c
+        t = t & " U.S. INDIVIDUAL INCOME TAX RETURN" & vbCrLf
 
-        t = t & "----------------------------------" & c
+        t = t & "----------------------------------" & vbCrLf
 
         Dim XYear As Integer = FormYear
 
@@ -28,34 +28,34 @@ Partial Public Class TaxMode
         ' XYear is reused below as the loop counter for every schedule, so res keeps the form year
         ' for the schedule headings. After the first loop, XYear holds a line index, not a year.
         Dim res As Integer = XYear
-        t = t & "Line items of IRS form 1040 (" & Trim(Str(TaxYear)) & ")" & c
+        t = t & "Line items of IRS form 1040 (" & Trim(Str(TaxYear)) & ")" & vbCrLf
 
-        t = t & c
+        t = t & vbCrLf
 
-        t = t & "Tax Year " & Trim(Str(TaxYear)) & c
+        t = t & "Tax Year " & Trim(Str(TaxYear)) & vbCrLf
 
-        t = t & c
-        t = t & "Filing Status" & c
+        t = t & vbCrLf
+        t = t & "Filing Status" & vbCrLf
 
-        t = t & "-------------" & c
+        t = t & "-------------" & vbCrLf
 
 
         ' InputValue(1) holds the filing status as a zero-based index and is printed one-based.
         ' Str adds a leading space for non-negative values, so 0 prints as " 1. ".
-        t = t & Str(InputValue(1) + 1) & ". " & FilingStatus & c
+        t = t & Str(InputValue(1) + 1) & ". " & FilingStatus & vbCrLf
 
-        t = t & c
+        t = t & vbCrLf
 
-        If InputValue(2) = 1 Then t = t & " Yourself" & c
-        If InputValue(5) = 1 Then t = t & " Spouse" & c
+        If InputValue(2) = 1 Then t = t & " Yourself" & vbCrLf
+        If InputValue(5) = 1 Then t = t & " Spouse" & vbCrLf
         If PositiveOnly(InputValue(10) - InputValue(2) - InputValue(5)) > 0 Then
             t = t & " Dependents: " & Str(InputValue(10) - InputValue(2) - InputValue(5))
-            t = t & c
+            t = t & vbCrLf
         End If
 
         ' Before 2021 only the heading, filing status and household lines print.
         If (TaxYear >= 2021) Then
-            t = t & c
+            t = t & vbCrLf
 
 
             t = t & vPrint(1, Item1040(1), Line1040(1))
@@ -105,12 +105,12 @@ Partial Public Class TaxMode
             t = t & vPrint(1, Item1040(37), Line1040(37))
 
             If Line1040S1(10) + Line1040S1(26) + Line1040A(45) + Line1040A(46) > 0 Then
-                t = t & c
-                t = t & c
+                t = t & vbCrLf
+                t = t & vbCrLf
                 t = t & vPrintAlpha(1, "ADD'L INCOME AND ADJUSTMENTS", "")
                 t = t & vPrintAlpha(1, "Line of IRS " & res & " 1040 Schedule 1", "")
                 If Line1040S1(10) <> 0 Then
-                    t = t & c
+                    t = t & vbCrLf
                     t = t & vPrint(1, "Part I - Additional Income", 0)
                     For XYear = 1 To 8
                         t = t & vPrint(1, Item1040S1(XYear), Line1040S1(XYear))
@@ -124,7 +124,7 @@ Partial Public Class TaxMode
                 End If
 
                 If Line1040A(47) > 0 Then
-                    t = t & c
+                    t = t & vbCrLf
                     t = t & vPrint(1, "Seniors Deduction", 0)
                     For XYear = 45 To 51
                         t = t & vPrint(1, Item1040A(XYear), Line1040A(XYear))
@@ -134,12 +134,12 @@ Partial Public Class TaxMode
             End If
 
             If Line1040S2(3) + Line1040S2(21) > 0 Then
-                t = t & c
+                t = t & vbCrLf
                 t = t & vPrintAlpha(1, "ADDITIONAL TAXES", "")
                 t = t & vPrintAlpha(1, "Line of IRS " & res & " 1040 Schedule 2", "")
 
                 If Line1040S2(3) <> 0 Then
-                    t = t & c
+                    t = t & vbCrLf
                     t = t & vPrint(1, "^Part I - Tax", 0)
                     For XYear = 1 To 3
                         t = t & vPrint(1, Item1040S2(XYear), Line1040S2(XYear))
@@ -147,7 +147,7 @@ Partial Public Class TaxMode
                 End If
 
                 If Line1040S2(21) <> 0 Then
-                    t = t & c
+                    t = t & vbCrLf
                     t = t & vPrint(1, "^Part II - Other Taxes", 0)
                     For XYear = 4 To 21
                         t = t & vPrint(1, Item1040S2(XYear), Line1040S2(XYear))
@@ -158,7 +158,7 @@ Partial Public Class TaxMode
             ' A positive total in either part opens the section. Inside, each part prints when its
             ' own total is nonzero.
             If Line1040S3(8) > 0 Or Line1040S3(15) > 0 Then
-                t = t & c
+                t = t & vbCrLf
                 t = t & vPrintAlpha(1, "ADDITIONAL CREDITS & PAYMENTS", "")
                 t = t & vPrintAlpha(1, "Lines of IRS " & res & " 1040 Schedule 3", "")
 
@@ -176,7 +176,7 @@ Partial Public Class TaxMode
                 End If
 
                 If Line1040S3(15) <> 0 Then
-                    t = t & c
+                    t = t & vbCrLf
                     t = t & vPrint(1, "Part II - Other Payments & Refundable Credits", 0)
                     For XYear = 9 To 15
                         t = t & vPrint(1, Item1040S3(XYear), Line1040S3(XYear))
@@ -186,7 +186,7 @@ Partial Public Class TaxMode
             End If
 
             If Line1040(6) > 0 Then
-                t = t & c
+                t = t & vbCrLf
                 t = t & vPrintAlpha(1, "SOCIAL SECURITY WORKSHEET", "")
                 t = t & vPrintAlpha(1, "Lines of IRS " & res & "  Soc Sec Worksheet", "")
                 For XYear = 1 To 18
@@ -196,7 +196,7 @@ Partial Public Class TaxMode
 
 
             If Line1040D(13) <> 0 Or Line1040D(15) <> 0 Or Line1040D(16) <> 0 Then
-                t = t & c
+                t = t & vbCrLf
                 t = t & vPrintAlpha(1, "CAPITAL GAIN/LOSS (1040 D)", "")
 
                 t = t & vPrintAlpha(1, "IRS Form 1040 schedule D (" & TaxYear & ")", "")
@@ -206,7 +206,7 @@ Partial Public Class TaxMode
             End If
 
             If LineQDCGTWorksheet(14) > 0 Then
-                t = t & c
+                t = t & vbCrLf
                 t = t & vPrintAlpha(1, "Qual Div & Cap Gn Tax Worksheet", "")
                 For XYear = 1 To 27
                     t = t & vPrint(1, ItemQDCGTWorksheet(XYear), LineQDCGTWorksheet(XYear))
@@ -215,16 +215,16 @@ Partial Public Class TaxMode
 
 
             If Line1040(19) + Line1040(28) > 0 Then
-                t = t & c
-                t = t & "CHILD & DEPENDENT TAX CREDIT" & c
+                t = t & vbCrLf
+                t = t & "CHILD & DEPENDENT TAX CREDIT" & vbCrLf
 
-                t = t & " IRS FORM 8812 (" & Str(TaxYear) & ")" & c
+                t = t & " IRS FORM 8812 (" & Str(TaxYear) & ")" & vbCrLf
 
-                t = t & c
+                t = t & vbCrLf
 
-                t = t & "Tax Year " & Str(TaxYear) & c
+                t = t & "Tax Year " & Str(TaxYear) & vbCrLf
 
-                t = t & c
+                t = t & vbCrLf
 
 
                 For XYear = 1 To 3
@@ -246,15 +246,15 @@ Partial Public Class TaxMode
                 t = t & vMustPrint(13, "  Nonrefundable Credit ", Line8812(50) + 0.1)
                 t = t & vMustPrint(13, "  Refundable Credit ", Line8812(51) + 0.1)
 
-                t = t & c
-                t = t & "Line 5 Worksheet" & c
+                t = t & vbCrLf
+                t = t & "Line 5 Worksheet" & vbCrLf
 
 
                 For XYear = 1 To 12
                     t = t & vPrint(XYear, Item8812Line5Worksheet(XYear), Line8812Line5Worksheet(XYear))
                 Next
-                t = t & c
-                t = t & "Credit Limit Worksheet" & c
+                t = t & vbCrLf
+                t = t & "Credit Limit Worksheet" & vbCrLf
 
 
                 For XYear = 1 To 5

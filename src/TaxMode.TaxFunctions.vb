@@ -836,13 +836,13 @@ Partial Public Class TaxMode
 
     End Function
     ''' <summary>
-    ''' Each part is followed by c.
+    ''' Each part is followed by vbCrLf.
     ''' </summary>
     Public Function SupplementalDetailsCaption(ByVal caption As String) As String
-        caption = caption & c
-        caption = caption & "--------------------" & c
-        caption = caption & "Supplemental details" & c
-        caption = caption & "--------------------" & c
+        caption = caption & vbCrLf
+        caption = caption & "--------------------" & vbCrLf
+        caption = caption & "Supplemental details" & vbCrLf
+        caption = caption & "--------------------" & vbCrLf
 
         Return caption
     End Function

@@ -36,9 +36,9 @@ Partial Public Class TaxMode
     Dim i5 As Integer
     Dim i6 As Integer
     ''' <summary>
-    ''' One As clause types all five names as String, and each starts as Nothing.
+    ''' One As clause types all four names as String, and each starts as Nothing.
     ''' </summary>
-    Dim t, c, s, ThisCopy, CurrentCopy As String
+    Dim t, s, ThisCopy, CurrentCopy As String
     Dim ReverseA As String
     Dim PremiumCode As Integer
     Dim DefaultYear As Integer
