@@ -24,10 +24,7 @@ Partial Public Class TaxMode
         If TaxYear = 2022 Then XYear = 2022
         If TaxYear >= 2023 Then XYear = TaxYear
 
-
-        ' XYear is reused below as the loop counter for every schedule, so res keeps the form year
-        ' for the schedule headings. After the first loop, XYear holds a line index, not a year.
-        Dim res As Integer = XYear
+        Dim LineNo As Integer
         t = t & "Line items of IRS form 1040 (" & Trim(Str(TaxYear)) & ")" & vbCrLf
 
         t = t & vbCrLf
@@ -108,26 +105,26 @@ Partial Public Class TaxMode
                 t = t & vbCrLf
                 t = t & vbCrLf
                 t = t & vPrintAlpha(1, "ADD'L INCOME AND ADJUSTMENTS", "")
-                t = t & vPrintAlpha(1, "Line of IRS " & res & " 1040 Schedule 1", "")
+                t = t & vPrintAlpha(1, "Line of IRS " & XYear & " 1040 Schedule 1", "")
                 If Line1040S1(10) <> 0 Then
                     t = t & vbCrLf
                     t = t & vPrint(1, "Part I - Additional Income", 0)
-                    For XYear = 1 To 8
-                        t = t & vPrint(1, Item1040S1(XYear), Line1040S1(XYear))
+                    For LineNo = 1 To 8
+                        t = t & vPrint(1, Item1040S1(LineNo), Line1040S1(LineNo))
                     Next
-                    For XYear = 30 To 34
-                        t = t & vPrint(1, Item1040S1(XYear), Line1040S1(XYear))
+                    For LineNo = 30 To 34
+                        t = t & vPrint(1, Item1040S1(LineNo), Line1040S1(LineNo))
                     Next
-                    For XYear = 9 To 10
-                        t = t & vPrint(1, Item1040S1(XYear), Line1040S1(XYear))
+                    For LineNo = 9 To 10
+                        t = t & vPrint(1, Item1040S1(LineNo), Line1040S1(LineNo))
                     Next
                 End If
 
                 If Line1040A(47) > 0 Then
                     t = t & vbCrLf
                     t = t & vPrint(1, "Seniors Deduction", 0)
-                    For XYear = 45 To 51
-                        t = t & vPrint(1, Item1040A(XYear), Line1040A(XYear))
+                    For LineNo = 45 To 51
+                        t = t & vPrint(1, Item1040A(LineNo), Line1040A(LineNo))
                     Next
 
                 End If
@@ -136,21 +133,21 @@ Partial Public Class TaxMode
             If Line1040S2(3) + Line1040S2(21) > 0 Then
                 t = t & vbCrLf
                 t = t & vPrintAlpha(1, "ADDITIONAL TAXES", "")
-                t = t & vPrintAlpha(1, "Line of IRS " & res & " 1040 Schedule 2", "")
+                t = t & vPrintAlpha(1, "Line of IRS " & XYear & " 1040 Schedule 2", "")
 
                 If Line1040S2(3) <> 0 Then
                     t = t & vbCrLf
                     t = t & vPrint(1, "^Part I - Tax", 0)
-                    For XYear = 1 To 3
-                        t = t & vPrint(1, Item1040S2(XYear), Line1040S2(XYear))
+                    For LineNo = 1 To 3
+                        t = t & vPrint(1, Item1040S2(LineNo), Line1040S2(LineNo))
                     Next
                 End If
 
                 If Line1040S2(21) <> 0 Then
                     t = t & vbCrLf
                     t = t & vPrint(1, "^Part II - Other Taxes", 0)
-                    For XYear = 4 To 21
-                        t = t & vPrint(1, Item1040S2(XYear), Line1040S2(XYear))
+                    For LineNo = 4 To 21
+                        t = t & vPrint(1, Item1040S2(LineNo), Line1040S2(LineNo))
                     Next
                 End If
             End If
@@ -160,13 +157,13 @@ Partial Public Class TaxMode
             If Line1040S3(8) > 0 Or Line1040S3(15) > 0 Then
                 t = t & vbCrLf
                 t = t & vPrintAlpha(1, "ADDITIONAL CREDITS & PAYMENTS", "")
-                t = t & vPrintAlpha(1, "Lines of IRS " & res & " 1040 Schedule 3", "")
+                t = t & vPrintAlpha(1, "Lines of IRS " & XYear & " 1040 Schedule 3", "")
 
                 If Line1040S3(8) <> 0 Then
                     t = t & vPrint(1, "^", 0)
                     t = t & vPrint(1, "Part I - Nonrefundable Credits", 0)
-                    For XYear = 1 To 5
-                        t = t & vPrint(1, Item1040S3(XYear), Line1040S3(XYear))
+                    For LineNo = 1 To 5
+                        t = t & vPrint(1, Item1040S3(LineNo), Line1040S3(LineNo))
                     Next
 
                     t = t & vPrint(1, Item1040S3(21), Line1040S3(21))
@@ -178,8 +175,8 @@ Partial Public Class TaxMode
                 If Line1040S3(15) <> 0 Then
                     t = t & vbCrLf
                     t = t & vPrint(1, "Part II - Other Payments & Refundable Credits", 0)
-                    For XYear = 9 To 15
-                        t = t & vPrint(1, Item1040S3(XYear), Line1040S3(XYear))
+                    For LineNo = 9 To 15
+                        t = t & vPrint(1, Item1040S3(LineNo), Line1040S3(LineNo))
                     Next
                 End If
 
@@ -188,9 +185,9 @@ Partial Public Class TaxMode
             If Line1040(6) > 0 Then
                 t = t & vbCrLf
                 t = t & vPrintAlpha(1, "SOCIAL SECURITY WORKSHEET", "")
-                t = t & vPrintAlpha(1, "Lines of IRS " & res & "  Soc Sec Worksheet", "")
-                For XYear = 1 To 18
-                    t = t & vPrint(1, SSIWorksheetItem(XYear), SSIWorksheetLine(XYear))
+                t = t & vPrintAlpha(1, "Lines of IRS " & XYear & "  Soc Sec Worksheet", "")
+                For LineNo = 1 To 18
+                    t = t & vPrint(1, SSIWorksheetItem(LineNo), SSIWorksheetLine(LineNo))
                 Next
             End If
 
@@ -200,16 +197,16 @@ Partial Public Class TaxMode
                 t = t & vPrintAlpha(1, "CAPITAL GAIN/LOSS (1040 D)", "")
 
                 t = t & vPrintAlpha(1, "IRS Form 1040 schedule D (" & TaxYear & ")", "")
-                For XYear = 1 To 21
-                    t = t & vPrint(1, Item1040D(XYear), Line1040D(XYear))
+                For LineNo = 1 To 21
+                    t = t & vPrint(1, Item1040D(LineNo), Line1040D(LineNo))
                 Next
             End If
 
             If LineQDCGTWorksheet(14) > 0 Then
                 t = t & vbCrLf
                 t = t & vPrintAlpha(1, "Qual Div & Cap Gn Tax Worksheet", "")
-                For XYear = 1 To 27
-                    t = t & vPrint(1, ItemQDCGTWorksheet(XYear), LineQDCGTWorksheet(XYear))
+                For LineNo = 1 To 27
+                    t = t & vPrint(1, ItemQDCGTWorksheet(LineNo), LineQDCGTWorksheet(LineNo))
                 Next
             End If
 
@@ -227,19 +224,19 @@ Partial Public Class TaxMode
                 t = t & vbCrLf
 
 
-                For XYear = 1 To 3
-                    t = t & vPrint(XYear, Item8812(XYear), Line8812(XYear))
+                For LineNo = 1 To 3
+                    t = t & vPrint(LineNo, Item8812(LineNo), Line8812(LineNo))
                 Next
-                For XYear = 41 To 42
-                    t = t & vPrint(XYear, Item8812(XYear), Line8812(XYear))
-                Next
-
-                For XYear = 4 To 14
-                    t = t & vPrint(XYear, Item8812(XYear), Line8812(XYear))
+                For LineNo = 41 To 42
+                    t = t & vPrint(LineNo, Item8812(LineNo), Line8812(LineNo))
                 Next
 
-                For XYear = 44 To 51
-                    t = t & vPrint(XYear, Item8812(XYear), Line8812(XYear))
+                For LineNo = 4 To 14
+                    t = t & vPrint(LineNo, Item8812(LineNo), Line8812(LineNo))
+                Next
+
+                For LineNo = 44 To 51
+                    t = t & vPrint(LineNo, Item8812(LineNo), Line8812(LineNo))
                 Next
 
                 ' Adding 0.1 means a zero credit is still passed as a nonzero amount.
@@ -250,15 +247,15 @@ Partial Public Class TaxMode
                 t = t & "Line 5 Worksheet" & vbCrLf
 
 
-                For XYear = 1 To 12
-                    t = t & vPrint(XYear, Item8812Line5Worksheet(XYear), Line8812Line5Worksheet(XYear))
+                For LineNo = 1 To 12
+                    t = t & vPrint(LineNo, Item8812Line5Worksheet(LineNo), Line8812Line5Worksheet(LineNo))
                 Next
                 t = t & vbCrLf
                 t = t & "Credit Limit Worksheet" & vbCrLf
 
 
-                For XYear = 1 To 5
-                    t = t & vPrint(XYear, Item8812CreditLimitWorksheet(XYear), Line8812CreditLimitWorksheet(XYear))
+                For LineNo = 1 To 5
+                    t = t & vPrint(LineNo, Item8812CreditLimitWorksheet(LineNo), Line8812CreditLimitWorksheet(LineNo))
                 Next
 
             End If
