@@ -56,7 +56,6 @@ Partial Public Class TaxMode
             ItemStudentLoan(7) = "7. Ratio for Line 6"
             If LineStudentLoan(7) > 1 Then LineStudentLoan(7) = 1
             LineStudentLoan(8) = LineStudentLoan(1) * LineStudentLoan(7)
-            LineStudentLoan(7) = LineStudentLoan(7)
             ItemStudentLoan(8) = "8. Multiply Line 1 by line 7"
 
             '9: DED AMOUNT
@@ -770,9 +769,9 @@ Partial Public Class TaxMode
         ItemQDCGTWorksheet(22) = "22.  Tax on line 5"
         LineQDCGTWorksheet(22) = FedTax(LineQDCGTWorksheet(5))
 
-        Dim ExtraBracketTax As Double
+        Dim TempBracket As Double
 
-        ExtraBracketTax = TaxRate(Bracket)
+        TempBracket = TaxRate(Bracket)
 
 
 
@@ -797,7 +796,7 @@ Partial Public Class TaxMode
         TaxCompUsing = "QDCG WORKSHEET USED" & vbLf
         Item1040(0) = "QDCGW"
         ' Str puts a leading space before a positive number.
-        If LineQDCGTWorksheet(23) < LineQDCGTWorksheet(24) Then MainBracket = ExtraBracketTax : TextBracket.Text = Str(MainBracket) + "% Bracket"
+        If LineQDCGTWorksheet(23) < LineQDCGTWorksheet(24) Then MainBracket = TempBracket : TextBracket.Text = Str(MainBracket) + "% Bracket"
 
     End Sub
 

@@ -529,7 +529,6 @@ CombinedSETax:
 			' AMT is only the excess of tentative minimum tax over regular tax.
 			Line6251(11) = PositiveOnly(Line6251(9) - Line6251(10))
 			Line1040S2(1) = Line6251(11)
-			Line1040S2(1) = Line6251(11)
 		End If
 
 		' Labels are set on every path so the form displays whichever lines were figured.

@@ -212,7 +212,6 @@ Partial Public Class TaxMode
             Item6251(11) = "11. Alternative minimum tax"
             Line6251(11) = PositiveOnly(Line6251(9) - Line6251(10))
             Line1040S2(1) = Line6251(11)
-            Line1040S2(1) = Line6251(11)
 
         End If
         Item6251(12) = "12. Amount from Line 6"

@@ -222,7 +222,6 @@ Partial Public Class TaxMode
             ' AMT is only the excess of tentative minimum tax over regular tax.
             Line6251(11) = PositiveOnly(Line6251(9) - Line6251(10))
             Line1040S2(1) = Line6251(11)  'Pg2, Sch2
-            Line1040S2(1) = Line6251(11)
         End If
         Item6251(12) = "12. Amount from Line 6"
         Item6251(13) = "13. Ln 4 QDCG Wrksht"

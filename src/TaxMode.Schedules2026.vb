@@ -457,7 +457,6 @@ Partial Public Class TaxMode
         ' Capping the ratio at 1 keeps the deduction from going below zero.
         If LineStudentLoan(7) > 1 Then LineStudentLoan(7) = 1
         LineStudentLoan(8) = LineStudentLoan(1) * LineStudentLoan(7)
-        LineStudentLoan(7) = LineStudentLoan(7)
         ItemStudentLoan(8) = "8. Multiply Line 1 by line 7"
 
         LineStudentLoan(9) = LineStudentLoan(1) - LineStudentLoan(8)

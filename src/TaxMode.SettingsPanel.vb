@@ -230,8 +230,6 @@ Partial Public Class TaxMode
         btnSettingsOK.Font = New Font("Arial", CInt(10 * SizeFactor), FontStyle.Bold)
         SizeChange = False
 
-        IsInitialized = IsInitialized
-
         ' CommercialChecked is Shared, so the once-per-run rule holds for the whole process, not
         ' for each TaxMode form.
         If CommercialChecked = False Then CommercialCheck()  'this prompt for commercial code when entering the settings page, but only prompts once while the app is being run

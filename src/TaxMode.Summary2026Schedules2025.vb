@@ -526,7 +526,6 @@ Partial Public Class TaxMode
                     LineStudentLoan(7) = 1
                 End If
                 LineStudentLoan(8) = LineStudentLoan(1) * LineStudentLoan(7)
-                LineStudentLoan(7) = LineStudentLoan(7)
                 ItemStudentLoan(8) = "8. Multiply Line 1 by line 7"
                 LineStudentLoan(9) = LineStudentLoan(1) - LineStudentLoan(8)
                 ItemStudentLoan(9) = "9. Interest deduction"
